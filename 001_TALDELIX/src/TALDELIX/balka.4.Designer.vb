@@ -1,0 +1,79 @@
+Namespace TALDELIX
+Partial Friend Class balka
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Public WithEvents _Frame6_2 As System.Windows.Forms.GroupBox
+    Public WithEvents _Text1_27 As System.Windows.Forms.TextBox
+    Public WithEvents _Op6_1 As System.Windows.Forms.RadioButton
+    Public WithEvents _Op6_0 As System.Windows.Forms.RadioButton
+    Public WithEvents _Text1_26 As System.Windows.Forms.TextBox
+    Public WithEvents Command1 As System.Windows.Forms.Button
+    Public WithEvents _Text1_17 As System.Windows.Forms.TextBox
+    Public WithEvents _Text1_16 As System.Windows.Forms.TextBox
+    Public WithEvents Text5 As System.Windows.Forms.TextBox
+    Public WithEvents _Text1_28 As System.Windows.Forms.TextBox
+    Public WithEvents _Text1_8 As System.Windows.Forms.TextBox
+    Public WithEvents _Text1_10 As System.Windows.Forms.TextBox
+    Public WithEvents _Text1_9 As System.Windows.Forms.TextBox
+    Public WithEvents _Label3_7 As System.Windows.Forms.Label
+    Public WithEvents _Label3_4 As System.Windows.Forms.Label
+    Public WithEvents _Label3_3 As System.Windows.Forms.Label
+    Public WithEvents _Label3_28 As System.Windows.Forms.Label
+    Public WithEvents Image3 As System.Windows.Forms.PictureBox
+    Public WithEvents _Label3_24 As System.Windows.Forms.Label
+    Public WithEvents _Label3_23 As System.Windows.Forms.Label
+    Public WithEvents _Label3_11 As System.Windows.Forms.Label
+    Public WithEvents _Label3_10 As System.Windows.Forms.Label
+    Public WithEvents Frame3 As System.Windows.Forms.GroupBox
+    Public WithEvents Command6 As System.Windows.Forms.Button
+    Public WithEvents Command5 As System.Windows.Forms.Button
+    Public WithEvents Command3 As System.Windows.Forms.Button
+    Public WithEvents _Option3_15 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_14 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_13 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_12 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_11 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_10 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_9 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_8 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_7 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_6 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_5 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_4 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_3 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_2 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_1 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_0 As System.Windows.Forms.RadioButton
+    Public WithEvents _Text1_21 As System.Windows.Forms.TextBox
+    Public WithEvents Option2 As System.Windows.Forms.RadioButton
+    Public WithEvents Option1 As System.Windows.Forms.RadioButton
+    Public WithEvents Check1 As System.Windows.Forms.CheckBox
+    Public WithEvents _Text1_14 As System.Windows.Forms.TextBox
+    Public WithEvents _Text1_13 As System.Windows.Forms.TextBox
+    Public WithEvents _Text1_12 As System.Windows.Forms.TextBox
+    Public WithEvents Command2 As System.Windows.Forms.Button
+    Public WithEvents Text4 As System.Windows.Forms.TextBox
+    Public WithEvents Text3 As System.Windows.Forms.TextBox
+    Public WithEvents Text6 As System.Windows.Forms.TextBox
+    Public WithEvents rasch_prolet As System.Windows.Forms.Button
+    Public WithEvents _Label3_16 As System.Windows.Forms.Label
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents _Label3_8 As System.Windows.Forms.Label
+    Public WithEvents _Label3_2 As System.Windows.Forms.Label
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents Frame2 As System.Windows.Forms.GroupBox
+    Public WithEvents ImageList3 As System.Windows.Forms.ImageList
+    Public WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Public WithEvents Check2 As Microsoft.VisualBasic.Compatibility.VB6.CheckBoxArray
+    Public WithEvents Combo1 As Microsoft.VisualBasic.Compatibility.VB6.ComboBoxArray
+    Public WithEvents Command9 As Microsoft.VisualBasic.Compatibility.VB6.ButtonArray
+    Public WithEvents Frame14 As Microsoft.VisualBasic.Compatibility.VB6.GroupBoxArray
+    Public WithEvents Frame6 As Microsoft.VisualBasic.Compatibility.VB6.GroupBoxArray
+    Public WithEvents Frame8 As Microsoft.VisualBasic.Compatibility.VB6.GroupBoxArray
+    Public WithEvents Label1 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+#End Region
+End Class
+End Namespace

@@ -1,0 +1,14 @@
+Option Strict Off
+Option Explicit On
+Namespace balka
+Module Module2
+    Public ierr As Short
+    ''' <summary>
+    ''' WM_PASTE asks the receiving control to paste the current clipboard contents.
+    ''' </summary>
+    Public Const WM_PASTE As Short = &H302s
+    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Long) As Integer
+
+End Module
+
+End Namespace
