@@ -20,7 +20,7 @@ Partial Friend Class Fm4
 		' range test reads it.
 		Dim h As Double
 		
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button3.Checked) Or (_Tb1_0_Button1.Checked And _Tb1_1_Button3.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button1.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button3.Checked) Or (__Tb1_0_Button1.Checked And __Tb1_1_Button3.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button1.Checked) Then
 			' On an out-of-range ratio, Exit Sub stops the method at once. The blocks that follow
 			' and the raspr1 call at the end are skipped, and anything earlier blocks already
 			' added to the fields stays there.
@@ -92,7 +92,7 @@ Partial Friend Class Fm4
 			Next i
 		End If 
 		
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button3.Checked And _Tb1_3_Button1.Checked) Or (_Tb1_0_Button3.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button1.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button3.Checked And __Tb1_3_Button1.Checked) Or (__Tb1_0_Button3.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button1.Checked) Then
 			' Only the upper limit of 2.0 is checked here. Ratios below 1.0 pass this check but
 			' match no interval, so they add nothing.
 			If qlx / qly > 2 Then
@@ -155,7 +155,7 @@ Partial Friend Class Fm4
 				End If 
 			Next i
 		End If 
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button3.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button2.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button3.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button2.Checked) Then
 			' Only the lower limit of 0.3 is checked. Ratios above 1.0 pass this check but match
 			' no interval in the loop below.
 			If qly / qlx < 0.3 Then
@@ -216,7 +216,7 @@ Partial Friend Class Fm4
 		End If 
 		' This block uses the same tables as the block above; only the field receiving mb differs,
 		' Text3(2) instead of Text3(3).
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button2.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button3.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button2.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button3.Checked) Then
 			If qly / qlx < 0.3 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Ly/Lx >= 0.3 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
@@ -268,7 +268,7 @@ Partial Friend Class Fm4
 				End If 
 			Next i
 		End If 
-		If (_Tb1_0_Button2.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button3.Checked And _Tb1_3_Button1.Checked) Then
+		If (__Tb1_0_Button2.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button3.Checked And __Tb1_3_Button1.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
@@ -317,7 +317,7 @@ Partial Friend Class Fm4
 		End If 
 		' This block uses the same tables as the block above; mb goes to Text3(1) instead of
 		' Text3(0).
-		If (_Tb1_0_Button3.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button2.Checked And _Tb1_3_Button1.Checked) Then
+		If (__Tb1_0_Button3.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button2.Checked And __Tb1_3_Button1.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
@@ -363,7 +363,7 @@ Partial Friend Class Fm4
 				End If 
 			Next i
 		End If 
-		If (_Tb1_0_Button2.Checked And _Tb1_1_Button3.Checked And _Tb1_2_Button2.Checked And _Tb1_3_Button1.Checked) Or (_Tb1_0_Button2.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button2.Checked And _Tb1_3_Button3.Checked) Then
+		If (__Tb1_0_Button2.Checked And __Tb1_1_Button3.Checked And __Tb1_2_Button2.Checked And __Tb1_3_Button1.Checked) Or (__Tb1_0_Button2.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button2.Checked And __Tb1_3_Button3.Checked) Then
 			If qly / qlx < 0.3 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Ly/Lx >= 0.3 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
@@ -417,7 +417,7 @@ Partial Friend Class Fm4
 				End If 
 			Next i
 		End If 
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button2.Checked And _Tb1_2_Button3.Checked And _Tb1_3_Button2.Checked) Or (_Tb1_0_Button3.Checked And _Tb1_1_Button2.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button2.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button2.Checked And __Tb1_2_Button3.Checked And __Tb1_3_Button2.Checked) Or (__Tb1_0_Button3.Checked And __Tb1_1_Button2.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button2.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
@@ -465,7 +465,7 @@ Partial Friend Class Fm4
 				End If 
 			Next i
 		End If 
-		If (_Tb1_0_Button2.Checked And _Tb1_1_Button3.Checked And _Tb1_2_Button2.Checked And _Tb1_3_Button2.Checked) Then
+		If (__Tb1_0_Button2.Checked And __Tb1_1_Button3.Checked And __Tb1_2_Button2.Checked And __Tb1_3_Button2.Checked) Then
 			If qly / qlx < 0.3 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Ly/Lx >= 0.3 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
@@ -533,7 +533,7 @@ Partial Friend Class Fm4
 		End If 
 		' This block uses the same tables as the block above; mb goes to Text3(2) rather than
 		' Text3(3).
-		If (_Tb1_0_Button2.Checked And _Tb1_1_Button2.Checked And _Tb1_2_Button2.Checked And _Tb1_3_Button3.Checked) Then
+		If (__Tb1_0_Button2.Checked And __Tb1_1_Button2.Checked And __Tb1_2_Button2.Checked And __Tb1_3_Button3.Checked) Then
 			If qly / qlx < 0.3 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Ly/Lx >= 0.3 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
@@ -596,7 +596,7 @@ Partial Friend Class Fm4
 				End If 
 			Next i
 		End If 
-		If (_Tb1_0_Button2.Checked And _Tb1_1_Button2.Checked And _Tb1_2_Button3.Checked And _Tb1_3_Button2.Checked) Then
+		If (__Tb1_0_Button2.Checked And __Tb1_1_Button2.Checked And __Tb1_2_Button3.Checked And __Tb1_3_Button2.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
@@ -651,7 +651,7 @@ Partial Friend Class Fm4
 		End If 
 		' This block uses the same tables as the block above; mw goes to Text3(1) instead of
 		' Text3(0).
-		If (_Tb1_0_Button3.Checked And _Tb1_1_Button2.Checked And _Tb1_2_Button2.Checked And _Tb1_3_Button2.Checked) Then
+		If (__Tb1_0_Button3.Checked And __Tb1_1_Button2.Checked And __Tb1_2_Button2.Checked And __Tb1_3_Button2.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				' &HC0& is the same value as &HC0, only typed Long by the suffix.
@@ -706,7 +706,7 @@ Partial Friend Class Fm4
 			Next i
 		End If 
 		'выполняются условия для шарнирного контура
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button1.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button1.Checked) Then
 			If qlx / qly > 2 Then 
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
@@ -780,7 +780,7 @@ Partial Friend Class Fm4
 				End If 
 			Next i
 		End If 
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button2.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button1.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button2.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button1.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
@@ -875,7 +875,7 @@ Partial Friend Class Fm4
 		End If 
 		' This block uses the same tables as the block above; mb goes to Text3(3) instead of
 		' Text3(2).
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button2.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button2.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0&)
@@ -966,7 +966,7 @@ Partial Friend Class Fm4
 				End If 
 			Next i
 		End If 
-		If (_Tb1_0_Button2.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button1.Checked) Then
+		If (__Tb1_0_Button2.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button1.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0&)
@@ -1064,7 +1064,7 @@ Partial Friend Class Fm4
 		End If 
 		' This block uses the same tables as the block above; mw goes to Text3(1) instead of
 		' Text3(0).
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button2.Checked And _Tb1_3_Button1.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button2.Checked And __Tb1_3_Button1.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0)
@@ -1157,7 +1157,7 @@ Partial Friend Class Fm4
 				End If 
 			Next i
 		End If 
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button2.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button2.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button2.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button2.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0&)
@@ -1254,7 +1254,7 @@ Partial Friend Class Fm4
 				End If 
 			Next i
 		End If 
-		If (_Tb1_0_Button2.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button2.Checked And _Tb1_3_Button1.Checked) Then
+		If (__Tb1_0_Button2.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button2.Checked And __Tb1_3_Button1.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0&)
@@ -1353,7 +1353,7 @@ Partial Friend Class Fm4
 		End If 
 		' This block and the three that follow share identical tables. They differ only in the
 		' fields receiving mb and mw: here Text3(2) and Text3(1).
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button2.Checked And _Tb1_2_Button2.Checked And _Tb1_3_Button1.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button2.Checked And __Tb1_2_Button2.Checked And __Tb1_3_Button1.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0&)
@@ -1470,7 +1470,7 @@ Partial Friend Class Fm4
 			Next i
 		End If 
 		' The tables match the block above; mb goes to Text3(2) and mw to Text3(0).
-		If (_Tb1_0_Button2.Checked And _Tb1_1_Button2.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button1.Checked) Then
+		If (__Tb1_0_Button2.Checked And __Tb1_1_Button2.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button1.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0&)
@@ -1585,7 +1585,7 @@ Partial Friend Class Fm4
 			Next i
 		End If 
 		' The tables match the block above; mb goes to Text3(3) and mw to Text3(1).
-		If (_Tb1_0_Button1.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button2.Checked And _Tb1_3_Button2.Checked) Then
+		If (__Tb1_0_Button1.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button2.Checked And __Tb1_3_Button2.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0&)
@@ -1700,7 +1700,7 @@ Partial Friend Class Fm4
 			Next i
 		End If 
 		' The tables match the block above; mb goes to Text3(3) and mw to Text3(0).
-		If (_Tb1_0_Button2.Checked And _Tb1_1_Button1.Checked And _Tb1_2_Button1.Checked And _Tb1_3_Button2.Checked) Then
+		If (__Tb1_0_Button2.Checked And __Tb1_1_Button1.Checked And __Tb1_2_Button1.Checked And __Tb1_3_Button2.Checked) Then
 			If qlx / qly > 2 Then
 				Label9.Text = "При заданной схеме при распределенной нагрузке должно быть Lx/Ly <= 2.0 !"
 				Label9.ForeColor = System.Drawing.ColorTranslator.FromOle(&HC0&)

@@ -171,7 +171,7 @@ Partial Class balka
             If Option7(kx).Enabled = True Then
                 qmax2 = qmax2 + Val(st12(2, kx))
                 If Check2(2).Checked = True And kx = 6 Then qmax2 = 0
-                If Combo6.SelectedIndex = 0 And Toolbar3_Button6.Checked = True And itrpro = 0 And ipodp = 0 And kx = 7 Then qmax2 = 0
+                If Combo6.SelectedIndex = 0 And _Toolbar3_Button6.Checked = True And itrpro = 0 And ipodp = 0 And kx = 7 Then qmax2 = 0
                 ixx = 30 + qmax2 / qsc
                 iyy = qsh1 / 2 + 5
                 Graf3.DrawLine(pen1, 30 + qmax2 / qsc, qsh1 / 2 - 5, ixx, iyy)
@@ -239,7 +239,7 @@ Partial Class balka
                 qrtqsv = npsv
             End If
 
-            If Toolbar3_Button1.Checked = True And Toolbar3_Button4.Checked = True Then
+            If _Toolbar3_Button1.Checked = True And _Toolbar3_Button4.Checked = True Then
                 ' And binds tighter than Or, so this reads (Ch3 And Ch4 And pass 1) Or pass 2,
                 ' which means pass 2 always takes both groups. The same reading holds for every
                 ' load-selection line below.
@@ -260,7 +260,7 @@ Partial Class balka
             End If
             ' Triangular load peaking at midspan. The end shears ±qL/4 are the same for both
             ' support pairs tested here, so one block serves both.
-            If Toolbar3_Button1.Checked = True And Toolbar3_Button4.Checked = True Or Toolbar3_Button2.Checked = True And Toolbar3_Button5.Checked = True Then
+            If _Toolbar3_Button1.Checked = True And _Toolbar3_Button4.Checked = True Or _Toolbar3_Button2.Checked = True And _Toolbar3_Button5.Checked = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text1(3).Text) + Val(Text1(7).Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text1(3).Text)
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text1(7).Text)
@@ -279,7 +279,7 @@ Partial Class balka
                 End If 'If qrtx > qpril / 2 Then
             End If
 
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button4.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button4.Checked = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text10.Text) + qrtqsv + Val(Text100.Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text10.Text) + qrtqsv
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text100.Text)
@@ -292,7 +292,7 @@ Partial Class balka
                 If qrtx1 <> 0 Then qrtx = qrtx1
                 qrtq = qprip * qpril * (5 / 8 - qrtx / qpril) + qrtq
             End If
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button4.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button4.Checked = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text1(3).Text) + Val(Text1(7).Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text1(3).Text)
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text1(7).Text)
@@ -309,7 +309,7 @@ Partial Class balka
                 End If 'If qrtx > qpril / 2 Then
             End If
 
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button5.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button5.Checked = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text10.Text) + qrtqsv + Val(Text100.Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text10.Text) + qrtqsv
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text100.Text)
@@ -323,7 +323,7 @@ Partial Class balka
             ' With one end free, Q = q(L - x). With the support at the right (itrpro = 6), Q is
             ' minus the load gathered from the left, -q x. The free end's sum is set to 0 rather
             ' than added to.
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button6.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button6.Checked = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text10.Text) + qrtqsv + Val(Text100.Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text10.Text) + qrtqsv
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text100.Text)
@@ -340,7 +340,7 @@ Partial Class balka
                 If itrpro <> 6 Then qrtq = qprip * (qpril - qrtx) + qrtq
                 If itrpro = 6 Then qrtq = -qprip * qrtx + qrtq
             End If
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button6.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button6.Checked = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text1(3).Text) + Val(Text1(7).Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text1(3).Text)
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text1(7).Text)
@@ -374,7 +374,7 @@ Partial Class balka
 
             ' This load runs from q at the left end to zero at the right. Q = q(L - x)^2 / (2L),
             ' or minus the gathered load when itrpro = 6.
-            If Tb4.Items(4).Visible = True And Toolbar3_Button2.Checked = True And Toolbar3_Button6.Checked = True Then
+            If Tb4.Items(4).Visible = True And _Toolbar3_Button2.Checked = True And _Toolbar3_Button6.Checked = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text16.Text) + Val(Text160.Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text16.Text)
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text160.Text)
@@ -393,7 +393,7 @@ Partial Class balka
             End If
 
             ' This load runs from zero at the left end to q at the right.
-            If Tb4.Items(3).Visible = True And Toolbar3_Button2.Checked = True And Toolbar3_Button6.Checked = True Then
+            If Tb4.Items(3).Visible = True And _Toolbar3_Button2.Checked = True And _Toolbar3_Button6.Checked = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text14.Text) + Val(Text140.Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text14.Text)
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text140.Text)
@@ -415,7 +415,7 @@ Partial Class balka
             End If
 
             ' 9/40 + 11/40 = 1/2, the total load.
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button4.Checked = True And Tb4.Items(3).Visible = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button4.Checked = True And Tb4.Items(3).Visible = True Then
 
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text14.Text) + Val(Text140.Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text14.Text)
@@ -428,7 +428,7 @@ Partial Class balka
             End If
 
             ' 2/5 + 1/10 = 1/2, the total load.
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button4.Checked = True And Tb4.Items(4).Visible = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button4.Checked = True And Tb4.Items(4).Visible = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text16.Text) + Val(Text160.Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text16.Text)
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text160.Text)
@@ -439,7 +439,7 @@ Partial Class balka
                 qrtq = qprip * qpril / 10 * (4 - 10 * qrtx / qpril + 5 * qrtx ^ 2 / qpril ^ 2) + qrtq
             End If
             ' 0.15 + 0.35 = 0.5; the larger end shear sits at the high end of the load.
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button5.Checked = True And Tb4.Items(3).Visible = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button5.Checked = True And Tb4.Items(3).Visible = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text14.Text) + Val(Text140.Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text14.Text)
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text140.Text)
@@ -449,7 +449,7 @@ Partial Class balka
                 If qrtx1 <> 0 Then qrtx = qrtx1
                 qrtq = qprip * qpril / 2 * (3 / 10 - qrtx ^ 2 / qpril ^ 2) + qrtq
             End If
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button5.Checked = True And Tb4.Items(4).Visible = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button5.Checked = True And Tb4.Items(4).Visible = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text16.Text) + Val(Text160.Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text16.Text)
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text160.Text)
@@ -461,7 +461,7 @@ Partial Class balka
             End If
 
             ' qL/3 goes to the high end of the load and qL/6 to the low end.
-            If Toolbar3_Button1.Checked = True And Toolbar3_Button4.Checked = True And Tb4.Items(4).Visible = True Then
+            If _Toolbar3_Button1.Checked = True And _Toolbar3_Button4.Checked = True And Tb4.Items(4).Visible = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text16.Text) + Val(Text160.Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text16.Text)
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text160.Text)
@@ -471,7 +471,7 @@ Partial Class balka
                 If qrtx1 <> 0 Then qrtx = qrtx1
                 qrtq = qprip / 2 / qpril * (-qpril ^ 2 / 3 + (qpril - qrtx) ^ 2) + qrtq
             End If
-            If Toolbar3_Button1.Checked = True And Toolbar3_Button4.Checked = True And Tb4.Items(3).Visible = True Then
+            If _Toolbar3_Button1.Checked = True And _Toolbar3_Button4.Checked = True And Tb4.Items(3).Visible = True Then
                 If Ch3.Checked = True And Ch4.Checked = True And irisq = 1 Or irisq = 2 Then qprip = Val(Text14.Text) + Val(Text140.Text)
                 If Ch3.Checked = True And Ch4.Checked = False And irisq = 1 Then qprip = Val(Text14.Text)
                 If Ch3.Checked = False And Ch4.Checked = True And irisq = 1 Then qprip = Val(Text140.Text)
@@ -484,7 +484,7 @@ Partial Class balka
 
             ' MS1 rows hold point loads: column 1 force P, column 2 position a, column 3 group.
             ' Example: P = 10, L = 6 and a = 2 give 6.667 left of the load and -3.333 right of it.
-            If Toolbar3_Button1.Checked = True And Toolbar3_Button4.Checked = True Then
+            If _Toolbar3_Button1.Checked = True And _Toolbar3_Button4.Checked = True Then
                 For kx = 1 To MS1.Rows - 2
                     MS1.Row = kx
                     MS1.Col = 3
@@ -509,7 +509,7 @@ Partial Class balka
             ' MS6 rows hold partial loads: column 1 intensity q, column 2 start a, column 3 length
             ' c, column 4 group. The resultant qc acts at a + c/2. Example: q = 5, a = 1, c = 2
             ' and L = 6 give 10 * 4 / 6 = 6.667 and -3.333.
-            If Toolbar3_Button1.Checked = True And Toolbar3_Button4.Checked = True Then
+            If _Toolbar3_Button1.Checked = True And _Toolbar3_Button4.Checked = True Then
                 For kx = 1 To MS6.Rows - 2
                     MS6.Row = kx
                     MS6.Col = 4
@@ -542,7 +542,7 @@ Partial Class balka
             ' MS5 rows hold moments: column 1 moment M, column 2 position, column 3 group. A
             ' concentrated moment shifts Q by the same amount along the whole span, so both
             ' branches add -M/L.
-            If Toolbar3_Button1.Checked = True And Toolbar3_Button4.Checked = True Then
+            If _Toolbar3_Button1.Checked = True And _Toolbar3_Button4.Checked = True Then
                 For kx = 1 To MS5.Rows - 2
                     MS5.Row = kx
                     MS5.Col = 3
@@ -566,7 +566,7 @@ Partial Class balka
 
             End If
 
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button4.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button4.Checked = True Then
                 For kx = 1 To MS1.Rows - 2
                     MS1.Row = kx
                     MS1.Col = 3
@@ -592,7 +592,7 @@ Partial Class balka
 7651:
                 Next kx
             End If
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button4.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button4.Checked = True Then
                 For kx = 1 To MS6.Rows - 2
                     MS6.Row = kx
                     MS6.Col = 4
@@ -636,7 +636,7 @@ Partial Class balka
                 Next kx
 
             End If
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button4.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button4.Checked = True Then
                 For kx = 1 To MS5.Rows - 2
                     MS5.Row = kx
                     MS5.Col = 3
@@ -661,7 +661,7 @@ Partial Class balka
                 Next kx
             End If
 
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button5.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button5.Checked = True Then
                 For kx = 1 To MS6.Rows - 2
                     MS6.Row = kx
                     MS6.Col = 4
@@ -707,7 +707,7 @@ Partial Class balka
 7650542:
                 Next kx
             End If
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button5.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button5.Checked = True Then
                 For kx = 1 To MS1.Rows - 2
                     MS1.Row = kx
                     MS1.Col = 3
@@ -733,7 +733,7 @@ Partial Class balka
                 Next kx
 
             End If
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button5.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button5.Checked = True Then
                 For kx = 1 To MS5.Rows - 2
                     MS5.Row = kx
                     MS5.Col = 3
@@ -762,7 +762,7 @@ Partial Class balka
             ' Cantilever point load: Q is P between the support and the load. With itrpro = 6 it
             ' is -P beyond the load. A load exactly at the far end (a = L) also goes into that
             ' end's sum.
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button6.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button6.Checked = True Then
                 For kx = 1 To MS1.Rows - 2
                     MS1.Row = kx
                     MS1.Col = 3
@@ -795,7 +795,7 @@ Partial Class balka
                 Next kx
             End If
 
-            If Toolbar3_Button2.Checked = True And Toolbar3_Button6.Checked = True Then
+            If _Toolbar3_Button2.Checked = True And _Toolbar3_Button6.Checked = True Then
 
                 For kx = 1 To MS6.Rows - 2
                     MS6.Row = kx
@@ -844,7 +844,7 @@ Partial Class balka
             ' +2.
             If itrpro > 6 And itrpro < 12 Then
 
-                If Combo6.SelectedIndex = 0 And qmspr <> 0 And Check2(3).Checked = False And itrpro = 7 And Toolbar3_Button2.Checked = True Then
+                If Combo6.SelectedIndex = 0 And qmspr <> 0 And Check2(3).Checked = False And itrpro = 7 And _Toolbar3_Button2.Checked = True Then
                     qrtq = qrtq + (qmspr - -qmspr / 2) / qpril
                 Else
                     qrtq = qrtq + (qmspr - qmsle) / qpril
@@ -1100,89 +1100,89 @@ Partial Class balka
                     If kx = MS1.Rows - 1 And Not (qtrans = 0) Then txt = Str(qtrans)
                     If kx = MS1.Rows - 1 And qtrans = 0 Then GoTo 44
 
-                    ' With Toolbar3_Button6 checked, itrpro = 6 keeps only the sections measured
+                    ' With _Toolbar3_Button6 checked, itrpro = 6 keeps only the sections measured
                     ' from the right end, and every other span only those from the left end. With
                     ' it unchecked, left-measured sections past midspan and right-measured ones
                     ' before midspan are dropped.
-                    If Toolbar3_Button6.Checked = True And itrpro = 6 Then GoTo 29425
+                    If _Toolbar3_Button6.Checked = True And itrpro = 6 Then GoTo 29425
                     If kx = MS1.Rows + 12 Then
                         txt = Str(Val(Text1(0).Text) - Val(Text1(20).Text) / 100)
-                        If Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
                     End If
                     If kx = MS1.Rows + 13 Then
                         txt = Str(Val(Text1(0).Text) - Val(Text1(25).Text) / 100)
-                        If Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
                     End If
 29425:
-                    If Toolbar3_Button6.Checked = True And Not (itrpro = 6) Then GoTo 2942
+                    If _Toolbar3_Button6.Checked = True And Not (itrpro = 6) Then GoTo 2942
 
                     If kx = MS1.Rows + 14 Then
                         txt = Str(qpril - Val(Text1(0).Text) + Val(Text1(20).Text) / 100)
-                        If Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
                     End If
                     If kx = MS1.Rows + 15 Then
                         txt = Str(qpril - Val(Text1(0).Text) + Val(Text1(25).Text) / 100)
-                        If Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
                     End If
 2942:
-                    If Toolbar3_Button6.Checked = True And itrpro = 6 Then GoTo 294255
+                    If _Toolbar3_Button6.Checked = True And itrpro = 6 Then GoTo 294255
                     If kx = MS1.Rows + 0 Then
                         txt = Str(3 * (Val(Text1(0).Text) - Val(Text1(20).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
                     End If
                     If kx = MS1.Rows + 1 Then
                         txt = Str(3 * (Val(Text1(0).Text) - Val(Text1(25).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
                     End If
 294255:
-                    If Toolbar3_Button6.Checked = True And Not (itrpro = 6) Then GoTo 2943
+                    If _Toolbar3_Button6.Checked = True And Not (itrpro = 6) Then GoTo 2943
                     If kx = MS1.Rows + 2 Then
                         txt = Str(qpril - 3 * (Val(Text1(0).Text) - Val(Text1(20).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
                     End If
                     If kx = MS1.Rows + 3 Then
                         txt = Str(qpril - 3 * (Val(Text1(0).Text) - Val(Text1(25).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
                     End If
 2943:
-                    If Toolbar3_Button6.Checked = True And itrpro = 6 Then GoTo 76554
+                    If _Toolbar3_Button6.Checked = True And itrpro = 6 Then GoTo 76554
                     If kx = MS1.Rows + 8 Then
                         txt = Str(2 * (Val(Text1(0).Text) - Val(Text1(20).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
                     End If
                     If kx = MS1.Rows + 9 Then
                         txt = Str(2 * (Val(Text1(0).Text) - Val(Text1(25).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
                     End If
 76554:
-                    If Toolbar3_Button6.Checked = True And Not (itrpro = 6) Then GoTo 2944
+                    If _Toolbar3_Button6.Checked = True And Not (itrpro = 6) Then GoTo 2944
                     If kx = MS1.Rows + 10 Then
                         txt = Str(qpril - 2 * (Val(Text1(0).Text) - Val(Text1(20).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
                     End If
                     If kx = MS1.Rows + 11 Then
                         txt = Str(qpril - 2 * (Val(Text1(0).Text) - Val(Text1(25).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
                     End If
 2944:
-                    If Toolbar3_Button6.Checked = True And itrpro = 6 Then GoTo 76558
+                    If _Toolbar3_Button6.Checked = True And itrpro = 6 Then GoTo 76558
                     If kx = MS1.Rows + 4 Then
                         txt = Str(2.4 * (Val(Text1(0).Text) - Val(Text1(20).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
                     End If
                     If kx = MS1.Rows + 5 Then
                         txt = Str(2.4 * (Val(Text1(0).Text) - Val(Text1(25).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) > qpril / 2 Then txt = ""
                     End If
 76558:
-                    If Toolbar3_Button6.Checked = True And Not (itrpro = 6) Then GoTo 2945
+                    If _Toolbar3_Button6.Checked = True And Not (itrpro = 6) Then GoTo 2945
                     If kx = MS1.Rows + 6 Then
                         txt = Str(qpril - 2.4 * (Val(Text1(0).Text) - Val(Text1(20).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
                     End If
                     If kx = MS1.Rows + 7 Then
                         txt = Str(qpril - 2.4 * (Val(Text1(0).Text) - Val(Text1(25).Text) / 100))
-                        If Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
+                        If _Toolbar3_Button6.Checked = False And Val(txt) < qpril / 2 Then txt = ""
                     End If
 2945:
                 End If
@@ -1274,7 +1274,7 @@ Partial Class balka
         ' as well.
         If itrpro > 6 And itrpro < 12 Then
 
-            If Combo6.SelectedIndex = 0 And qmspr <> 0 And Check2(3).Checked = False And itrpro = 7 And Toolbar3_Button2.Checked = True Then
+            If Combo6.SelectedIndex = 0 And qmspr <> 0 And Check2(3).Checked = False And itrpro = 7 And _Toolbar3_Button2.Checked = True Then
                 qrmax1 = qrmax1 + (qmspr - -qmspr / 2) / qpril
                 qrmax2 = qrmax2 + (qmspr - -qmspr / 2) / qpril
             Else

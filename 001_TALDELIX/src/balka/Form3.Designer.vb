@@ -1,5 +1,5 @@
 Imports Microsoft.VisualBasic.Compatibility
-Namespace balka
+Namespace TALDELIX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Form3
     Inherits System.Windows.Forms.Form

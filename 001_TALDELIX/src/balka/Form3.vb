@@ -1,5 +1,5 @@
 Imports Microsoft.VisualBasic.Compatibility
-Namespace balka
+Namespace TALDELIX
 Partial Friend Class Form3
     Inherits System.Windows.Forms.Form
     Sub dsf_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles dsf.Click

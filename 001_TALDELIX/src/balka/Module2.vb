@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Namespace balka
+Namespace TALDELIX
 Module Module2
     Public ierr As Short
     ''' <summary>

@@ -1,6 +1,6 @@
 Imports System.Drawing.Color
 Imports System.Math
-Namespace balka
+Namespace TALDELIX
 Partial Friend Class balka
     Inherits System.Windows.Forms.Form
 

@@ -1,9 +1,7 @@
 Imports VB = Microsoft.VisualBasic
-Namespace balka
+Namespace TALDELIX
 Partial Class balka
 	Inherits System.Windows.Forms.Form
-
-    Public WithEvents yth As System.Windows.Forms.ToolStripMenuItem
 
 	Private Sub MS5_dblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MS5.DblClick
 		Dim ik, i, k, j As Short

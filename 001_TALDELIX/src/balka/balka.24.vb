@@ -1,10 +1,6 @@
-Namespace balka
+Namespace TALDELIX
     Partial Class balka
         Inherits System.Windows.Forms.Form
-
-        Public WithEvents Pb1 As System.Windows.Forms.ProgressBar
-        Public WithEvents Text12 As System.Windows.Forms.TextBox
-        Public WithEvents Text11 As System.Windows.Forms.TextBox
 
         ''' <summary>
         ''' Swaps the top and bottom reinforcement settings. The call order matters: each set of

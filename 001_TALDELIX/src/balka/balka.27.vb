@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Namespace balka
+Namespace TALDELIX
 Partial Friend Class balka
 	Inherits System.Windows.Forms.Form
 	

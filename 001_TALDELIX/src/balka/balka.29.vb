@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Namespace balka
+Namespace TALDELIX
 Partial Class balka
 	Inherits System.Windows.Forms.Form
 	

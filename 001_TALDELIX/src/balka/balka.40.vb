@@ -1,4 +1,4 @@
-Namespace balka
+Namespace TALDELIX
 Partial Class balka
     Inherits System.Windows.Forms.Form
 

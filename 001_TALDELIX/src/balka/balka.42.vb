@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.Compatibility
-Namespace balka
+Namespace TALDELIX
 Partial Friend Class balka
 	Inherits System.Windows.Forms.Form
 	

@@ -1,40 +1,11 @@
 Option Strict Off
 Option Explicit On
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
-Namespace balka
+Namespace TALDELIX
 Partial Friend Class prodav
 	Inherits System.Windows.Forms.Form
-	Dim qeex As Single
-	Dim qeey As Single
-	Dim iprodt As Short
-	Dim iprodt1 As Short
-	Dim icalu_ As Short
-	Dim qun As Single
-	Dim s_otch As String
-	Dim lx As Integer
-	Dim ly As Integer
-	Dim il1 As Integer
-	Dim il As Integer
-	Dim il2 As Integer
-	Dim icontr As Short
-	Dim qmdopa, qmdopb As Single
-	Dim ipv As Short
-    Dim i_mdg As Short 'на вывод
-	Dim lxkr As Integer
-	Dim lykr As Integer
-	Dim kerri As Integer
 
-#Region "Windows Form Designer generated code "
-	Public WithEvents Option5 As System.Windows.Forms.RadioButton
-	Public WithEvents Check4 As System.Windows.Forms.CheckBox
-	Public WithEvents Text6 As System.Windows.Forms.TextBox
-	Public WithEvents Command2 As System.Windows.Forms.Button
-	Public WithEvents Command1 As System.Windows.Forms.Button
-	Public WithEvents Text29 As System.Windows.Forms.TextBox
-	Public WithEvents Text27 As System.Windows.Forms.TextBox
-#End Region 
-
-	Private Sub cmdrasch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmdrasch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdrasch.Click
 		Dim Index As Short = cmdrasch.GetIndex(eventSender)
 		
 		Dim a As Integer

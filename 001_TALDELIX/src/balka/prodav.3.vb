@@ -1,7 +1,7 @@
 Imports System.Math
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
-Namespace balka
+Namespace TALDELIX
 Partial Friend Class prodav
 	Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports Microsoft.VisualBasic.Compatibility
 
-Namespace balka
+Namespace TALDELIX
 Partial Class prodav
     Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "

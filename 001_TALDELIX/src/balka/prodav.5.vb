@@ -1,18 +1,8 @@
 Option Strict Off
 Option Explicit On
-Namespace balka
+Namespace TALDELIX
 Partial Friend Class prodav
 	Inherits System.Windows.Forms.Form
-	
-	
-	Dim qscy As Single
-	Dim qscx As Single
-	
-	Dim qdoplx, qdoply As Single
-	
-	Dim lxx, lyy As Integer
-	
-	Public WithEvents Text10 As System.Windows.Forms.TextBox
 	
 	''' <summary>
 	''' Sets the preview scales qscx and qscy in pixels per metre for the chosen section. When

@@ -1,7 +1,6 @@
-Namespace balka
+Namespace TALDELIX
 Partial Friend Class prodav
 	Inherits System.Windows.Forms.Form
-	Public WithEvents Option3 As System.Windows.Forms.RadioButton
 	Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
 		'Timer задействовать, когда все нагрузки загружены в гриды и завершена автоматическая настройка расчета, можно будет перебрать все нагрузки на продавливание в автоматическом режиме
 		Timer1.Enabled = False
@@ -108,7 +107,7 @@ Partial Friend Class prodav
 	End Sub
 	
 	
-	Private Sub Check5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub Check5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check5.CheckedChanged
 		
 	End Sub
 	

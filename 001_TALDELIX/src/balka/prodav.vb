@@ -4,47 +4,11 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.Compatibility
 
-Namespace balka
+Namespace TALDELIX
 Partial Friend Class prodav
 	Inherits System.Windows.Forms.Form
 
-	Public WithEvents P1 As System.Windows.Forms.PictureBox
-	Public WithEvents Command3 As System.Windows.Forms.Button
-	Public WithEvents TextBox1 As System.Windows.Forms.TextBox
-	Friend WithEvents Timer1 As System.Windows.Forms.Timer
-	Public WithEvents Check2 As System.Windows.Forms.CheckBox
-	Public WithEvents cmdrasch1 As System.Windows.Forms.Button
-	Public WithEvents Combo1 As System.Windows.Forms.ComboBox
-	Public WithEvents Text7 As System.Windows.Forms.TextBox
-	Public WithEvents Option4 As System.Windows.Forms.RadioButton
-	Public WithEvents Text9 As System.Windows.Forms.TextBox
-	Public WithEvents Frame12 As System.Windows.Forms.GroupBox
-	Public WithEvents Text11 As System.Windows.Forms.TextBox
-	Public WithEvents Check6 As System.Windows.Forms.CheckBox
-	Public WithEvents Check3 As System.Windows.Forms.CheckBox
-	Public WithEvents Check1 As System.Windows.Forms.CheckBox
-	Public WithEvents Text4 As System.Windows.Forms.TextBox
-	Public WithEvents Image1 As System.Windows.Forms.PictureBox
-	Public WithEvents Check5 As System.Windows.Forms.CheckBox
-	Public WithEvents Text28 As System.Windows.Forms.TextBox
-	Public WithEvents PB1 As System.Windows.Forms.ProgressBar
-	Public WithEvents Label33 As System.Windows.Forms.Label
-	Public WithEvents R1 As System.Windows.Forms.RichTextBox
-	Public WithEvents Text8 As System.Windows.Forms.TextBox
-	Public WithEvents Text2 As System.Windows.Forms.TextBox
-	Public WithEvents Text3 As System.Windows.Forms.TextBox
-	Public WithEvents Label3 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
-	Public WithEvents Option1 As Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray
-	Public WithEvents Text1 As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
-	Public WithEvents cmdrasch As Microsoft.VisualBasic.Compatibility.VB6.ButtonArray
-
-	Dim il_pod As Integer
-	Dim qs_d As Single
-	Dim ipod_p As Short
-	Dim istop, ierrp As Short
-
-
-	Private Sub Check3_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Check3_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check3.CheckStateChanged
 
 		If Check3.CheckState = System.Windows.Forms.CheckState.Checked Then
 			Frame12.Enabled = True
@@ -209,7 +173,7 @@ sl2:
 
 	End Sub
 
-	Private Sub Check5_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Check5_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check5.CheckStateChanged
 
 		If Check5.CheckState = System.Windows.Forms.CheckState.Unchecked Then
 			Label3(19).Text = "Опора А,м :"
@@ -225,7 +189,7 @@ sl2:
 
 	End Sub
 
-	Private Sub Check6_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Check6_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check6.CheckStateChanged
 		If Check6.CheckState = System.Windows.Forms.CheckState.Checked Then
 			If Val(Text28.Text) > 0 Or Val(Text28.Text) > 0 Then
 				MsgBox("Расчет при крестообразном армировании при наличии моментов не реализован.", vbExclamation Or vbOKOnly, "Расчет")

@@ -1,4 +1,4 @@
-Namespace balka
+Namespace TALDELIX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class proxy
     Inherits System.Windows.Forms.Form
 

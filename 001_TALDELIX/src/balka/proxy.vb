@@ -1,4 +1,4 @@
-Namespace balka
+Namespace TALDELIX
 Public Class proxy
 
 

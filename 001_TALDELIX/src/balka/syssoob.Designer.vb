@@ -1,4 +1,4 @@
-Namespace balka
+Namespace TALDELIX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class syssoob
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-Namespace balka
+Namespace TALDELIX
 Partial Friend Class syssoob
     Inherits System.Windows.Forms.Form
     Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check1.CheckStateChanged
