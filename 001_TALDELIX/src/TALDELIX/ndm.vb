@@ -303,7 +303,7 @@ Partial Friend Class ndm
 			If Right(My.Application.Info.DirectoryPath, 1) = "\" Then
 				sdir_ = My.Application.Info.DirectoryPath
 			Else
-				sdir_ = My.Application.Info.DirectoryPath & "\"
+				sdir_ = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar
 			End If
 			' A path ending in bin\ is cut back to its parent, keeping the trailing backslash.
 			If LCase(Right(sdir_, 4)) = "bin\" Then sdir_ = Left(sdir_, Len(sdir_) - 4)
