@@ -90,16 +90,16 @@ Namespace TALDELIX
                 ' A nonzero st12(2, 6) moves the left triangle inward by that length. Button2
                 ' (clamp) suppresses it.
                 If Val(st12(2, 6)) > 0 And Not _Toolbar3_Button2.Checked Then
-                    gr1.DrawLine(pen1, 30 + Val(st12(2, 6)) * qsc, hy - 30, 20 + Val(st12(2, 6)) * qsc, hy - 20)
-                    gr1.DrawLine(pen1, 20 + Val(st12(2, 6)) * qsc, hy - 20, Val(st12(2, 6)) * qsc + 40, hy - 20)
-                    gr1.DrawLine(pen1, Val(st12(2, 6)) * qsc + 40, hy - 20, 10 + Val(st12(2, 6)) * qsc + 20, hy - 30)
+                    gr1.DrawLine(pen1, CSng(30 + Val(st12(2, 6)) * qsc), hy - 30, CSng(20 + Val(st12(2, 6)) * qsc), hy - 20)
+                    gr1.DrawLine(pen1, CSng(20 + Val(st12(2, 6)) * qsc), hy - 20, CSng(Val(st12(2, 6)) * qsc + 40), hy - 20)
+                    gr1.DrawLine(pen1, CSng(Val(st12(2, 6)) * qsc + 40), hy - 20, CSng(10 + Val(st12(2, 6)) * qsc + 20), hy - 30)
                 End If
                 ' Button5 or Button6 suppresses the shifted right triangle; the offset is measured
                 ' back from hx - 30.
                 If Val(st12(2, 12)) > 0 And Not _Toolbar3_Button5.Checked And Not _Toolbar3_Button6.Checked Then
-                    gr1.DrawLine(pen1, hx - 30 - Val(st12(2, 12)) * qsc, hy - 30, hx - 40 - Val(st12(2, 12)) * qsc, hy - 20)
-                    gr1.DrawLine(pen1, hx - 40 - Val(st12(2, 12)) * qsc, hy - 20, hx - 20 - Val(st12(2, 12)) * qsc, hy - 20)
-                    gr1.DrawLine(pen1, hx - 20 - Val(st12(2, 12)) * qsc, hy - 20, hx - 30 - Val(st12(2, 12)) * qsc, hy - 30)
+                    gr1.DrawLine(pen1, CSng(hx - 30 - Val(st12(2, 12)) * qsc), hy - 30, CSng(hx - 40 - Val(st12(2, 12)) * qsc), hy - 20)
+                    gr1.DrawLine(pen1, CSng(hx - 40 - Val(st12(2, 12)) * qsc), hy - 20, CSng(hx - 20 - Val(st12(2, 12)) * qsc), hy - 20)
+                    gr1.DrawLine(pen1, CSng(hx - 20 - Val(st12(2, 12)) * qsc), hy - 20, CSng(hx - 30 - Val(st12(2, 12)) * qsc), hy - 30)
                 End If
             End If
 
@@ -112,10 +112,10 @@ Namespace TALDELIX
                 If Val(st12(2, 6)) > 0 And Not Check2(2).Checked Then ststl = st12(2, 6)
                 If ststl <> "" Then
 
-                    gr1.DrawLine(pen1, 30 + Val(ststl) * qsc, hy - 30, 20 + Val(ststl) * qsc, hy - 20)
-                    gr1.DrawLine(pen1, 20 + Val(ststl) * qsc, hy - 20, Val(ststl) * qsc + 40, hy - 20)
+                    gr1.DrawLine(pen1, CSng(30 + Val(ststl) * qsc), hy - 30, CSng(20 + Val(ststl) * qsc), hy - 20)
+                    gr1.DrawLine(pen1, CSng(20 + Val(ststl) * qsc), hy - 20, CSng(Val(ststl) * qsc + 40), hy - 20)
 
-                    gr1.DrawLine(pen1, Val(ststl) * qsc + 40, hy - 20, Val(ststl) * qsc + 30, hy - 30)
+                    gr1.DrawLine(pen1, CSng(Val(ststl) * qsc + 40), hy - 20, CSng(Val(ststl) * qsc + 30), hy - 30)
 
                 End If
 
@@ -140,11 +140,11 @@ Namespace TALDELIX
 
                         rangl = rangl + Val(st12(2, smmn))
 
-                        gr1.DrawLine(pen1, 30 + rangl * qsc, hy - 30, 20 + rangl * qsc, hy - 20)
+                        gr1.DrawLine(pen1, CSng(30 + rangl * qsc), hy - 30, CSng(20 + rangl * qsc), hy - 20)
 
-                        gr1.DrawLine(pen1, 20 + rangl * qsc, hy - 20, rangl * qsc + 40, hy - 20)
+                        gr1.DrawLine(pen1, CSng(20 + rangl * qsc), hy - 20, CSng(rangl * qsc + 40), hy - 20)
 
-                        gr1.DrawLine(pen1, rangl * qsc + 40, hy - 20, 10 + rangl * qsc + 20, hy - 30)
+                        gr1.DrawLine(pen1, CSng(rangl * qsc + 40), hy - 20, CSng(10 + rangl * qsc + 20), hy - 30)
 
                     End If
                 Next
@@ -159,9 +159,9 @@ Namespace TALDELIX
                 If Val(st12(2, 12)) > 0 And Not Check2(3).Checked Then ststl = st12(2, 12)
                 If ststl <> "" Then
 
-                    gr1.DrawLine(pen1, 30 + rangl * qsc, hy - 30, 20 + rangl * qsc, hy - 20)
-                    gr1.DrawLine(pen1, 20 + rangl * qsc, hy - 20, rangl * qsc + 40, hy - 20)
-                    gr1.DrawLine(pen1, rangl * qsc + 40, hy - 20, 10 + rangl * qsc + 20, hy - 30)
+                    gr1.DrawLine(pen1, CSng(30 + rangl * qsc), hy - 30, CSng(20 + rangl * qsc), hy - 20)
+                    gr1.DrawLine(pen1, CSng(20 + rangl * qsc), hy - 20, CSng(rangl * qsc + 40), hy - 20)
+                    gr1.DrawLine(pen1, CSng(rangl * qsc + 40), hy - 20, CSng(10 + rangl * qsc + 20), hy - 30)
                 End If
 
 
@@ -191,10 +191,10 @@ Namespace TALDELIX
                 sotstl = Val(st12(2, 6))
 
                 gr1.DrawLine(pen1, 30, hy - 15, 30, hy - 5)
-                gr1.DrawLine(pen1, 30 + sotstl * qsc, hy - 15, 30 + sotstl * qsc, hy - 5)
-                gr1.DrawLine(pen1, 25, hy - 10, 36 + sotstl * qsc, hy - 10)
+                gr1.DrawLine(pen1, CSng(30 + sotstl * qsc), hy - 15, CSng(30 + sotstl * qsc), hy - 5)
+                gr1.DrawLine(pen1, 25, hy - 10, CSng(36 + sotstl * qsc), hy - 10)
                 gr1.DrawLine(pen1, 35, hy - 15, 25, hy - 5)
-                gr1.DrawLine(pen1, 35 + sotstl * qsc, hy - 15, 25 + sotstl * qsc, hy - 5)
+                gr1.DrawLine(pen1, CSng(35 + sotstl * qsc), hy - 15, CSng(25 + sotstl * qsc), hy - 5)
 
                 ' Label centred on the left-hand length. Example: sotstl = 1.5 and qsc = 100 give
                 ' (60 + 150) / 2 - 10 = 95.
@@ -205,11 +205,11 @@ Namespace TALDELIX
                 ' sotpr is the end of the main span, measured after any left-hand length.
                 sotpr = sotstl + Val(st12(2, 7))
 
-                gr1.DrawLine(pen1, 30 + sotstl * qsc, hy - 15, 30 + sotstl * qsc, hy - 5)
-                gr1.DrawLine(pen1, 30 + sotpr * qsc, hy - 15, 30 + sotpr * qsc, hy - 5)
-                gr1.DrawLine(pen1, 25 + sotstl * qsc, hy - 10, 36 + sotpr * qsc, hy - 10)
-                gr1.DrawLine(pen1, 35 + sotstl * qsc, hy - 15, 25 + sotstl * qsc, hy - 5)
-                gr1.DrawLine(pen1, 35 + sotpr * qsc, hy - 15, 25 + sotpr * qsc, hy - 5)
+                gr1.DrawLine(pen1, CSng(30 + sotstl * qsc), hy - 15, CSng(30 + sotstl * qsc), hy - 5)
+                gr1.DrawLine(pen1, CSng(30 + sotpr * qsc), hy - 15, CSng(30 + sotpr * qsc), hy - 5)
+                gr1.DrawLine(pen1, CSng(25 + sotstl * qsc), hy - 10, CSng(36 + sotpr * qsc), hy - 10)
+                gr1.DrawLine(pen1, CSng(35 + sotstl * qsc), hy - 15, CSng(25 + sotstl * qsc), hy - 5)
+                gr1.DrawLine(pen1, CSng(35 + sotpr * qsc), hy - 15, CSng(25 + sotpr * qsc), hy - 5)
 
                 gr1.DrawString(Format(Val(st12(2, 7)), "0.0##"), fn1, System.Drawing.Brushes.Black, (30 + sotstl * qsc + 30 + sotpr * qsc) / 2 - 10, hy - 25)
 
@@ -218,10 +218,10 @@ Namespace TALDELIX
             ' The right-hand dimension is measured back from hx - 30, not chained from the spans.
             If (Combo6.SelectedIndex = 0 And Val(st12(2, 12)) > 0 And Not _Toolbar3_Button5.Checked And Not _Toolbar3_Button6.Checked) Or (Combo6.SelectedIndex > 0 And Val(st12(2, 12)) > 0 And Not Check2(3).Checked) Then
                 sotstl = Val(st12(2, 12))
-                gr1.DrawLine(pen1, hx - 30 - sotstl * qsc, hy - 15, hx - 30 - sotstl * qsc, hy - 5)
+                gr1.DrawLine(pen1, CSng(hx - 30 - sotstl * qsc), hy - 15, CSng(hx - 30 - sotstl * qsc), hy - 5)
                 gr1.DrawLine(pen1, hx - 30, hy - 15, hx - 30, hy - 5)
-                gr1.DrawLine(pen1, hx - 35 - sotstl * qsc, hy - 10, hx - 25, hy - 10)
-                gr1.DrawLine(pen1, hx - 25 - sotstl * qsc, hy - 15, hx - 35 - sotstl * qsc, hy - 5)
+                gr1.DrawLine(pen1, CSng(hx - 35 - sotstl * qsc), hy - 10, hx - 25, hy - 10)
+                gr1.DrawLine(pen1, CSng(hx - 25 - sotstl * qsc), hy - 15, CSng(hx - 35 - sotstl * qsc), hy - 5)
                 gr1.DrawLine(pen1, hx - 25, hy - 15, hx - 35, hy - 5)
 
 
@@ -239,11 +239,11 @@ Namespace TALDELIX
                     sotstl = sotpr
                     If Option7(smmn).Enabled Then
                         sotpr = sotpr + Val(st12(2, smmn))
-                        gr1.DrawLine(pen1, 30 + sotstl * qsc, hy - 15, 30 + sotstl * qsc, hy - 5)
-                        gr1.DrawLine(pen1, 30 + sotpr * qsc, hy - 15, 30 + sotpr * qsc, hy - 5)
-                        gr1.DrawLine(pen1, 25 + sotstl * qsc, hy - 10, 36 + sotpr * qsc, hy - 10)
-                        gr1.DrawLine(pen1, 35 + sotstl * qsc, hy - 15, 25 + sotstl * qsc, hy - 5)
-                        gr1.DrawLine(pen1, 35 + sotpr * qsc, hy - 15, 25 + sotpr * qsc, hy - 5)
+                        gr1.DrawLine(pen1, CSng(30 + sotstl * qsc), hy - 15, CSng(30 + sotstl * qsc), hy - 5)
+                        gr1.DrawLine(pen1, CSng(30 + sotpr * qsc), hy - 15, CSng(30 + sotpr * qsc), hy - 5)
+                        gr1.DrawLine(pen1, CSng(25 + sotstl * qsc), hy - 10, CSng(36 + sotpr * qsc), hy - 10)
+                        gr1.DrawLine(pen1, CSng(35 + sotstl * qsc), hy - 15, CSng(25 + sotstl * qsc), hy - 5)
+                        gr1.DrawLine(pen1, CSng(35 + sotpr * qsc), hy - 15, CSng(25 + sotpr * qsc), hy - 5)
 
                         gr1.DrawString(Format(Val(st12(2, smmn)), "0.0##"), fn1, System.Drawing.Brushes.Black, ((30 + sotstl * qsc + 30 + sotpr * qsc) / 2 - 10), hy - 25)
 
@@ -718,13 +718,13 @@ Namespace TALDELIX
 
                     bx1 = 30 + (sotstl + Val(TSTL)) * gmaxn
                     by1 = hy - 30
-                    gr1.DrawLine(pen1, bx1, by1, bx1, by1 - 20 * k1)
-                    gr1.DrawLine(pen1, bx1, by1 - 20 * k1, bx1 + (Val(LPR)) * gmaxn, by1 - 20 * k1)
-                    gr1.DrawLine(pen1, bx1 + (Val(LPR)) * gmaxn, by1 - 20 * k1, bx1 + (Val(LPR)) * gmaxn, by1 - 20 * k1 + 20 * k1)
+                    gr1.DrawLine(pen1, bx1, by1, bx1, CSng(by1 - 20 * k1))
+                    gr1.DrawLine(pen1, bx1, CSng(by1 - 20 * k1), CSng(bx1 + (Val(LPR)) * gmaxn), CSng(by1 - 20 * k1))
+                    gr1.DrawLine(pen1, CSng(bx1 + (Val(LPR)) * gmaxn), CSng(by1 - 20 * k1), CSng(bx1 + (Val(LPR)) * gmaxn), CSng(by1 - 20 * k1 + 20 * k1))
                     Dim gs As Short
                     ' Hatching every 8 px across the load's length.
                     For gs = 30 + (sotstl + Val(TSTL)) * gmaxn To 30 + (sotstl + Val(TSTL) + Val(LPR)) * gmaxn Step 8
-                        gr1.DrawLine(pen1, gs, hy - 30, gs, hy - 30 - 20 * k1)
+                        gr1.DrawLine(pen1, gs, hy - 30, gs, CSng(hy - 30 - 20 * k1))
                     Next
                     pen1.Color = Color.Black
                     ' The label number is the grid row, so merged rows leave gaps in the
@@ -739,15 +739,15 @@ Namespace TALDELIX
                 ' Trapezoid with the taller end at the start. Both ends at zero draw nothing here
                 ' or in the next block.
                 If qrtqsv > 0 And qrA >= 0 And qrtqsv >= qrA Then
-                    gr1.DrawLine(pen1, 30 + sotstl * gmaxn, hy - 30, 30 + sotstl * gmaxn, hy - 30)
-                    gr1.DrawLine(pen1, 30 + sotstl * gmaxn, hy - 30, 30 + sotstl * gmaxn, hy - 30 - 20 * wxb)
-                    gr1.DrawLine(pen1, 30 + sotstl * gmaxn, hy - 30 - 20 * wxb, 30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn, hy - 30 - 20 * wxb + 20 * wxb - 20 * qsc * wxb)
-                    gr1.DrawLine(pen1, 30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn, hy - 30 - 20 * wxb + 20 * wxb - 20 * qsc * wxb, 30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn, hy - 30 - 20 * wxb + 20 * wxb - 20 * qsc * wxb + 20 * qsc * wxb)
+                    gr1.DrawLine(pen1, CSng(30 + sotstl * gmaxn), hy - 30, CSng(30 + sotstl * gmaxn), hy - 30)
+                    gr1.DrawLine(pen1, CSng(30 + sotstl * gmaxn), hy - 30, CSng(30 + sotstl * gmaxn), CSng(hy - 30 - 20 * wxb))
+                    gr1.DrawLine(pen1, CSng(30 + sotstl * gmaxn), CSng(hy - 30 - 20 * wxb), CSng(30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn), CSng(hy - 30 - 20 * wxb + 20 * wxb - 20 * qsc * wxb))
+                    gr1.DrawLine(pen1, CSng(30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn), CSng(hy - 30 - 20 * wxb + 20 * wxb - 20 * qsc * wxb), CSng(30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn), CSng(hy - 30 - 20 * wxb + 20 * wxb - 20 * qsc * wxb + 20 * qsc * wxb))
 
                     For ss = 30 + sotstl * gmaxn To 30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn Step 8
                         ' Hatch height falls linearly from 20 * wxb at the start to 20 * qsc * wxb
                         ' at the end.
-                        gr1.DrawLine(pen1, ss, hy - 30, ss, hy - (30 + 20 * wxb - (ss - (30 + sotstl * gmaxn)) / (sotpr - sotstl) / gmaxn * (20 * wxb - 20 * qsc * wxb)))
+                        gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb - (ss - (30 + sotstl * gmaxn)) / (sotpr - sotstl) / gmaxn * (20 * wxb - 20 * qsc * wxb))))
                     Next ss
                     pen1.Color = Color.Black
                     gr1.DrawString("q=" + Format((qrtqsv), "0.0#"), fn1, System.Drawing.Brushes.Black, 30 + sotstl * gmaxn, hy - 85)
@@ -764,13 +764,13 @@ Namespace TALDELIX
                     bx1 = 30 + (sotpr) * gmaxn
                     by1 = hy - 30
 
-                    gr1.DrawLine(pen1, bx1, by1, bx1, by1 - 20 * wxb)
-                    gr1.DrawLine(pen1, bx1, by1 - 20 * wxb, bx1 - (sotpr - sotstl) * gmaxn, by1 - 20 * wxb + 20 * wxb - 20 * wxb * qsc)
-                    gr1.DrawLine(pen1, bx1 - (sotpr - sotstl) * gmaxn, by1 - 20 * wxb + 20 * wxb - 20 * wxb * qsc, bx1 - (sotpr - sotstl) * gmaxn, by1 - 20 * wxb + 20 * wxb - 20 * wxb * qsc + 20 * wxb * qsc)
+                    gr1.DrawLine(pen1, bx1, by1, bx1, CSng(by1 - 20 * wxb))
+                    gr1.DrawLine(pen1, bx1, CSng(by1 - 20 * wxb), CSng(bx1 - (sotpr - sotstl) * gmaxn), CSng(by1 - 20 * wxb + 20 * wxb - 20 * wxb * qsc))
+                    gr1.DrawLine(pen1, CSng(bx1 - (sotpr - sotstl) * gmaxn), CSng(by1 - 20 * wxb + 20 * wxb - 20 * wxb * qsc), CSng(bx1 - (sotpr - sotstl) * gmaxn), CSng(by1 - 20 * wxb + 20 * wxb - 20 * wxb * qsc + 20 * wxb * qsc))
 
                     For ss = 30 + (sotpr) * gmaxn To 30 + (sotstl) * gmaxn Step -8
 
-                        gr1.DrawLine(pen1, ss, hy - 30, ss, hy - (30 + 20 * wxb - (30 + sotpr * gmaxn - ss) / (sotpr - sotstl) / gmaxn * (20 * wxb - 20 * wxb * qsc)))
+                        gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb - (30 + sotpr * gmaxn - ss) / (sotpr - sotstl) / gmaxn * (20 * wxb - 20 * wxb * qsc))))
                     Next ss
                     pen1.Color = Color.Black
                     If qrtqsv > 0 Then gr1.DrawString("q=" + Format((qrtqsv), "0.0#"), fn1, System.Drawing.Brushes.Black, 30 + (sotstl) * gmaxn, hy - 85)
@@ -822,48 +822,48 @@ Namespace TALDELIX
                     raby = hy - 30
 
                     If qrtqsv >= q Then
-                        gr1.DrawLine(pen1, rabx, raby, rabx, raby - 20 * wxb)
+                        gr1.DrawLine(pen1, rabx, raby, rabx, CSng(raby - 20 * wxb))
                     Else
-                        gr1.DrawLine(pen1, rabx, raby, rabx, raby - 20 * a3f * wxb)
+                        gr1.DrawLine(pen1, rabx, raby, rabx, CSng(raby - 20 * a3f * wxb))
                     End If
                     If qrtqsv >= q Then
-                        gr1.DrawLine(pen1, rabx, raby - 20 * wxb, rabx + (sotpr - sotstl) * gmaxn / 2, raby - 20 * wxb + 20 * wxb - 20 * a3f * wxb)
+                        gr1.DrawLine(pen1, rabx, CSng(raby - 20 * wxb), CSng(rabx + (sotpr - sotstl) * gmaxn / 2), CSng(raby - 20 * wxb + 20 * wxb - 20 * a3f * wxb))
                         rabx = rabx + (sotpr - sotstl) * gmaxn / 2
                         raby = raby - 20 * wxb + 20 * wxb - 20 * a3f * wxb
                     Else
-                        gr1.DrawLine(pen1, rabx, raby - 20 * a3f * wxb, rabx + (sotpr - sotstl) * gmaxn / 2, raby - 20 * a3f * wxb - (20 * wxb - 20 * a3f * wxb))
+                        gr1.DrawLine(pen1, rabx, CSng(raby - 20 * a3f * wxb), CSng(rabx + (sotpr - sotstl) * gmaxn / 2), CSng(raby - 20 * a3f * wxb - (20 * wxb - 20 * a3f * wxb)))
                         rabx = rabx + (sotpr - sotstl) * gmaxn / 2
                         raby = raby - 20 * a3f * wxb - (20 * wxb - 20 * a3f * wxb)
                     End If
 
                     If qrtqsv >= q Then
-                        gr1.DrawLine(pen1, rabx, raby, rabx + (sotpr - sotstl) * gmaxn / 2, raby + 20 * wxb * a3f - 20 * wxb * a3f * a2f)
+                        gr1.DrawLine(pen1, rabx, raby, CSng(rabx + (sotpr - sotstl) * gmaxn / 2), CSng(raby + 20 * wxb * a3f - 20 * wxb * a3f * a2f))
                     Else
-                        gr1.DrawLine(pen1, rabx, raby, rabx + (sotpr - sotstl) * gmaxn / 2, raby + 20 * wxb - 20 * wxb * a2f)
+                        gr1.DrawLine(pen1, rabx, raby, CSng(rabx + (sotpr - sotstl) * gmaxn / 2), CSng(raby + 20 * wxb - 20 * wxb * a2f))
                     End If
 
                     If qrtqsv >= q Then
-                        gr1.DrawLine(pen1, rabx + (sotpr - sotstl) * gmaxn / 2, raby + 20 * wxb * a3f - 20 * wxb * a3f * a2f, rabx + (sotpr - sotstl) * gmaxn / 2, raby + 20 * wxb * a3f - 20 * wxb * a3f * a2f + 20 * qsc * wxb)
+                        gr1.DrawLine(pen1, CSng(rabx + (sotpr - sotstl) * gmaxn / 2), CSng(raby + 20 * wxb * a3f - 20 * wxb * a3f * a2f), CSng(rabx + (sotpr - sotstl) * gmaxn / 2), CSng(raby + 20 * wxb * a3f - 20 * wxb * a3f * a2f + 20 * qsc * wxb))
                     Else
-                        gr1.DrawLine(pen1, rabx + (sotpr - sotstl) * gmaxn / 2, raby + 20 * wxb - 20 * wxb * a2f, rabx + (sotpr - sotstl) * gmaxn / 2, raby + 20 * wxb - 20 * wxb * a2f + 20 * a2f * wxb)
+                        gr1.DrawLine(pen1, CSng(rabx + (sotpr - sotstl) * gmaxn / 2), CSng(raby + 20 * wxb - 20 * wxb * a2f), CSng(rabx + (sotpr - sotstl) * gmaxn / 2), CSng(raby + 20 * wxb - 20 * wxb * a2f + 20 * a2f * wxb))
                     End If
 
                     ' The first half runs from the start to mid-segment and the second half from
                     ' there to the end.
                     For ss = 30 + sotstl * gmaxn To 30 + sotstl * gmaxn + (sotpr - sotstl) / 2 * gmaxn Step 8
                         If qrtqsv >= q Then
-                            gr1.DrawLine(pen1, ss, hy - 30, ss, hy - (30 + 20 * wxb - (ss - 30 + sotstl * gmaxn) / (sotpr - sotstl) * 2 / gmaxn * (20 * wxb - 20 * a3f * wxb)))
+                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb - (ss - 30 + sotstl * gmaxn) / (sotpr - sotstl) * 2 / gmaxn * (20 * wxb - 20 * a3f * wxb))))
                         End If
                         If qrtqsv < q Then
-                            gr1.DrawLine(pen1, ss, hy - 30, ss, hy - (30 + 20 * a3f * wxb + (ss - 30 - sotstl * gmaxn) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * a3f * wxb)))
+                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * a3f * wxb + (ss - 30 - sotstl * gmaxn) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * a3f * wxb))))
                         End If
                     Next ss
                     For ss = 30 + sotstl * gmaxn + (sotpr - sotstl) / 2 * gmaxn To 30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn Step 8
                         If qrtqsv >= q Then
-                            gr1.DrawLine(pen1, ss, hy - 30, ss, hy - (30 + 20 * a3f * wxb - (ss - (30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn / 2)) / (sotpr - sotstl) / gmaxn * 2 * (20 * a3f * wxb - 20 * a3f * a2f * wxb)))
+                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * a3f * wxb - (ss - (30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn / 2)) / (sotpr - sotstl) / gmaxn * 2 * (20 * a3f * wxb - 20 * a3f * a2f * wxb))))
                         End If
                         If qrtqsv < q Then
-                            gr1.DrawLine(pen1, ss, hy - 30, ss, hy - (30 + 20 * wxb - (ss - (30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn / 2)) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * wxb * a2f)))
+                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb - (ss - (30 + sotstl * gmaxn + (sotpr - sotstl) * gmaxn / 2)) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * wxb * a2f))))
                         End If
                     Next ss
                     If qrtqsv > 0 Then
@@ -905,49 +905,49 @@ Namespace TALDELIX
                     Else
                         a2f = 0
                     End If
-                    gr1.DrawLine(pen1, 30 + sotpr * gmaxn, hy - 30, 30 + sotpr * gmaxn, hy - 30)
+                    gr1.DrawLine(pen1, CSng(30 + sotpr * gmaxn), hy - 30, CSng(30 + sotpr * gmaxn), hy - 30)
                     If qrA >= q Then
-                        gr1.DrawLine(pen1, 30 + sotpr * gmaxn, hy - 30, 30 + sotpr * gmaxn, hy - 30 - 20 * wxb)
+                        gr1.DrawLine(pen1, CSng(30 + sotpr * gmaxn), hy - 30, CSng(30 + sotpr * gmaxn), CSng(hy - 30 - 20 * wxb))
                     Else
-                        gr1.DrawLine(pen1, 30 + sotpr * gmaxn, hy - 30, 30 + sotpr * gmaxn, hy - 30 - 20 * a3f * wxb)
+                        gr1.DrawLine(pen1, CSng(30 + sotpr * gmaxn), hy - 30, CSng(30 + sotpr * gmaxn), CSng(hy - 30 - 20 * a3f * wxb))
                     End If
                     If qrA >= q Then
                         bx1 = 30 + sotpr * gmaxn - (sotpr - sotstl) * gmaxn / 2
                         by1 = hy - 30 - 20 * derr * wxb - 20 * a3f * wxb
-                        gr1.DrawLine(pen1, 30 + sotpr * gmaxn, hy - 30 - 20 * wxb, bx1, by1)
+                        gr1.DrawLine(pen1, CSng(30 + sotpr * gmaxn), CSng(hy - 30 - 20 * wxb), bx1, by1)
                     Else
                         bx1 = 30 + sotpr * gmaxn - (sotpr - sotstl) * gmaxn / 2
                         by1 = hy - 30 - 20 * a3f * wxb - (20 * wxb - 20 * a3f * wxb)
-                        gr1.DrawLine(pen1, 30 + sotpr * gmaxn, hy - 30 - 20 * a3f * wxb, bx1, by1)
+                        gr1.DrawLine(pen1, CSng(30 + sotpr * gmaxn), CSng(hy - 30 - 20 * a3f * wxb), bx1, by1)
 
                     End If
                     If qrA >= q Then
-                        gr1.DrawLine(pen1, bx1, by1, bx1 - (sotpr - sotstl) * gmaxn / 2, by1 + 20 * wxb * a3f - 20 * wxb * a3f * a2f)
+                        gr1.DrawLine(pen1, bx1, by1, CSng(bx1 - (sotpr - sotstl) * gmaxn / 2), CSng(by1 + 20 * wxb * a3f - 20 * wxb * a3f * a2f))
                     Else
-                        gr1.DrawLine(pen1, bx1, by1, bx1 - (sotpr - sotstl) * gmaxn / 2, by1 + 20 * wxb - 20 * wxb * a2f)
+                        gr1.DrawLine(pen1, bx1, by1, CSng(bx1 - (sotpr - sotstl) * gmaxn / 2), CSng(by1 + 20 * wxb - 20 * wxb * a2f))
                     End If
                     If qrA >= q Then
-                        gr1.DrawLine(pen1, bx1 - (sotpr - sotstl) * gmaxn / 2, by1 + 20 * wxb * a3f - 20 * wxb * a3f * a2f, bx1 - (sotpr - sotstl) * gmaxn / 2, by1 + 20 * wxb * a3f - 20 * wxb * a3f * a2f + 20 * qsc * wxb)
+                        gr1.DrawLine(pen1, CSng(bx1 - (sotpr - sotstl) * gmaxn / 2), CSng(by1 + 20 * wxb * a3f - 20 * wxb * a3f * a2f), CSng(bx1 - (sotpr - sotstl) * gmaxn / 2), CSng(by1 + 20 * wxb * a3f - 20 * wxb * a3f * a2f + 20 * qsc * wxb))
                     Else
-                        gr1.DrawLine(pen1, bx1, by1, bx1, by1 + 20 * wxb - 20 * wxb * a2f + 20 * wxb * a2f)
+                        gr1.DrawLine(pen1, bx1, by1, bx1, CSng(by1 + 20 * wxb - 20 * wxb * a2f + 20 * wxb * a2f))
                     End If
                     For ss = 30 + sotpr * gmaxn To 30 + sotstl * gmaxn + (sotpr - sotstl) / 2 * gmaxn Step -8
                         If qrA >= q Then
-                            gr1.DrawLine(pen1, ss, hy - 30, ss, hy - (30 + 20 * wxb - (30 + sotpr * gmaxn - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * a3f * wxb)))
+                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb - (30 + sotpr * gmaxn - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * a3f * wxb))))
 
                         End If
 
                         If qrA < q Then
-                            gr1.DrawLine(pen1, ss, hy - 30, ss, hy - (30 + 20 * a3f * wxb + (30 + sotpr * gmaxn - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * wxb * a3f)))
+                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * a3f * wxb + (30 + sotpr * gmaxn - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * wxb * a3f))))
                         End If
 
                     Next ss
                     For ss = 30 + sotstl * gmaxn + (sotpr - sotstl) / 2 * gmaxn To 30 + sotstl * gmaxn Step -8
                         If qrA >= q Then
-                            gr1.DrawLine(pen1, ss, hy - 30, ss, hy - (30 + 20 * wxb * a3f - (30 + sotpr * gmaxn / 2 - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb * a3f - 20 * a3f * a2f * wxb)))
+                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb * a3f - (30 + sotpr * gmaxn / 2 - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb * a3f - 20 * a3f * a2f * wxb))))
                         End If
                         If qrA < q Then
-                            gr1.DrawLine(pen1, ss, hy - 30, ss, hy - (30 + 20 * wxb - (30 + sotpr * gmaxn / 2 - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * wxb * a2f)))
+                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb - (30 + sotpr * gmaxn / 2 - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * wxb * a2f))))
                         End If
                     Next ss
                     If q > 0 Then

@@ -142,7 +142,7 @@ Partial Class balka
         ' The horizontal axis runs at mid-height, 30 px in from each side.
         ixx = ismin - 30
         iyy = qsh1 / 2
-        Graf3.DrawLine(pen1, 30, qsh1 / 2, ixx, iyy)
+        Graf3.DrawLine(pen1, 30, CSng(qsh1 / 2), ixx, iyy)
         ' qmax2 sums the lengths of the enabled spans 6 to 12. qmax1 is the length before span
         ' itrpro, i.e. where the current span starts. Example: spans of 4, 6 and 5 with itrpro on
         ' the 6 give qmax1 = 4 and qmax2 = 15.
@@ -174,7 +174,7 @@ Partial Class balka
                 If Combo6.SelectedIndex = 0 And _Toolbar3_Button6.Checked = True And itrpro = 0 And ipodp = 0 And kx = 7 Then qmax2 = 0
                 ixx = 30 + qmax2 / qsc
                 iyy = qsh1 / 2 + 5
-                Graf3.DrawLine(pen1, 30 + qmax2 / qsc, qsh1 / 2 - 5, ixx, iyy)
+                Graf3.DrawLine(pen1, CSng(30 + qmax2 / qsc), CSng(qsh1 / 2 - 5), ixx, iyy)
             End If '  Option7(kx).Enabled = True Then
 234902:
         Next kx
@@ -883,17 +883,17 @@ Partial Class balka
                         iyy = qsh1 / 2 + qrtq * qsc1yh
                         Dim br As New System.Drawing.SolidBrush(Color.FromArgb(255, 0, 0))
                         br.Color = ColorTranslator.FromOle(&HC0)
-                        Graf3.DrawEllipse(pen1, qtrx - ktid / 2, qsh1 / 2 + qrtq * qsc1yh - ktid / 2, ktid, ktid)
-                        Graf3.FillEllipse(br, qtrx - ktid / 2, qsh1 / 2 + qrtq * qsc1yh - ktid / 2, ktid, ktid)
+                        Graf3.DrawEllipse(pen1, CSng(qtrx - ktid / 2), CSng(qsh1 / 2 + qrtq * qsc1yh - ktid / 2), ktid, ktid)
+                        Graf3.FillEllipse(br, CSng(qtrx - ktid / 2), CSng(qsh1 / 2 + qrtq * qsc1yh - ktid / 2), ktid, ktid)
                         If isq = 30 Then
                             ixx = qtrx
                             iyy = qsh1 / 2 + qrtq * qsc1yh
-                            Graf3.DrawLine(pen1, qtrx, qsh1 / 2, ixx, iyy)
+                            Graf3.DrawLine(pen1, CSng(qtrx), CSng(qsh1 / 2), ixx, iyy)
                         End If
                         If isq = ismin - 30 Then
                             ixx = qtrx
                             iyy = qsh1 / 2 + qrtq * qsc1yh
-                            Graf3.DrawLine(pen1, qtrx, qsh1 / 2, ixx, iyy)
+                            Graf3.DrawLine(pen1, CSng(qtrx), CSng(qsh1 / 2), ixx, iyy)
                         End If
                         If Not (isq = 30) Then
 
@@ -915,16 +915,16 @@ Partial Class balka
                         qtrx = 30 + qmax1 / qscsv + (isq - 30) * qsc / qscsv
                         ixx = qtrx
                         iyy = qsh1 / 2 + qrtq * qsc1yh
-                        Graf3.DrawLine(pen1, qtrx, qsh1 / 2, ixx, iyy)
+                        Graf3.DrawLine(pen1, CSng(qtrx), CSng(qsh1 / 2), ixx, iyy)
                         If isq = 30 Then
                             ixx = qtrx
                             iyy = qsh1 / 2 + qrtq * qsc1yh
-                            Graf3.DrawLine(pen1, qtrx, qsh1 / 2, ixx, iyy)
+                            Graf3.DrawLine(pen1, CSng(qtrx), CSng(qsh1 / 2), ixx, iyy)
                         End If
                         If isq = ismin - 30 Then
                             ixx = qtrx
                             iyy = qsh1 / 2 + qrtq * qsc1yh
-                            Graf3.DrawLine(pen1, qtrx, qsh1 / 2, ixx, iyy)
+                            Graf3.DrawLine(pen1, CSng(qtrx), CSng(qsh1 / 2), ixx, iyy)
                         End If
                         If Not (isq = 30) Then
                             ixx = qtrx

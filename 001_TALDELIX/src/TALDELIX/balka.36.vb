@@ -82,7 +82,7 @@ Partial Friend Class balka
         pen1.Width = 2
         qrtx0 = 0
         pen1.Color = Color.Black
-        graf4.DrawLine(pen1, 30, le / 2, image5_dx - 30, le / 2)
+        graf4.DrawLine(pen1, 30, CSng(le / 2), image5_dx - 30, CSng(le / 2))
         ' q31 ends as the total length of the enabled segments 6 to 12. qrtx0 ends as the length
         ' of the enabled segments before the current one, which is its offset on the shared axis.
         ' Check2(2) and Check2(3) drop segments 6 and 12 from both. A zero total falls back to the
@@ -111,7 +111,7 @@ Partial Friend Class balka
                 ' Under this condition the tick for segment 7 is drawn at the axis start instead
                 ' of at its own end.
                 If Combo6.SelectedIndex = 0 And _Toolbar3_Button6.Checked = True And itrpro = 0 And ipodp = 0 And i = 7 Then q31 = 0
-                graf4.DrawLine(pen1, 30 + q31 / qsc, le / 2 - 5, 30 + q31 / qsc, le / 2 + 5)
+                graf4.DrawLine(pen1, CSng(30 + q31 / qsc), CSng(le / 2 - 5), CSng(30 + q31 / qsc), CSng(le / 2 + 5))
             End If
         Next i
         qscz = qsc
@@ -1081,20 +1081,20 @@ Partial Friend Class balka
                             ' Positive values are plotted below the axis, because screen y grows
                             ' downwards.
                             CrY1 = le / 2 + qrtq * qsc1
-                            graf4.DrawEllipse(pen1, CrX1 - ktid / 2, CrY1 - ktid / 2, ktid, ktid)
+                            graf4.DrawEllipse(pen1, CSng(CrX1 - ktid / 2), CSng(CrY1 - ktid / 2), ktid, ktid)
                             Dim b As New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0))
                             b.Color = ColorTranslator.FromOle(&HC00000)
-                            graf4.FillEllipse(b, CrX1 - ktid / 2, CrY1 - ktid / 2, ktid, ktid)
+                            graf4.FillEllipse(b, CSng(CrX1 - ktid / 2), CSng(CrY1 - ktid / 2), ktid, ktid)
                         End If
                         If isq = 30 Then
                             CrX1 = q
                             CrY1 = le / 2 + qrtq * qsc1
-                            graf4.DrawLine(pen1, q, le / 2, CrX1, CrY1)
+                            graf4.DrawLine(pen1, CSng(q), CSng(le / 2), CrX1, CrY1)
                         End If
                         If isq = image5_dx - 30 Then
                             CrX1 = q
                             CrY1 = le / 2 + qrtq * qsc1
-                            graf4.DrawLine(pen1, q, le / 2, CrX1, CrY1)
+                            graf4.DrawLine(pen1, CSng(q), CSng(le / 2), CrX1, CrY1)
                         End If
                         If isq <> 30 Then
                             CrX1 = q
@@ -1112,16 +1112,16 @@ Partial Friend Class balka
                         q = 30 + qrtx0 / qscz + (isq - 30) * qsc / qscz
                         CrX1 = q
                         CrY1 = le / 2 + qrtq * qsc1
-                        graf4.DrawLine(pen1, q, le / 2, CrX1, CrY1)
+                        graf4.DrawLine(pen1, CSng(q), CSng(le / 2), CrX1, CrY1)
                         If isq = 30 Then
                             CrX1 = q
                             CrY1 = le / 2 + qrtq * qsc1
-                            graf4.DrawLine(pen1, q, le / 2, CrX1, CrY1)
+                            graf4.DrawLine(pen1, CSng(q), CSng(le / 2), CrX1, CrY1)
                         End If
                         If isq = image5_dx - 30 Then
                             CrX1 = q
                             CrY1 = le / 2 + qrtq * qsc1
-                            graf4.DrawLine(pen1, q, le / 2, CrX1, CrY1)
+                            graf4.DrawLine(pen1, CSng(q), CSng(le / 2), CrX1, CrY1)
                         End If
                         If isq <> 30 Then
                             CrX1 = q

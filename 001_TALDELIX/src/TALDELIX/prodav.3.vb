@@ -60,7 +60,7 @@ Partial Friend Class prodav
             ' Circle mode draws a circle of diameter Text1(23). icalu_ = 2 always draws the
             ' straight-sided outline, even when Check5 is set.
             If Check5.CheckState = 1 And icalu_ <> 2 Then
-                g.DrawEllipse(pen1, CInt(P1.ClientRectangle.Width / 2) - CInt(Val(Text1(23).Text) * qsc / 2), CInt(P1.ClientRectangle.Height / 2) - CInt(Val(Text1(23).Text) * qsc / 2), Val(Text1(23).Text) * qsc, Val(Text1(23).Text) * qsc)
+                g.DrawEllipse(pen1, CInt(P1.ClientRectangle.Width / 2) - CInt(Val(Text1(23).Text) * qsc / 2), CInt(P1.ClientRectangle.Height / 2) - CInt(Val(Text1(23).Text) * qsc / 2), CSng(Val(Text1(23).Text) * qsc), CSng(Val(Text1(23).Text) * qsc))
             Else
                 ' The chamfered outline, drawn only for icalu_ = 2 once an earlier pass has left
                 ' lykr > 0. Straight sides of half-length px1 and py1 (in thousandths) are joined
@@ -76,17 +76,17 @@ Partial Friend Class prodav
                     ' when the shift is larger than lxkr or lykr.
                     If px1 < 0 Then px1 = 0
                     If py1 < 0 Then py1 = 0
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height / 2 - py1 / 1000 * qsc, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height / 2 + py1 / 1000 * qsc)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height / 2 - py1 / 1000 * qsc, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height / 2 + py1 / 1000 * qsc)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - px1 / 1000 * qsc, P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2, P1.ClientRectangle.Width / 2 + px1 / 1000 * qsc, P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - px1 / 1000 * qsc, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2, P1.ClientRectangle.Width / 2 + px1 / 1000 * qsc, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2)
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 - py1 / 1000 * qsc), CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + py1 / 1000 * qsc))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 - py1 / 1000 * qsc), CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + py1 / 1000 * qsc))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - px1 / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2), CSng(P1.ClientRectangle.Width / 2 + px1 / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - px1 / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2), CSng(P1.ClientRectangle.Width / 2 + px1 / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2))
 
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height / 2 - py1 / 1000 * qsc, P1.ClientRectangle.Width / 2 - px1 / 1000 * qsc, P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height / 2 - py1 / 1000 * qsc, P1.ClientRectangle.Width / 2 + px1 / 1000 * qsc, P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - px1 / 1000 * qsc, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height / 2 + py1 / 1000 * qsc)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + px1 / 1000 * qsc, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height / 2 + py1 / 1000 * qsc)
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 - py1 / 1000 * qsc), CSng(P1.ClientRectangle.Width / 2 - px1 / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 - py1 / 1000 * qsc), CSng(P1.ClientRectangle.Width / 2 + px1 / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - px1 / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2), CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + py1 / 1000 * qsc))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + px1 / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2), CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + py1 / 1000 * qsc))
                 Else
-                    g.DrawRectangle(pen1, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2, Val(Text1(23).Text) * qsc, Val(Text1(24).Text) * qsc)
+                    g.DrawRectangle(pen1, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2), CSng(Val(Text1(23).Text) * qsc), CSng(Val(Text1(24).Text) * qsc))
                 End If
             End If
 
@@ -98,20 +98,20 @@ Partial Friend Class prodav
             pen1.DashStyle = Drawing2D.DashStyle.Dash
 
             If Check5.CheckState = 1 And icalu_ <> 2 Then
-                g.DrawEllipse(pen1, CInt(P1.ClientRectangle.Width / 2) - CInt((Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CInt(P1.ClientRectangle.Height / 2) - CInt((Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc, (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc)
+                g.DrawEllipse(pen1, CInt(P1.ClientRectangle.Width / 2) - CInt((Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CInt(P1.ClientRectangle.Height / 2) - CInt((Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng((Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc), CSng((Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc))
             Else
                 If icalu_ = 2 And lykr > 0 Then
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height / 2 - lykr / 1000 * qsc, P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height / 2 + lykr / 1000 * qsc)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height / 2 - lykr / 1000 * qsc, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height / 2 + lykr / 1000 * qsc)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - lxkr / 1000 * qsc, P1.ClientRectangle.Height / 2 - (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Width / 2 + lxkr / 1000 * qsc, P1.ClientRectangle.Height / 2 - (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - lxkr / 1000 * qsc, P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Width / 2 + lxkr / 1000 * qsc, P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2)
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 - lykr / 1000 * qsc), CSng(P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + lykr / 1000 * qsc))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 - lykr / 1000 * qsc), CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + lykr / 1000 * qsc))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - lxkr / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Width / 2 + lxkr / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - lxkr / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Width / 2 + lxkr / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2))
 
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height / 2 - lykr / 1000 * qsc, P1.ClientRectangle.Width / 2 - lxkr / 1000 * qsc, P1.ClientRectangle.Height / 2 - (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height / 2 - lykr / 1000 * qsc, P1.ClientRectangle.Width / 2 + lxkr / 1000 * qsc, P1.ClientRectangle.Height / 2 - (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - lxkr / 1000 * qsc, P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height / 2 + lykr / 1000 * qsc)
-                    g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + lxkr / 1000 * qsc, P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height / 2 + lykr / 1000 * qsc)
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 - lykr / 1000 * qsc), CSng(P1.ClientRectangle.Width / 2 - lxkr / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 - lykr / 1000 * qsc), CSng(P1.ClientRectangle.Width / 2 + lxkr / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - lxkr / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + lykr / 1000 * qsc))
+                    g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + lxkr / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + lykr / 1000 * qsc))
                 Else
-                    g.DrawRectangle(pen1, P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height / 2 - (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2, (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc, (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc)
+                    g.DrawRectangle(pen1, CSng(P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 - (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2), CSng((Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc), CSng((Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc))
                 End If
             End If
 
@@ -128,11 +128,11 @@ Partial Friend Class prodav
             ' The white fill goes first, so the cut-out hides the outlines already drawn under it.
             ' f_otv offsets are in thousandths, and the y offset is subtracted because screen y
             ' grows downward.
-            g.FillRectangle(brush1, P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc, P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc, Val(f_otv.Text3.Text) / 1000 * qsc, Val(f_otv.Text4.Text) / 1000 * qsc)
-            g.DrawRectangle(pen1, P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc, P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc, Val(f_otv.Text3.Text) / 1000 * qsc, Val(f_otv.Text4.Text) / 1000 * qsc)
+            g.FillRectangle(brush1, CSng(P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc), CSng(Val(f_otv.Text3.Text) / 1000 * qsc), CSng(Val(f_otv.Text4.Text) / 1000 * qsc))
+            g.DrawRectangle(pen1, CSng(P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc), CSng(Val(f_otv.Text3.Text) / 1000 * qsc), CSng(Val(f_otv.Text4.Text) / 1000 * qsc))
             pen1.Width = 1
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc, P1.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc, P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 2000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc, P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * 2 / 3 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc)
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 2000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc, P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * 2 / 3 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc, P1.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc, P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc)
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc), CSng(P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 2000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * 2 / 3 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc))
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 2000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * 2 / 3 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc), CSng(P1.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc), CSng(P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc))
 
             ' x0 and y0 are the midline between the opening edge and the dashed outer outline, in
             ' Text1 units. For example, Text1(23) = 1 and Text1(22) = 0.4 give x0 = 0.7.
@@ -163,28 +163,28 @@ Partial Friend Class prodav
                 ' whole number, with ties going to even.
                 ad = P1.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text1.Text) >= 0 And Val(f_otv.Text2.Text) - Val(f_otv.Text4.Text) / 2 <= 0 Then
                 ad = P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text1.Text) < 0 And Val(f_otv.Text2.Text) - Val(f_otv.Text4.Text) / 2 > 0 Then
                 ad = P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text1.Text) < 0 And Val(f_otv.Text2.Text) - Val(f_otv.Text4.Text) / 2 <= 0 Then
                 ad = P1.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If park = 1 Then
                 ' Extends the ray to twice its length from the centre, and moves ad and ae to the
                 ' new end. ax1 and ay1 are then taken from the far end, although the bearing stays
                 ' the same.
-                g.DrawLine(pen1, ad, ae, ad + (ad - P1.ClientRectangle.Width / 2), ae + (ae - P1.ClientRectangle.Height / 2))
+                g.DrawLine(pen1, ad, ae, CSng(ad + (ad - P1.ClientRectangle.Width / 2)), CSng(ae + (ae - P1.ClientRectangle.Height / 2)))
                 ad = ad + (ad - P1.ClientRectangle.Width / 2)
                 ae = ae + (ae - P1.ClientRectangle.Height / 2)
             End If
@@ -195,25 +195,25 @@ Partial Friend Class prodav
             If Val(f_otv.Text1.Text) >= 0 And Val(f_otv.Text2.Text) + Val(f_otv.Text4.Text) / 2 > 0 Then
                 ad = P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text1.Text) >= 0 And Val(f_otv.Text2.Text) + Val(f_otv.Text4.Text) / 2 <= 0 Then
                 ad = P1.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text1.Text) < 0 And Val(f_otv.Text2.Text) + Val(f_otv.Text4.Text) / 2 > 0 Then
                 ad = P1.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text1.Text) < 0 And Val(f_otv.Text2.Text) + Val(f_otv.Text4.Text) / 2 <= 0 Then
                 ad = P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If park = 1 Then
-                g.DrawLine(pen1, ad, ae, ad + (ad - P1.ClientRectangle.Width / 2), ae + (ae - P1.ClientRectangle.Height / 2))
+                g.DrawLine(pen1, ad, ae, CSng(ad + (ad - P1.ClientRectangle.Width / 2)), CSng(ae + (ae - P1.ClientRectangle.Height / 2)))
                 ad = ad + (ad - P1.ClientRectangle.Width / 2)
                 ae = ae + (ae - P1.ClientRectangle.Height / 2)
             End If
@@ -236,25 +236,25 @@ Partial Friend Class prodav
             If Val(f_otv.Text2.Text) >= 0 And Val(f_otv.Text1.Text) + Val(f_otv.Text3.Text) / 2 > 0 Then
                 ad = P1.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text2.Text) >= 0 And Val(f_otv.Text1.Text) + Val(f_otv.Text3.Text) / 2 <= 0 Then
                 ad = P1.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text2.Text) < 0 And Val(f_otv.Text1.Text) + Val(f_otv.Text3.Text) / 2 > 0 Then
                 ad = P1.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text2.Text) < 0 And Val(f_otv.Text1.Text) + Val(f_otv.Text3.Text) / 2 <= 0 Then
                 ad = P1.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If park = 1 Then
-                g.DrawLine(pen1, ad, ae, ad + (ad - P1.ClientRectangle.Width / 2), ae + (ae - P1.ClientRectangle.Height / 2))
+                g.DrawLine(pen1, ad, ae, CSng(ad + (ad - P1.ClientRectangle.Width / 2)), CSng(ae + (ae - P1.ClientRectangle.Height / 2)))
                 ad = ad + (ad - P1.ClientRectangle.Width / 2)
                 ae = ae + (ae - P1.ClientRectangle.Height / 2)
             End If
@@ -264,25 +264,25 @@ Partial Friend Class prodav
             If Val(f_otv.Text2.Text) >= 0 And Val(f_otv.Text1.Text) - Val(f_otv.Text3.Text) / 2 > 0 Then
                 ad = P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text2.Text) >= 0 And Val(f_otv.Text1.Text) - Val(f_otv.Text3.Text) / 2 <= 0 Then
                 ad = P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text2.Text) < 0 And Val(f_otv.Text1.Text) - Val(f_otv.Text3.Text) / 2 > 0 Then
                 ad = P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If Val(f_otv.Text2.Text) < 0 And Val(f_otv.Text1.Text) - Val(f_otv.Text3.Text) / 2 <= 0 Then
                 ad = P1.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * qsc / 2 + Val(f_otv.Text1.Text) / 1000 * qsc
                 ae = P1.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * qsc / 2 - Val(f_otv.Text2.Text) / 1000 * qsc
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2, P1.ClientRectangle.Height / 2, ad, ae)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2), CSng(P1.ClientRectangle.Height / 2), ad, ae)
             End If
             If park = 1 Then
-                g.DrawLine(pen1, ad, ae, ad + (ad - P1.ClientRectangle.Width / 2), ae + (ae - P1.ClientRectangle.Height / 2))
+                g.DrawLine(pen1, ad, ae, CSng(ad + (ad - P1.ClientRectangle.Width / 2)), CSng(ae + (ae - P1.ClientRectangle.Height / 2)))
                 ad = ad + (ad - P1.ClientRectangle.Width / 2)
                 ae = ae + (ae - P1.ClientRectangle.Height / 2)
             End If
@@ -546,8 +546,8 @@ Partial Friend Class prodav
             pen1.Color = Color.Red
             pen1.DashStyle = Drawing2D.DashStyle.Solid
             brush1 = Brushes.Red
-            g.FillRectangle(brush1, P1.ClientRectangle.Width / 2 - 2, P1.ClientRectangle.Height / 2 - 2, 4, 4)
-            g.DrawRectangle(pen1, P1.ClientRectangle.Width / 2 - 2, P1.ClientRectangle.Height / 2 - 3, 4, 4)
+            g.FillRectangle(brush1, CSng(P1.ClientRectangle.Width / 2 - 2), CSng(P1.ClientRectangle.Height / 2 - 2), 4, 4)
+            g.DrawRectangle(pen1, CSng(P1.ClientRectangle.Width / 2 - 2), CSng(P1.ClientRectangle.Height / 2 - 3), 4, 4)
             g.DrawString(" N", f, Brushes.Red, CInt(P1.ClientRectangle.Width / 2 + 2), CInt(P1.ClientRectangle.Height / 2 + 2))
 
             'рамка
@@ -560,50 +560,50 @@ Partial Friend Class prodav
             ' 20.
             ad = P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2
             ae = P1.ClientRectangle.Height - 10
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + 10, ad, ae)
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height - 20)
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + 10), ad, ae)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2), P1.ClientRectangle.Height - 20)
             ad = P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2
             ae = P1.ClientRectangle.Height - 20
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 - 5, P1.ClientRectangle.Height - 15)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 - 5), P1.ClientRectangle.Height - 15)
             ad = P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 - 5
             ae = P1.ClientRectangle.Height - 15
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + 5, P1.ClientRectangle.Height - 25)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + 5), P1.ClientRectangle.Height - 25)
 
             ad = P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2
             ae = P1.ClientRectangle.Height - 10
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + 10, ad, ae)
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2, P1.ClientRectangle.Height - 20)
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + 10), ad, ae)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2), P1.ClientRectangle.Height - 20)
             ad = P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2
             ae = P1.ClientRectangle.Height - 20
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 - 5, P1.ClientRectangle.Height - 15)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 - 5), P1.ClientRectangle.Height - 15)
             ad = P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 - 5
             ae = P1.ClientRectangle.Height - 15
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + 5, P1.ClientRectangle.Height - 25)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + 5), P1.ClientRectangle.Height - 25)
 
             ' The outer pair of marks sits on the dashed outline, Text1(22)/2 beyond each side.
             ' Together with the inner pair this gives the "h/2" labels on both sides of the size
             ' "A" or "D".
             ad = P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2
             ae = P1.ClientRectangle.Height - 10
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2 + 10, ad, ae)
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height - 20)
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2 + 10), ad, ae)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), P1.ClientRectangle.Height - 20)
             ad = P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2
             ae = P1.ClientRectangle.Height - 20
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5, P1.ClientRectangle.Height - 15)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5), P1.ClientRectangle.Height - 15)
             ad = P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5
             ae = P1.ClientRectangle.Height - 15
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + 5, P1.ClientRectangle.Height - 25)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + 5), P1.ClientRectangle.Height - 25)
 
             ad = P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2
             ae = P1.ClientRectangle.Height - 10
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2 + 10, ad, ae)
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2, P1.ClientRectangle.Height - 20)
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), CSng(P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2 + 10), ad, ae)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2), P1.ClientRectangle.Height - 20)
             ad = P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2
             ae = P1.ClientRectangle.Height - 20
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5, P1.ClientRectangle.Height - 15)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5), P1.ClientRectangle.Height - 15)
             ad = P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5
             ae = P1.ClientRectangle.Height - 15
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + 5, P1.ClientRectangle.Height - 25)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + 5), P1.ClientRectangle.Height - 25)
 
             g.DrawLine(pen1, 10, P1.ClientRectangle.Height - 20, P1.ClientRectangle.Width - 10, P1.ClientRectangle.Height - 20)
             g.DrawString("h/2", f, Brushes.Black, P1.ClientRectangle.Width / 2 - (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 30, P1.ClientRectangle.Height - 35)
@@ -615,29 +615,29 @@ Partial Friend Class prodav
             If Check3.CheckState = 1 Then
                 ad = P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2
                 ae = 30
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2, 10, ad, ae)
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2, 20)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2), 10, ad, ae)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2), 20)
                 ad = P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2
                 ae = 20
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + 5, 15)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + 5), 15)
                 ad = P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + 5
                 ae = 15
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 - 5, 25)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 - 5), 25)
 
                 ' The second top mark sits one step Text9 in from the grid edge. The gap between
                 ' the two marks is the grid spacing labelled "a".
                 ad = P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2
                 ae = 30
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2, 10, ad, ae)
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2, 20)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2), 10, ad, ae)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2), 20)
                 ad = P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2
                 ae = 20
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5, 15)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5), 15)
                 ad = P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5
                 ae = 15
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 - 5, 25)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 - 5), 25)
 
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5, 20, 10, 20)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5), 20, 10, 20)
                 g.DrawString("a", f, Brushes.Black, 15, 0)
             End If
 
@@ -653,7 +653,7 @@ Partial Friend Class prodav
             pen1.Width = 2
             pen1.Color = Color.Black
             pen1.DashStyle = Drawing2D.DashStyle.Solid
-            g.DrawRectangle(pen1, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2, Val(Text1(23).Text) * qsc, Val(Text1(24).Text) * qsc)
+            g.DrawRectangle(pen1, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx), CSng(P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2), CSng(Val(Text1(23).Text) * qsc), CSng(Val(Text1(24).Text) * qsc))
 
             If Check3.CheckState = 1 Then
                 il_ = 0
@@ -824,8 +824,8 @@ Partial Friend Class prodav
             pen1.Color = Color.Red
             brush1 = Brushes.Red
             pen1.DashStyle = Drawing2D.DashStyle.Solid
-            g.FillRectangle(brush1, P1.ClientRectangle.Width / 2 - 2 + sx, P1.ClientRectangle.Height / 2 - 2, 4, 4)
-            g.DrawRectangle(pen1, P1.ClientRectangle.Width / 2 - 2 + sx, P1.ClientRectangle.Height / 2 - 2, 4, 4)
+            g.FillRectangle(brush1, CSng(P1.ClientRectangle.Width / 2 - 2 + sx), CSng(P1.ClientRectangle.Height / 2 - 2), 4, 4)
+            g.DrawRectangle(pen1, CSng(P1.ClientRectangle.Width / 2 - 2 + sx), CSng(P1.ClientRectangle.Height / 2 - 2), 4, 4)
             g.DrawString(" N", f, Brushes.Red, CInt(P1.ClientRectangle.Width / 2 + 2 + sx), CInt(P1.ClientRectangle.Height / 2 + 2))
 
             pen1.Width = 1
@@ -834,8 +834,8 @@ Partial Friend Class prodav
             brush1 = Brushes.Blue
             ' The blue mark is drawn qeex·qsc pixels left of the red centre mark. In top view it
             ' is also qeey·qsc pixels above it.
-            g.FillRectangle(brush1, P1.ClientRectangle.Width / 2 - 2 + sx - qeex * qsc, P1.ClientRectangle.Height / 2 - 2, 4, 4)
-            g.DrawRectangle(pen1, P1.ClientRectangle.Width / 2 - 2 + sx - qeex * qsc, P1.ClientRectangle.Height / 2 - 2, 4, 4)
+            g.FillRectangle(brush1, CSng(P1.ClientRectangle.Width / 2 - 2 + sx - qeex * qsc), CSng(P1.ClientRectangle.Height / 2 - 2), 4, 4)
+            g.DrawRectangle(pen1, CSng(P1.ClientRectangle.Width / 2 - 2 + sx - qeex * qsc), CSng(P1.ClientRectangle.Height / 2 - 2), 4, 4)
             g.DrawString(" ц.т.", f, Brushes.Blue, CInt(P1.ClientRectangle.Width / 2 + 2 + sx - qeex * qsc), CInt(P1.ClientRectangle.Height / 2 + 2) - 25)
 4356:
 
@@ -846,25 +846,25 @@ Partial Friend Class prodav
 
             ad = P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx
             ae = P1.ClientRectangle.Height - 10
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + 10, ad, ae)
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height - 20)
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx), CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + 10), ad, ae)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx), P1.ClientRectangle.Height - 20)
             ad = P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx
             ae = P1.ClientRectangle.Height - 20
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 - 5 + sx, P1.ClientRectangle.Height - 15)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 - 5 + sx), P1.ClientRectangle.Height - 15)
             ad = P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 - 5 + sx
             ae = P1.ClientRectangle.Height - 15
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + 5 + sx, P1.ClientRectangle.Height - 25)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + 5 + sx), P1.ClientRectangle.Height - 25)
 
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + 10, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height - 10)
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx), CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + 10), CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx), P1.ClientRectangle.Height - 10)
             ad = P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx
             ae = P1.ClientRectangle.Height - 10
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height - 20)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx), P1.ClientRectangle.Height - 20)
             ad = P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx
             ae = P1.ClientRectangle.Height - 20
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 - 5 + sx, P1.ClientRectangle.Height - 15)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 - 5 + sx), P1.ClientRectangle.Height - 15)
             ad = P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 - 5 + sx
             ae = P1.ClientRectangle.Height - 15
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + 5 + sx, P1.ClientRectangle.Height - 25)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + 5 + sx), P1.ClientRectangle.Height - 25)
 
             ad = CInt(n)
             ae = P1.ClientRectangle.Height - 10
@@ -880,14 +880,14 @@ Partial Friend Class prodav
             If Val(Text1(22).Text) / 2 < Val(Text1(0).Text) Then
                 ad = P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx
                 ae = P1.ClientRectangle.Height - 10
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx, P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2 + 10, ad, ae)
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx, P1.ClientRectangle.Height - 20)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx), CSng(P1.ClientRectangle.Height / 2 + (Val(Text1(24).Text) + Val(Text1(22).Text)) * qsc / 2 + 10), ad, ae)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx), P1.ClientRectangle.Height - 20)
                 ad = P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx
                 ae = P1.ClientRectangle.Height - 20
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5 + sx, P1.ClientRectangle.Height - 15)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5 + sx), P1.ClientRectangle.Height - 15)
                 ad = P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5 + sx
                 ae = P1.ClientRectangle.Height - 15
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + 5 + sx, P1.ClientRectangle.Height - 25)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + 5 + sx), P1.ClientRectangle.Height - 25)
             End If
 
             g.DrawLine(pen1, CInt(m - 5), P1.ClientRectangle.Height - 15, CInt(m + 5), P1.ClientRectangle.Height - 25)
@@ -908,27 +908,27 @@ Partial Friend Class prodav
             If Check3.CheckState = 1 Then
                 ad = P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx
                 ae = 30
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx, 10, ad, ae)
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx, 20)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx), 10, ad, ae)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx), 20)
                 ad = P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx
                 ae = 20
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + 5 + sx, 15)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + 5 + sx), 15)
                 ad = P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + 5 + sx
                 ae = 15
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 - 5 + sx, 25)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 - 5 + sx), 25)
 
                 ad = P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx
                 ae = 30
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx, 10, ad, ae)
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx, 20)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx), 10, ad, ae)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx), 20)
                 ad = P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx
                 ae = 20
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5 + sx, 15)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5 + sx), 15)
                 ad = P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5 + sx
                 ae = 15
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 - 5 + sx, 25)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 - 5 + sx), 25)
 
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5 + sx, 20, 10, 20)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5 + sx), 20, 10, 20)
                 g.DrawString("a", f, Brushes.Black, 15, 0)
             End If
 
@@ -945,7 +945,7 @@ Partial Friend Class prodav
             pen1.Width = 2
             pen1.Color = Color.Black
             pen1.DashStyle = Drawing2D.DashStyle.Solid
-            g.DrawRectangle(pen1, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy, Val(Text1(23).Text) * qsc, Val(Text1(24).Text) * qsc)
+            g.DrawRectangle(pen1, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx), CSng(P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy), CSng(Val(Text1(23).Text) * qsc), CSng(Val(Text1(24).Text) * qsc))
 
             ' In top view the grid is drawn only when ipv = 0.
             If Check3.CheckState = 1 And ipv = 0 Then
@@ -1223,16 +1223,16 @@ Partial Friend Class prodav
             pen1.Color = Color.Red
             brush1 = Brushes.Red
             pen1.DashStyle = Drawing2D.DashStyle.Solid
-            g.FillRectangle(brush1, P1.ClientRectangle.Width / 2 - 2 + sx, P1.ClientRectangle.Height / 2 - 2 + sy, 4, 4)
-            g.DrawRectangle(pen1, P1.ClientRectangle.Width / 2 - 2 + sx, P1.ClientRectangle.Height / 2 - 2 + sy, 4, 4)
+            g.FillRectangle(brush1, CSng(P1.ClientRectangle.Width / 2 - 2 + sx), CSng(P1.ClientRectangle.Height / 2 - 2 + sy), 4, 4)
+            g.DrawRectangle(pen1, CSng(P1.ClientRectangle.Width / 2 - 2 + sx), CSng(P1.ClientRectangle.Height / 2 - 2 + sy), 4, 4)
             g.DrawString(" N", f, Brushes.Red, CInt(P1.ClientRectangle.Width / 2 + 2 + sx), CInt(P1.ClientRectangle.Height / 2 + 2 + sy))
 
             pen1.Width = 1
             pen1.Color = Color.Blue
             pen1.DashStyle = Drawing2D.DashStyle.Solid
             brush1 = Brushes.Blue
-            g.FillRectangle(brush1, P1.ClientRectangle.Width / 2 - 2 + sx - qeex * qsc, P1.ClientRectangle.Height / 2 - 2 + sy - qeey * qsc, 4, 4)
-            g.DrawRectangle(pen1, P1.ClientRectangle.Width / 2 - 2 + sx - qeex * qsc, P1.ClientRectangle.Height / 2 - 2 + sy - qeey * qsc, 4, 4)
+            g.FillRectangle(brush1, CSng(P1.ClientRectangle.Width / 2 - 2 + sx - qeex * qsc), CSng(P1.ClientRectangle.Height / 2 - 2 + sy - qeey * qsc), 4, 4)
+            g.DrawRectangle(pen1, CSng(P1.ClientRectangle.Width / 2 - 2 + sx - qeex * qsc), CSng(P1.ClientRectangle.Height / 2 - 2 + sy - qeey * qsc), 4, 4)
             g.DrawString(" ц.т.", f, Brushes.Blue, CInt(P1.ClientRectangle.Width / 2 + 2 + sx - qeex * qsc), CInt(P1.ClientRectangle.Height / 2 + 2 + sy - qeey * qsc) - 25)
 43561:
 
@@ -1243,25 +1243,25 @@ Partial Friend Class prodav
 
             ad = P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx
             ae = P1.ClientRectangle.Height - 10
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy + 10, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height - 10)
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height - 20)
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx), CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy + 10), CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx), P1.ClientRectangle.Height - 10)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx), P1.ClientRectangle.Height - 20)
             ad = P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + sx
             ae = P1.ClientRectangle.Height - 20
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 - 5 + sx, P1.ClientRectangle.Height - 15)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 - 5 + sx), P1.ClientRectangle.Height - 15)
             ad = P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 - 5 + sx
             ae = P1.ClientRectangle.Height - 15
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + 5 + sx, P1.ClientRectangle.Height - 25)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - Val(Text1(23).Text) * qsc / 2 + 5 + sx), P1.ClientRectangle.Height - 25)
 
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy + 10, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height - 10)
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx), CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy + 10), CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx), P1.ClientRectangle.Height - 10)
             ad = P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx
             ae = P1.ClientRectangle.Height - 10
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx, P1.ClientRectangle.Height - 20)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx), P1.ClientRectangle.Height - 20)
             ad = P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx
             ae = P1.ClientRectangle.Height - 20
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 - 5 + sx, P1.ClientRectangle.Height - 15)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 - 5 + sx), P1.ClientRectangle.Height - 15)
             ad = P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 - 5 + sx
             ae = P1.ClientRectangle.Height - 15
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + 5 + sx, P1.ClientRectangle.Height - 25)
+            g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + 5 + sx), P1.ClientRectangle.Height - 25)
 
             g.DrawLine(pen1, CInt(n), CInt(h + 10), CInt(n), P1.ClientRectangle.Height - 10)
             ad = CInt(n)
@@ -1278,13 +1278,13 @@ Partial Friend Class prodav
                 g.DrawLine(pen1, CInt(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx), CInt(h + 10), CInt(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx), P1.ClientRectangle.Height - 10)
                 ad = P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx
                 ae = P1.ClientRectangle.Height - 10
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx, P1.ClientRectangle.Height - 20)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx), P1.ClientRectangle.Height - 20)
                 ad = P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + sx
                 ae = P1.ClientRectangle.Height - 20
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5 + sx, P1.ClientRectangle.Height - 15)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5 + sx), P1.ClientRectangle.Height - 15)
                 ad = P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 - 5 + sx
                 ae = P1.ClientRectangle.Height - 15
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + 5 + sx, P1.ClientRectangle.Height - 25)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 + (Val(Text1(23).Text) + Val(Text1(22).Text)) * qsc / 2 + 5 + sx), P1.ClientRectangle.Height - 25)
             End If
 
             g.DrawLine(pen1, CInt(m), CInt(h + 10), CInt(m), P1.ClientRectangle.Height - 10)
@@ -1315,25 +1315,25 @@ Partial Friend Class prodav
 
             ad = P1.ClientRectangle.Width - 100
             ae = P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx + 10, P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy, ad, ae)
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 20, P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy)
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx + 10), CSng(P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy), ad, ae)
+            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 20, CSng(P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy))
             ad = P1.ClientRectangle.Width - 20
             ae = P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 25, P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy - 5)
+            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 25, CSng(P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy - 5))
             ad = P1.ClientRectangle.Width - 25
             ae = P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy - 5
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 15, P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy + 5)
+            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 15, CSng(P1.ClientRectangle.Height / 2 - Val(Text1(24).Text) * qsc / 2 + sy + 5))
 
             ad = P1.ClientRectangle.Width - 10
             ae = P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy
-            g.DrawLine(pen1, P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx + 10, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy, ad, ae)
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 20, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy)
+            g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 + Val(Text1(23).Text) * qsc / 2 + sx + 10), CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy), ad, ae)
+            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 20, CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy))
             ad = P1.ClientRectangle.Width - 20
             ae = P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 25, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy - 5)
+            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 25, CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy - 5))
             ad = P1.ClientRectangle.Width - 25
             ae = P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy - 5
-            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 15, P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy + 5)
+            g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width - 15, CSng(P1.ClientRectangle.Height / 2 + Val(Text1(24).Text) * qsc / 2 + sy + 5))
 
             'размерные линии
             ad = P1.ClientRectangle.Width - 10
@@ -1369,27 +1369,27 @@ Partial Friend Class prodav
             If Check3.CheckState = 1 Then
                 ad = P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx
                 ae = 30
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx, 10, ad, ae)
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx, 20)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx), 10, ad, ae)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx), 20)
                 ad = P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + sx
                 ae = 20
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + 5 + sx, 15)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + 5 + sx), 15)
                 ad = P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 + 5 + sx
                 ae = 15
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 - 5 + sx, 25)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - lx / 1000 * qsc / 2 - 5 + sx), 25)
 
                 ad = P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx
                 ae = 30
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx, 10, ad, ae)
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx, 20)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx), 10, ad, ae)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx), 20)
                 ad = P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + sx
                 ae = 20
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5 + sx, 15)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5 + sx), 15)
                 ad = P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5 + sx
                 ae = 15
-                g.DrawLine(pen1, ad, ae, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 - 5 + sx, 25)
+                g.DrawLine(pen1, ad, ae, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 - 5 + sx), 25)
 
-                g.DrawLine(pen1, P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5 + sx, 20, 10, 20)
+                g.DrawLine(pen1, CSng(P1.ClientRectangle.Width / 2 - (lx / 1000 - Val(Text9.Text) * 2 / 1000) * qsc / 2 + 5 + sx), 20, 10, 20)
                 g.DrawString("a", f, Brushes.Black, 15, 0)
             End If
         End If

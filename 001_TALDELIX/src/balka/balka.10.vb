@@ -57,8 +57,8 @@ Partial Friend Class balka
             If sterv < sh Then sh = sterv
             ' h runs horizontally and b vertically. All offsets below use b for the vertical
             ' position of the bar rows.
-            Graf1.FillRectangle(B1, (P1.Width / 2) - (h * sh / 2), (P1.Height / 2) - (b * sh / 2), h * sh, b * sh)
-            Graf1.DrawRectangle(pen1, (P1.Width / 2) - (h * sh / 2), (P1.Height / 2) - (b * sh / 2), h * sh, b * sh)
+            Graf1.FillRectangle(B1, CSng((P1.Width / 2) - (h * sh / 2)), CSng((P1.Height / 2) - (b * sh / 2)), CSng(h * sh), CSng(b * sh))
+            Graf1.DrawRectangle(pen1, CSng((P1.Width / 2) - (h * sh / 2)), CSng((P1.Height / 2) - (b * sh / 2)), CSng(h * sh), CSng(b * sh))
             If kot = 2 Then 'задание размеров сечения
                 Graf1.DrawString(Format(Val(Text1(1).Text), "0.00") & "м", str2, Brushes.Black, CInt((P1.Width / 2) - 250), CInt((P1.Height / 2) - (b * sh / 2) + 50))
                 Graf1.DrawString(Format(Val(Text1(0).Text), "0.00") & "м", str2, Brushes.Black, CInt((P1.Width / 2) - (h * sh / 2) + 50), CInt((P1.Height / 2) - 100))
@@ -78,31 +78,31 @@ Partial Friend Class balka
             sh = (P1.Width - 30) / hh
             sterv = (P1.Height - 30) / b
             If sterv < sh Then sh = sterv
-            Graf1.FillRectangle(B1, (P1.Width / 2) - (h * sh / 2), (P1.Height / 2) - (b * sh / 2), h * sh, b * sh)
-            Graf1.DrawRectangle(pen1, (P1.Width / 2) - (h * sh / 2), (P1.Height / 2) - (b * sh / 2), h * sh, b * sh)
+            Graf1.FillRectangle(B1, CSng((P1.Width / 2) - (h * sh / 2)), CSng((P1.Height / 2) - (b * sh / 2)), CSng(h * sh), CSng(b * sh))
+            Graf1.DrawRectangle(pen1, CSng((P1.Width / 2) - (h * sh / 2)), CSng((P1.Height / 2) - (b * sh / 2)), CSng(h * sh), CSng(b * sh))
             If _Toolbar4_Button2.Checked = True Then 'Тавр
-                Graf1.FillRectangle(B1, (P1.Width / 2) - (h4 * sh / 2), (P1.Height / 2) + (((b / 2) - jh1) * sh), h4 * sh, jh1 * sh)
-                Graf1.DrawRectangle(pen1, (P1.Width / 2) - (h4 * sh / 2), (P1.Height / 2) + (((b / 2) - jh1) * sh), h4 * sh, jh1 * sh)
-                Graf1.FillRectangle(B1, (P1.Width / 2) - (h5 * sh / 2), (P1.Height / 2) - (b * sh / 2), h5 * sh, (b - jh1 - jh0) * sh)
-                Graf1.DrawRectangle(pen1, (P1.Width / 2) - (h5 * sh / 2), (P1.Height / 2) - (b * sh / 2), h5 * sh, (b - jh1 - jh0) * sh)
+                Graf1.FillRectangle(B1, CSng((P1.Width / 2) - (h4 * sh / 2)), CSng((P1.Height / 2) + (((b / 2) - jh1) * sh)), CSng(h4 * sh), CSng(jh1 * sh))
+                Graf1.DrawRectangle(pen1, CSng((P1.Width / 2) - (h4 * sh / 2)), CSng((P1.Height / 2) + (((b / 2) - jh1) * sh)), CSng(h4 * sh), CSng(jh1 * sh))
+                Graf1.FillRectangle(B1, CSng((P1.Width / 2) - (h5 * sh / 2)), CSng((P1.Height / 2) - (b * sh / 2)), CSng(h5 * sh), CSng((b - jh1 - jh0) * sh))
+                Graf1.DrawRectangle(pen1, CSng((P1.Width / 2) - (h5 * sh / 2)), CSng((P1.Height / 2) - (b * sh / 2)), CSng(h5 * sh), CSng((b - jh1 - jh0) * sh))
                 pen1.Color = ColorTranslator.FromOle(RGB(255, 255, 192))
                 ' Refills the web interior 1 px inside its outline. This paints over the flange
                 ' outlines where they cross the web, so web and flange read as one outline.
-                Graf1.FillRectangle(B1, (P1.Width / 2) - (h * sh / 2) + 1, (P1.Height / 2) - (b * sh / 2) + 1, h * sh - 2, b * sh - 2)
+                Graf1.FillRectangle(B1, CSng((P1.Width / 2) - (h * sh / 2) + 1), CSng((P1.Height / 2) - (b * sh / 2) + 1), CSng(h * sh - 2), CSng(b * sh - 2))
                 pen1.Color = Color.Black
             End If
             If _Toolbar4_Button3.Checked = True Then 'двутавр
-                Graf1.FillRectangle(B1, (P1.Width / 2) - (h5 * sh / 2), (P1.Height / 2) - (b * sh / 2), h5 * sh, (b - jh0) * sh)
-                Graf1.DrawRectangle(pen1, (P1.Width / 2) - (h5 * sh / 2), (P1.Height / 2) - (b * sh / 2), h5 * sh, (b - jh0) * sh)
+                Graf1.FillRectangle(B1, CSng((P1.Width / 2) - (h5 * sh / 2)), CSng((P1.Height / 2) - (b * sh / 2)), CSng(h5 * sh), CSng((b - jh0) * sh))
+                Graf1.DrawRectangle(pen1, CSng((P1.Width / 2) - (h5 * sh / 2)), CSng((P1.Height / 2) - (b * sh / 2)), CSng(h5 * sh), CSng((b - jh0) * sh))
                 pen1.Color = ColorTranslator.FromOle(RGB(255, 255, 192))
-                Graf1.FillRectangle(B1, (P1.Width / 2) - (h * sh / 2) + 1, (P1.Height / 2) - (b * sh / 2) + 1, h * sh - 2, b * sh - 2)
+                Graf1.FillRectangle(B1, CSng((P1.Width / 2) - (h * sh / 2) + 1), CSng((P1.Height / 2) - (b * sh / 2) + 1), CSng(h * sh - 2), CSng(b * sh - 2))
                 pen1.Color = Color.Black
             End If
             If _Toolbar4_Button4.Checked = True Then 'швеллер
-                Graf1.FillRectangle(B1, (P1.Width / 2) - (h4 * sh / 2), (P1.Height / 2) + (((b / 2) - (b - jh0)) * sh), h4 * sh, (b - jh0) * sh)
-                Graf1.DrawRectangle(pen1, (P1.Width / 2) - (h4 * sh / 2), (P1.Height / 2) + (((b / 2) - (b - jh0)) * sh), h4 * sh, (b - jh0) * sh)
+                Graf1.FillRectangle(B1, CSng((P1.Width / 2) - (h4 * sh / 2)), CSng((P1.Height / 2) + (((b / 2) - (b - jh0)) * sh)), CSng(h4 * sh), CSng((b - jh0) * sh))
+                Graf1.DrawRectangle(pen1, CSng((P1.Width / 2) - (h4 * sh / 2)), CSng((P1.Height / 2) + (((b / 2) - (b - jh0)) * sh)), CSng(h4 * sh), CSng((b - jh0) * sh))
                 pen1.Color = ColorTranslator.FromOle(RGB(255, 255, 192))
-                Graf1.FillRectangle(B1, (P1.Width / 2) - (h * sh / 2) + 1, (P1.Height / 2) - (b * sh / 2) + 1, h * sh - 2, b * sh - 2)
+                Graf1.FillRectangle(B1, CSng((P1.Width / 2) - (h * sh / 2) + 1), CSng((P1.Height / 2) - (b * sh / 2) + 1), CSng(h * sh - 2), CSng(b * sh - 2))
                 pen1.Color = Color.Black
             End If
             ' Shaped sections never show the compressed zone.
@@ -135,8 +135,8 @@ Partial Friend Class balka
             pen1.Width = 2
             B1.Color = ColorTranslator.FromOle(RGB(255, 255, 128))
             If qrx > 0 And qrx < b Then
-                Graf1.FillRectangle(B1, (P1.Width / 2) - (h * sh / 2), (P1.Height / 2) - (b * sh / 2), h * sh, qrx * sh)
-                Graf1.DrawRectangle(pen1, (P1.Width / 2) - (h * sh / 2), (P1.Height / 2) - (b * sh / 2), h * sh, qrx * sh)
+                Graf1.FillRectangle(B1, CSng((P1.Width / 2) - (h * sh / 2)), CSng((P1.Height / 2) - (b * sh / 2)), CSng(h * sh), CSng(qrx * sh))
+                Graf1.DrawRectangle(pen1, CSng((P1.Width / 2) - (h * sh / 2)), CSng((P1.Height / 2) - (b * sh / 2)), CSng(h * sh), CSng(qrx * sh))
             End If
         End If
         '=========================================================================================================
@@ -206,14 +206,14 @@ Partial Friend Class balka
                     B1.Color = Color.Blue
                 End If
                 If kfig = 1 Then
-                    Graf1.FillEllipse(B1, (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh, qrdn * sh, qrdn * sh)
-                    Graf1.DrawEllipse(pen1, (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh, qrdn * sh, qrdn * sh)
+                    Graf1.FillEllipse(B1, CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
+                    Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
                 End If
                 pen1.Color = Color.Black
                 If (qrkn = qrkv Or krzv = 1) And kxm > 0 And ivn = 0 Then 'лестничка 
-                    If qrkp = 1 Then Graf1.DrawLine(pen1, (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig), (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) - (((b / 2) - dl1) * sh * kfig))
-                    If qrkp >= 2 Then Graf1.DrawLine(pen1, (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig), (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) - (((b / 2) - dl1) * sh * kfig))
-                    If qrkp >= 2 Then Graf1.DrawLine(pen1, (P1.Width / 2) + (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig), (P1.Width / 2) + (qrdn / 2) * sh, (P1.Height / 2) - (((b / 2) - dl1) * sh) * kfig)
+                    If qrkp = 1 Then Graf1.DrawLine(pen1, CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)), CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) - (((b / 2) - dl1) * sh * kfig)))
+                    If qrkp >= 2 Then Graf1.DrawLine(pen1, CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)), CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) - (((b / 2) - dl1) * sh * kfig)))
+                    If qrkp >= 2 Then Graf1.DrawLine(pen1, CSng((P1.Width / 2) + (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)), CSng((P1.Width / 2) + (qrdn / 2) * sh), CSng((P1.Height / 2) - (((b / 2) - dl1) * sh) * kfig))
                 End If
             End If
             ' Odd count: one centre bar plus (n-1)/2 pairs at ±krs1·i. Example: n = 5, krs1 = 5
@@ -225,19 +225,19 @@ Partial Friend Class balka
                     pen1.Color = Color.Blue
                     B1.Color = Color.Blue
                 End If
-                Graf1.FillEllipse(B1, (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh, qrdn * sh, qrdn * sh)
-                Graf1.DrawEllipse(pen1, (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh, qrdn * sh, qrdn * sh)
+                Graf1.FillEllipse(B1, CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
+                Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
                 pen1.Color = Color.Black
                 ' Legs at the centre bar use up the count first. One leg is drawn when qrkp equals
                 ' n (welded) or 2n-1 (bent). Two legs are drawn when a bent count reaches 2n.
                 If (qrkn = qrkv Or krzv = 1) And qrkp > 0 And ivn = 0 Then 'лестничка
                     If (qrkp = qrkn * 2 - 1 And rgh.Checked = True) Or (qrkp = qrkn And rsh.Checked = True) Then
-                        Graf1.DrawLine(pen1, (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig), (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) - (((b / 2) - dl1) * sh * kfig))
+                        Graf1.DrawLine(pen1, CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)), CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) - (((b / 2) - dl1) * sh * kfig)))
                         kxm = kxm - 1
                     End If
                     If qrkp >= qrkn * 2 And rgh.Checked = True Then
-                        Graf1.DrawLine(pen1, (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig), (P1.Width / 2) - (qrdn / 2) * sh, (P1.Height / 2) - (((b / 2) - dl1) * sh * kfig))
-                        Graf1.DrawLine(pen1, (P1.Width / 2) + (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig), (P1.Width / 2) + (qrdn / 2) * sh, (P1.Height / 2) - (((b / 2) - dl1) * sh * kfig))
+                        Graf1.DrawLine(pen1, CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)), CSng((P1.Width / 2) - (qrdn / 2) * sh), CSng((P1.Height / 2) - (((b / 2) - dl1) * sh * kfig)))
+                        Graf1.DrawLine(pen1, CSng((P1.Width / 2) + (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)), CSng((P1.Width / 2) + (qrdn / 2) * sh), CSng((P1.Height / 2) - (((b / 2) - dl1) * sh * kfig)))
                         kxm = kxm - 2
                     End If
                 End If
@@ -248,10 +248,10 @@ Partial Friend Class balka
                         pen1.Color = Color.Blue
                         B1.Color = Color.Blue
                     End If
-                    Graf1.FillEllipse(B1, (P1.Width / 2) - (krs1 * i * sh) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh, qrdn * sh, qrdn * sh)
-                    Graf1.DrawEllipse(pen1, (P1.Width / 2) - (krs1 * i * sh) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh, qrdn * sh, qrdn * sh)
-                    Graf1.FillEllipse(B1, (P1.Width / 2) + (krs1 * i * sh) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh, qrdn * sh, qrdn * sh)
-                    Graf1.DrawEllipse(pen1, (P1.Width / 2) + (krs1 * i * sh) - (qrdn / 2) * sh, (P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh, qrdn * sh, qrdn * sh)
+                    Graf1.FillEllipse(B1, CSng((P1.Width / 2) - (krs1 * i * sh) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
+                    Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) - (krs1 * i * sh) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
+                    Graf1.FillEllipse(B1, CSng((P1.Width / 2) + (krs1 * i * sh) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
+                    Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) + (krs1 * i * sh) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (((b / 2) - dl) * sh * kfig) - (qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
                     pen1.Color = Color.Black
                 Next
                 If (qrkn = qrkv Or krzv = 1) And kxm > 0 And ivn = 0 Then 'лестничка
@@ -259,19 +259,19 @@ Partial Friend Class balka
                     ' Each leg runs from the qrkn bar at krs1·i to the qrkv bar at krs0·i, so it
                     ' slants when the two pitches differ.
                     For i = (qrkn - 1) / 2 To 1 Step -1
-                        Graf1.DrawLine(pen1, (P1.Width / 2) - (krs1 * i * sh) - (qrdn / 2) * sh, (P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh)), (P1.Width / 2) - (krs0 * i * sh) - (qrdn / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh))
+                        Graf1.DrawLine(pen1, CSng((P1.Width / 2) - (krs1 * i * sh) - (qrdn / 2) * sh), CSng((P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh))), CSng((P1.Width / 2) - (krs0 * i * sh) - (qrdn / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh)))
                         kxm = kxm - 1
                         If kxm = 0 Then Exit For
-                        Graf1.DrawLine(pen1, (P1.Width / 2) + (krs1 * i * sh) + (qrdn / 2) * sh, (P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh)), (P1.Width / 2) + (krs0 * i * sh) + (qrdn / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh))
+                        Graf1.DrawLine(pen1, CSng((P1.Width / 2) + (krs1 * i * sh) + (qrdn / 2) * sh), CSng((P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh))), CSng((P1.Width / 2) + (krs0 * i * sh) + (qrdn / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh)))
                         ' With bent stirrups the outermost pair also gets a closed rectangle
                         ' around both rows.
                         If i = (qrkn - 1) / 2 And rgh.Checked = True Then 'дополнение к вертикальным стержням
                             rusk = 1
                             If kfig = 1 Then
-                                Graf1.DrawRectangle(pen1, (P1.Width / 2) - (krs1 * i * sh) - (qrdn / 2) * sh, (P1.Height / 2) - (((b / 2) - dl1) * sh) - (qrdv / 2) * sh, 2 * CInt(krs1 * i * sh + (qrdn / 2) * sh), ((b / 2) - dl1) * sh + (qrdv / 2) * sh + ((b / 2) - dl) * sh + (qrdn / 2) * sh)
+                                Graf1.DrawRectangle(pen1, CSng((P1.Width / 2) - (krs1 * i * sh) - (qrdn / 2) * sh), CSng((P1.Height / 2) - (((b / 2) - dl1) * sh) - (qrdv / 2) * sh), 2 * CInt(krs1 * i * sh + (qrdn / 2) * sh), CSng(((b / 2) - dl1) * sh + (qrdv / 2) * sh + ((b / 2) - dl) * sh + (qrdn / 2) * sh))
                             End If
                             If kfig = -1 Then
-                                Graf1.DrawRectangle(pen1, (P1.Width / 2) - (krs1 * i * sh) - (qrdn / 2) * sh, (P1.Height / 2) - (((b / 2) - dl) * sh) - (qrdn / 2) * sh, (krs1 * i * sh) + (qrdn / 2) * sh + ((krs0 * i * sh) + (qrdn / 2) * sh), ((b / 2) - dl1) * sh + (qrdv / 2) * sh + ((b / 2) - dl) * sh + (qrdn / 2) * sh)
+                                Graf1.DrawRectangle(pen1, CSng((P1.Width / 2) - (krs1 * i * sh) - (qrdn / 2) * sh), CSng((P1.Height / 2) - (((b / 2) - dl) * sh) - (qrdn / 2) * sh), CSng((krs1 * i * sh) + (qrdn / 2) * sh + ((krs0 * i * sh) + (qrdn / 2) * sh)), CSng(((b / 2) - dl1) * sh + (qrdv / 2) * sh + ((b / 2) - dl) * sh + (qrdn / 2) * sh))
                             End If
                             sys9 = sys8
                             rusk = 0
@@ -284,10 +284,10 @@ Partial Friend Class balka
                     ' Second pass, from the inner pair outward, on the other side of each bar. It
                     ' is reached only when legs remain after one leg per bar.
                     For i = 1 To (qrkn - 1) / 2 Step 1
-                        Graf1.DrawLine(pen1, (P1.Width / 2) - (krs1 * i * sh) + ((qrdn / 2) * sh), (P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh)), (P1.Width / 2) - (krs0 * i * sh) + ((qrdn / 2) * sh), (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) + (qrdv / 2) * sh))
+                        Graf1.DrawLine(pen1, CSng((P1.Width / 2) - (krs1 * i * sh) + ((qrdn / 2) * sh)), CSng((P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh))), CSng((P1.Width / 2) - (krs0 * i * sh) + ((qrdn / 2) * sh)), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) + (qrdv / 2) * sh)))
                         kxm = kxm - 1
                         If kxm = 0 Then Exit For
-                        Graf1.DrawLine(pen1, (P1.Width / 2) + (krs1 * i * sh) - ((qrdn / 2) * sh), (P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh)), (P1.Width / 2) + (krs0 * i * sh) - ((qrdn / 2) * sh), (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh))
+                        Graf1.DrawLine(pen1, CSng((P1.Width / 2) + (krs1 * i * sh) - ((qrdn / 2) * sh)), CSng((P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh))), CSng((P1.Width / 2) + (krs0 * i * sh) - ((qrdn / 2) * sh)), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh)))
                         kxm = kxm - 1
                         If kxm = 0 Then Exit For
                     Next
@@ -303,10 +303,10 @@ Partial Friend Class balka
                     B1.Color = Color.Blue
                 End If
                 For i = 1 To qrkn / 2 Step 1
-                    Graf1.FillEllipse(B1, CInt((P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh) - CInt((qrdn / 2) * sh), CInt((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)) - CInt((qrdn / 2) * sh), qrdn * sh, qrdn * sh)
-                    Graf1.DrawEllipse(pen1, CInt((P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh) - CInt((qrdn / 2) * sh), CInt((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)) - CInt((qrdn / 2) * sh), qrdn * sh, qrdn * sh)
-                    Graf1.FillEllipse(B1, CInt((P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh) - CInt((qrdn / 2) * sh), CInt((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)) - CInt((qrdn / 2) * sh), qrdn * sh, qrdn * sh)
-                    Graf1.DrawEllipse(pen1, CInt((P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh) - CInt((qrdn / 2) * sh), CInt((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)) - CInt((qrdn / 2) * sh), qrdn * sh, qrdn * sh)
+                    Graf1.FillEllipse(B1, CInt((P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh) - CInt((qrdn / 2) * sh), CInt((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)) - CInt((qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
+                    Graf1.DrawEllipse(pen1, CInt((P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh) - CInt((qrdn / 2) * sh), CInt((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)) - CInt((qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
+                    Graf1.FillEllipse(B1, CInt((P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh) - CInt((qrdn / 2) * sh), CInt((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)) - CInt((qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
+                    Graf1.DrawEllipse(pen1, CInt((P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh) - CInt((qrdn / 2) * sh), CInt((P1.Height / 2) + (((b / 2) - dl) * sh * kfig)) - CInt((qrdn / 2) * sh), CSng(qrdn * sh), CSng(qrdn * sh))
                 Next
                 pen1.Color = Color.Black
             End If
@@ -315,17 +315,17 @@ Partial Friend Class balka
             ' instead.
             If (qrkn = qrkv Or krzv = 1) And kxm > 0 And ivn = 0 Then 'лестничка 
                 For i = qrkn / 2 To 1 Step -1
-                    Graf1.DrawLine(pen1, (P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh, (P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh)), (P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh))
+                    Graf1.DrawLine(pen1, CSng((P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh), CSng((P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh))), CSng((P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh)))
                     kxm = kxm - 1
                     If kxm = 0 Then Exit For
-                    Graf1.DrawLine(pen1, (P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh, (P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh)), (P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh))
+                    Graf1.DrawLine(pen1, CSng((P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh), CSng((P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh))), CSng((P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh)))
                     If i = qrkn / 2 And rgh.Checked = True Then 'дополнение к вертикальным стержням
                         rusk = 1
                         If kfig = 1 Then
-                            Graf1.DrawRectangle(pen1, (P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh, (P1.Height / 2) - (((b / 2) - dl1) * sh) - (qrdv / 2) * sh, 2 * CInt((krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh), ((b / 2) - dl1) * sh + (qrdv / 2) * sh + ((b / 2) - dl) * sh + (qrdn / 2) * sh)
+                            Graf1.DrawRectangle(pen1, CSng((P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh), CSng((P1.Height / 2) - (((b / 2) - dl1) * sh) - (qrdv / 2) * sh), 2 * CInt((krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh), CSng(((b / 2) - dl1) * sh + (qrdv / 2) * sh + ((b / 2) - dl) * sh + (qrdn / 2) * sh))
                         End If
                         If kfig = -1 Then
-                            Graf1.DrawRectangle(pen1, (P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh, (P1.Height / 2) - (((b / 2) - dl) * sh) + (qrdn / 2) * sh, 2 * CInt((krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh), ((b / 2) - dl1) * sh + (qrdv / 2) * sh + ((b / 2) - dl) * sh + (qrdn / 2) * sh)
+                            Graf1.DrawRectangle(pen1, CSng((P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh), CSng((P1.Height / 2) - (((b / 2) - dl) * sh) + (qrdn / 2) * sh), 2 * CInt((krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh), CSng(((b / 2) - dl1) * sh + (qrdv / 2) * sh + ((b / 2) - dl) * sh + (qrdn / 2) * sh))
                         End If
                         rusk = 0
                     End If
@@ -339,10 +339,10 @@ Partial Friend Class balka
                 ' Second pass for even counts, outward from the centre, with legs on the inner
                 ' side of each bar.
                 For i = 1 To qrkn / 2 Step 1
-                    Graf1.DrawLine(pen1, (P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh, (P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh)), (P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh))
+                    Graf1.DrawLine(pen1, CSng((P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh), CSng((P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh))), CSng((P1.Width / 2) - (krs1 / 2 + krs1 * (i - 1)) * sh + (qrdn / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh)))
                     kxm = kxm - 1
                     If kxm = 0 Then Exit For
-                    Graf1.DrawLine(pen1, (P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh, (P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh)), (P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh))
+                    Graf1.DrawLine(pen1, CSng((P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh), CSng((P1.Height / 2) + (kfig * ((((b / 2) - dl) * sh) + (qrdn / 2) * sh))), CSng((P1.Width / 2) + (krs1 / 2 + krs1 * (i - 1)) * sh - (qrdn / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh) - (qrdv / 2) * sh)))
                     kxm = kxm - 1
                     If kxm = 0 Then Exit For
                 Next
@@ -375,8 +375,8 @@ Partial Friend Class balka
                 End If
                 ' The qrkv row is offset by -kfig, so it always sits on the edge opposite the qrkn
                 ' row.
-                Graf1.FillEllipse(B1, (P1.Width / 2) - (qrdv / 2) * sh, (P1.Height / 2) - (kfig * (((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                Graf1.DrawEllipse(pen1, (P1.Width / 2) - (qrdv / 2) * sh, (P1.Height / 2) - (kfig * (((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
+                Graf1.FillEllipse(B1, CSng((P1.Width / 2) - (qrdv / 2) * sh), CSng((P1.Height / 2) - (kfig * (((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) - (qrdv / 2) * sh), CSng((P1.Height / 2) - (kfig * (((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
                 pen1.Color = Color.Black
             End If
             If qrkv > 1 And qrkv / 2 <> Int(qrkv / 2) Then 'расстановка стержней в один ряд при n=3,5 и т.д.
@@ -386,13 +386,13 @@ Partial Friend Class balka
                     pen1.Color = Color.Blue
                     B1.Color = Color.Blue
                 End If
-                Graf1.FillEllipse(B1, (P1.Width / 2) - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                Graf1.DrawEllipse(pen1, (P1.Width / 2) - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
+                Graf1.FillEllipse(B1, CSng((P1.Width / 2) - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
                 For i = 1 To (qrkv - 1) / 2 Step 1
-                    Graf1.FillEllipse(B1, (P1.Width / 2) - (krs0 * i * sh) - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                    Graf1.DrawEllipse(pen1, (P1.Width / 2) - (krs0 * i * sh) - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                    Graf1.FillEllipse(B1, (P1.Width / 2) + (krs0 * i * sh) - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                    Graf1.DrawEllipse(pen1, (P1.Width / 2) + (krs0 * i * sh) - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
+                    Graf1.FillEllipse(B1, CSng((P1.Width / 2) - (krs0 * i * sh) - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                    Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) - (krs0 * i * sh) - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                    Graf1.FillEllipse(B1, CSng((P1.Width / 2) + (krs0 * i * sh) - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                    Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) + (krs0 * i * sh) - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
                 Next
                 pen1.Color = Color.Black
             End If
@@ -404,10 +404,10 @@ Partial Friend Class balka
                     B1.Color = Color.Blue
                 End If
                 For i = 1 To qrkv / 2 Step 1
-                    Graf1.FillEllipse(B1, (P1.Width / 2) - (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                    Graf1.DrawEllipse(pen1, (P1.Width / 2) - (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                    Graf1.FillEllipse(B1, (P1.Width / 2) + (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                    Graf1.DrawEllipse(pen1, (P1.Width / 2) + (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
+                    Graf1.FillEllipse(B1, CSng((P1.Width / 2) - (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                    Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) - (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                    Graf1.FillEllipse(B1, CSng((P1.Width / 2) + (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                    Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) + (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
                 Next
                 pen1.Color = Color.Black
             End If
@@ -431,12 +431,12 @@ prodva: '*****************без вставки угловых стержней*
                 B1.Color = Color.Blue
             End If
             For i = (qrkn - 1) / 2 To 1 Step -1
-                Graf1.FillEllipse(B1, (P1.Width / 2) - (krs0 * i * sh) - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                Graf1.DrawEllipse(pen1, (P1.Width / 2) - (krs0 * i * sh) - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
+                Graf1.FillEllipse(B1, CSng((P1.Width / 2) - (krs0 * i * sh) - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) - (krs0 * i * sh) - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
                 kxm = kxm - 1
                 If kxm = 0 Then Exit For
-                Graf1.FillEllipse(B1, (P1.Width / 2) + (krs0 * i * sh) - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                Graf1.DrawEllipse(pen1, (P1.Width / 2) + (krs0 * i * sh) - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
+                Graf1.FillEllipse(B1, CSng((P1.Width / 2) + (krs0 * i * sh) - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) + (krs0 * i * sh) - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
                 kxm = kxm - 1
                 If kxm = 0 Then Exit For
             Next
@@ -450,13 +450,13 @@ prodva: '*****************без вставки угловых стержней*
                 B1.Color = Color.Blue
             End If
             For i = (qrkn) / 2 To 1 Step -1
-                Graf1.FillEllipse(B1, (P1.Width / 2) - (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                Graf1.DrawEllipse(pen1, (P1.Width / 2) - (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
+                Graf1.FillEllipse(B1, CSng((P1.Width / 2) - (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) - (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
                 kxm = kxm - 1
                 sys9 = sys8
                 If kxm = 0 Then Exit For
-                Graf1.FillEllipse(B1, (P1.Width / 2) + (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
-                Graf1.DrawEllipse(pen1, (P1.Width / 2) + (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh, (P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh, qrdv * sh, qrdv * sh)
+                Graf1.FillEllipse(B1, CSng((P1.Width / 2) + (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
+                Graf1.DrawEllipse(pen1, CSng((P1.Width / 2) + (krs0 / 2 + krs0 * (i - 1)) * sh - (qrdv / 2) * sh), CSng((P1.Height / 2) - kfig * ((((b / 2) - dl1) * sh)) - (qrdv / 2) * sh), CSng(qrdv * sh), CSng(qrdv * sh))
                 kxm = kxm - 1
                 If kxm = 0 Then Exit For
             Next

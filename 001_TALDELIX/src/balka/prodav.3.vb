@@ -76,13 +76,13 @@ GoTo mm777b
 ElseIf Math.Abs(Val(f_otv.Text2.Text)) - Val(f_otv.Text4.Text) / 2 > 0 Then
 xxx1 = P3.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * mashz / 2 + Math.Abs(Val(f_otv.Text1.Text)) / 1000 * qsc
 yyy1 = P3.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * mashz / 2 - Math.Abs(Val(f_otv.Text2.Text)) / 1000 * mashz
-Graf23.DrawLine(pen1, P3.ClientRectangle.Width / 2, P3.ClientRectangle.Height / 2, xxx1, yyy1)
+Graf23.DrawLine(pen1, CSng(P3.ClientRectangle.Width / 2), CSng(P3.ClientRectangle.Height / 2), xxx1, yyy1)
 End If
 
 If Math.Abs(Val(f_otv.Text2.Text)) - Val(f_otv.Text4.Text) / 2 <= 0 Then
 xxx1 = P3.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * mashz / 2 + Math.Abs(Val(f_otv.Text1.Text)) / 1000 * mashz
 yyy1 = P3.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * mashz / 2 - Math.Abs(Val(f_otv.Text2.Text)) / 1000 * mashz
-Graf23.DrawLine(pen1, P3.ClientRectangle.Width / 2, P3.ClientRectangle.Height / 2, xxx1, yyy1)
+Graf23.DrawLine(pen1, CSng(P3.ClientRectangle.Width / 2), CSng(P3.ClientRectangle.Height / 2), xxx1, yyy1)
 End If
 ' dxxx1/dyyy1 and dxxx2/dyyy2 are the screen offsets from the column centre to the two opening
 ' corners that bound the shadow on the contour. Screen y grows downward, which is why the offsets
@@ -94,13 +94,13 @@ dyyy1 = yyy1 - P3.ClientRectangle.Height / 2
 If Math.Abs(Val(f_otv.Text2.Text)) + Val(f_otv.Text4.Text) / 2 > 0 Then
 xxx1 = P3.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * mashz / 2 + Math.Abs(Val(f_otv.Text1.Text)) / 1000 * mashz
 yyy1 = P3.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * mashz / 2 - Math.Abs(Val(f_otv.Text2.Text)) / 1000 * mashz
-Graf23.DrawLine(pen1, P3.ClientRectangle.Width / 2, P3.ClientRectangle.Height / 2, xxx1, yyy1)
+Graf23.DrawLine(pen1, CSng(P3.ClientRectangle.Width / 2), CSng(P3.ClientRectangle.Height / 2), xxx1, yyy1)
 End If
 
 If Math.Abs(Val(f_otv.Text2.Text)) + Val(f_otv.Text4.Text) / 2 <= 0 Then
 xxx1 = P3.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * mashz / 2 + Math.Abs(Val(f_otv.Text1.Text)) / 1000 * mashz
 yyy1 = P3.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * mashz / 2 - Math.Abs(Val(f_otv.Text2.Text)) / 1000 * mashz
-Graf23.DrawLine(pen1, P3.ClientRectangle.Width / 2, P3.ClientRectangle.Height / 2, xxx1, yyy1)
+Graf23.DrawLine(pen1, CSng(P3.ClientRectangle.Width / 2), CSng(P3.ClientRectangle.Height / 2), xxx1, yyy1)
 End If
 dxxx2 = xxx1 - P3.ClientRectangle.Width / 2
 dyyy2 = yyy1 - P3.ClientRectangle.Height / 2
@@ -147,13 +147,13 @@ mm777b:
 If Math.Abs(Val(f_otv.Text1.Text)) + Val(f_otv.Text3.Text) / 2 > 0 Then
 xxx1 = P3.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * mashz / 2 + Math.Abs(Val(f_otv.Text1.Text)) / 1000 * mashz
 yyy1 = P3.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * mashz / 2 - Math.Abs(Val(f_otv.Text2.Text)) / 1000 * mashz
-Graf23.DrawLine(pen1, P3.ClientRectangle.Width / 2, P3.ClientRectangle.Height / 2, xxx1, yyy1)
+Graf23.DrawLine(pen1, CSng(P3.ClientRectangle.Width / 2), CSng(P3.ClientRectangle.Height / 2), xxx1, yyy1)
 End If
 
 If Math.Abs(Val(f_otv.Text1.Text)) + Val(f_otv.Text3.Text) / 2 <= 0 Then
 xxx1 = P3.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * mashz / 2 + Math.Abs(Val(f_otv.Text1.Text)) / 1000 * mashz
 yyy1 = P3.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * mashz / 2 - Math.Abs(Val(f_otv.Text2.Text)) / 1000 * mashz
-Graf23.DrawLine(pen1, P3.ClientRectangle.Width / 2, P3.ClientRectangle.Height / 2, xxx1, yyy1)
+Graf23.DrawLine(pen1, CSng(P3.ClientRectangle.Width / 2), CSng(P3.ClientRectangle.Height / 2), xxx1, yyy1)
 End If
 ' The opening lies beyond the support along y, so x and y are swapped here. The formulas below
 ' then reuse the same shape with A and B exchanged.
@@ -163,13 +163,13 @@ dxxx1 = yyy1 - P3.ClientRectangle.Height / 2
 If Math.Abs(Val(f_otv.Text1.Text)) - Val(f_otv.Text3.Text) / 2 > 0 Then
 xxx1 = P3.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * mashz / 2 + Math.Abs(Val(f_otv.Text1.Text)) / 1000 * mashz
 yyy1 = P3.ClientRectangle.Height / 2 - Val(f_otv.Text4.Text) / 1000 * mashz / 2 - Math.Abs(Val(f_otv.Text2.Text)) / 1000 * mashz
-Graf23.DrawLine(pen1, P3.ClientRectangle.Width / 2, P3.ClientRectangle.Height / 2, xxx1, yyy1)
+Graf23.DrawLine(pen1, CSng(P3.ClientRectangle.Width / 2), CSng(P3.ClientRectangle.Height / 2), xxx1, yyy1)
 End If
 
 If Math.Abs(Val(f_otv.Text1.Text)) - Val(f_otv.Text3.Text) / 2 <= 0 Then
 xxx1 = P3.ClientRectangle.Width / 2 - Val(f_otv.Text3.Text) / 1000 * mashz / 2 + Math.Abs(Val(f_otv.Text1.Text)) / 1000 * mashz
 yyy1 = P3.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * mashz / 2 - Math.Abs(Val(f_otv.Text2.Text)) / 1000 * mashz
-Graf23.DrawLine(pen1, P3.ClientRectangle.Width / 2, P3.ClientRectangle.Height / 2, xxx1, yyy1)
+Graf23.DrawLine(pen1, CSng(P3.ClientRectangle.Width / 2), CSng(P3.ClientRectangle.Height / 2), xxx1, yyy1)
 End If
 dyyy2 = xxx1 - P3.ClientRectangle.Width / 2
 dxxx2 = yyy1 - P3.ClientRectangle.Height / 2
