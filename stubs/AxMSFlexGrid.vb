@@ -110,12 +110,12 @@ Namespace AxMSFlexGridLib
 			End Set
 		End Property
 
-		' A bitmap of the grid as it shows.
+		' A bitmap of the whole grid, every row.
 		Public ReadOnly Property Picture As Image
 			Get
-				Dim b As New Bitmap(Math.Max(Width, 1), Math.Max(Height, 1))
+				Dim b As New Bitmap(CellsWidth, Rows * RowHeight + 1)
 				Using g As Graphics = Graphics.FromImage(b)
-					PaintCells(g)
+					PaintCells(g, b.Height, 0)
 				End Using
 				Return b
 			End Get
@@ -127,15 +127,15 @@ Namespace AxMSFlexGridLib
 			End Get
 		End Property
 
-		Private ReadOnly Property ColWidth As Integer
+		Private ReadOnly Property CellsWidth As Integer
 			Get
-				Return Math.Max((ClientSize.Width - If(vs.Visible, vs.Width, 0) - 1) \ nCols, 1)
+				Return Math.Max(ClientSize.Width - If(vs.Visible, vs.Width, 0), nCols + 1)
 			End Get
 		End Property
 
 		' Row shown at the given line (line 0 is the fixed row 0).
-		Private Function RowAt(line As Integer) As Integer
-			Return If(line = 0, 0, line + vs.Value)
+		Private Function RowAt(line As Integer, first As Integer) As Integer
+			Return If(line = 0, 0, line + first)
 		End Function
 
 		Private Sub UpdateScroll()
@@ -151,12 +151,13 @@ Namespace AxMSFlexGridLib
 			UpdateScroll()
 		End Sub
 
-		Private Sub PaintCells(g As Graphics)
-			Dim w As Integer = ColWidth, h As Integer = RowHeight
+		' Paints row 0, then the rows from first + 1 on, down to height.
+		Private Sub PaintCells(g As Graphics, height As Integer, first As Integer)
+			Dim w As Integer = (CellsWidth - 1) \ nCols, h As Integer = RowHeight
 			g.Clear(BackColor)
 			Dim line As Integer = 0
-			Do While line * h < ClientSize.Height AndAlso RowAt(line) < Rows
-				Dim r As Integer = RowAt(line)
+			Do While line * h < height AndAlso RowAt(line, first) < Rows
+				Dim r As Integer = RowAt(line, first)
 				For c As Integer = 0 To nCols - 1
 					Dim rc As New Rectangle(c * w, line * h, w, h)
 					Dim bk As Color = Color.Empty, s As String = Nothing
@@ -176,14 +177,14 @@ Namespace AxMSFlexGridLib
 		End Sub
 
 		Protected Overrides Sub OnPaint(e As PaintEventArgs)
-			PaintCells(e.Graphics)
+			PaintCells(e.Graphics, ClientSize.Height, vs.Value)
 			MyBase.OnPaint(e)
 		End Sub
 
 		' A click moves the current cell to the clicked one (never onto the fixed row or column).
 		Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
 			Focus()
-			Dim r As Integer = RowAt(e.Y \ RowHeight), c As Integer = e.X \ ColWidth
+			Dim r As Integer = RowAt(e.Y \ RowHeight, vs.Value), c As Integer = e.X \ ((CellsWidth - 1) \ nCols)
 			If r > 0 AndAlso r < Rows Then curRow = r
 			If c > 0 AndAlso c < nCols Then curCol = c
 			Invalidate()
