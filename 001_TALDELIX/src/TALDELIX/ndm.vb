@@ -300,13 +300,13 @@ Partial Friend Class ndm
 			Me.ShowInTaskbar = False
 			Me.Visible = False
 			Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
-			If Right(My.Application.Info.DirectoryPath, 1) = "\" Then
+			If Microsoft.VisualBasic.Right(My.Application.Info.DirectoryPath, 1) = "\" Then
 				sdir_ = My.Application.Info.DirectoryPath
 			Else
 				sdir_ = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar
 			End If
 			' A path ending in bin\ is cut back to its parent, keeping the trailing backslash.
-			If LCase(Right(sdir_, 4)) = "bin\" Then sdir_ = Left(sdir_, Len(sdir_) - 4)
+			If LCase(Microsoft.VisualBasic.Right(sdir_, 4)) = "bin\" Then sdir_ = Microsoft.VisualBasic.Left(sdir_, Len(sdir_) - 4)
 			mutexvalue = CreateMutex(0, 1, "BL_4.4.10ZENMETRO-ndm")
 			' 183 is the Win32 code CreateMutex leaves when the named mutex already exists, so a
 			' second helper instance ends here.
