@@ -86,11 +86,10 @@ Namespace AxMSFlexGridLib
 		Public Overrides Property Text As String
 			Get
 				Dim s As String = Nothing
-				If curRow < txt.Count AndAlso txt(curRow).TryGetValue(curCol, s) Then Return s
+				If txt(curRow).TryGetValue(curCol, s) Then Return s
 				Return ""
 			End Get
 			Set(value As String)
-				If curRow >= txt.Count Then Return
 				txt(curRow)(curCol) = value
 				Invalidate()
 			End Set
@@ -100,11 +99,10 @@ Namespace AxMSFlexGridLib
 		Public Property CellBackColor As Color
 			Get
 				Dim c As Color
-				If curRow < clr.Count AndAlso clr(curRow).TryGetValue(curCol, c) Then Return c
+				If clr(curRow).TryGetValue(curCol, c) Then Return c
 				Return Color.Empty
 			End Get
 			Set(value As Color)
-				If curRow >= clr.Count Then Return
 				clr(curRow)(curCol) = value
 				Invalidate()
 			End Set
