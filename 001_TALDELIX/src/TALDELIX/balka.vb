@@ -110,7 +110,6 @@ Namespace TALDELIX
 	''' phkResult must later be passed to RegCloseKey. When the process runs as 32-bit on 64-bit
 	''' Windows, reads under HKEY_LOCAL_MACHINE\Software are redirected to the WOW6432Node view.
 	''' </summary>
-	Private Declare Function RegOpenKeyEx Lib "advapi32.dll"  Alias "RegOpenKeyExA"(ByVal hKey As Integer, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As Integer) As Integer
 	
 	''' <summary>
 	''' Every parameter is a 64-bit number passed by value, so lpType, lpData and lpcbData take raw
@@ -118,12 +117,10 @@ Namespace TALDELIX
 	''' which lets a caller learn the buffer size before a second call. String data comes back in
 	''' the ANSI code page.
 	''' </summary>
-	Private Declare Function RegQueryValueEx Lib "advapi32.dll"  Alias "RegQueryValueExA"(ByVal hKey As Int64, ByVal lpValueName As String, ByVal lpReserved As Int64, ByVal lpType As Int64, ByVal lpData As Int64, ByVal lpcbData As Int64) As Int64
 	''' <summary>
 	''' Each handle that RegOpenKeyEx returned with ERROR_SUCCESS needs exactly one call here. The
 	''' predefined root constants need none.
 	''' </summary>
-	Private Declare Function RegCloseKey Lib "advapi32.dll" (ByVal hKey As Integer) As Integer
 	''' <summary>
 	''' Setting the high bit makes these root-key values negative as Integer; &amp;H80000000 is
 	''' -2147483648. That bit pattern is what the registry API reserves for predefined root keys.

@@ -86,7 +86,6 @@ Module Module1
     Public k_bufer As Short
     Public n_podstil_G_srednee As Single
     Public t_astra As Date
-    Declare Function CreateMutex Lib "kernel32" Alias "CreateMutexA" (ByVal lpMutexAttributes As Integer, ByVal bInitialOwner As Integer, ByVal lpName As String) As Integer
     Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
 
     ''' <summary>

@@ -7,7 +7,9 @@ Module Module2
     ''' WM_PASTE asks the receiving control to paste the current clipboard contents.
     ''' </summary>
     Public Const WM_PASTE As Short = &H302s
-    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Long) As Integer
+    Public Function SendMessage(ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Long) As Integer
+        Return User32.SendMessage(hwnd, wMsg, wParam, lParam)
+    End Function
 
 End Module
 
