@@ -239,6 +239,14 @@ MetKK:
         kchr = pole.Combo33.SelectedIndex - 1
     End Sub
 
+    ''' <summary>
+    ''' Puts siredd into the Text1 element given as eventSender, while the caller holds iredd (1; or
+    ''' 10, with which Text1_TextChanged skips its bar update for the covers, elements 20 and 25).
+    ''' </summary>
+    Private Sub Text1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Text1(Text1.GetIndex(eventSender)).Text = siredd
+    End Sub
+
     Private Sub _mn_progib_0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _mn_progib_0.Click
 
     End Sub

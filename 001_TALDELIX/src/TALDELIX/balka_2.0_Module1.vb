@@ -202,6 +202,11 @@ Module Module1
     Public Const BOX_LIGHTGRAY As Integer = &HC0C0C0 ' Light gray - &HC0C0C0
     Public Const BOX_DARKGRAY As Integer = &H808080 ' Dark gray - &H808080
     Public Const BOX_BLACK As Integer = &H0 ' Black - &H0
+    ' VB6 colour constants (OLE colours for ColorTranslator.FromOle)
+    Public Const vbRed As Integer = &HFF
+    Public Const vbGreen As Integer = &HFF00
+    Public Const vbYellow As Integer = &HFFFF
+    Public Const vbButtonFace As Integer = &H8000000F
     '
     ' Panel background pattern constants
     '

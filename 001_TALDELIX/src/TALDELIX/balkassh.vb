@@ -388,6 +388,29 @@ met11:
 
     End Sub
 
+    ''' <summary>
+    ''' "Кф.и.": shows the utilisation factors of every span in kifa. st14 rows 21 to 28 of span kr
+    ''' ("text^OLE colour", stored above) go to kifa.Text8((kr - 6) * 8 + 1 .. 8); spans that are not
+    ''' calculated keep kifa's "---".
+    ''' </summary>
+    Private Sub _Label3_34_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _Label3_34.Click
+        Dim kr, j, iii As Short
+        For kr = 6 To 12
+            If Option7(kr).Enabled = False Then GoTo met1
+            If kr = 6 And ((Val(st12(2, kr)) = 0) Or Check2(2).Checked = True) Then GoTo met1
+            If kr = 12 And ((Val(st12(2, kr)) = 0) Or Check2(3).Checked = True) Then GoTo met1
+            For j = 1 To 8
+                iii = InStr(1, st14(20 + j, kr), "^")
+                If iii > 0 Then
+                    kifa.Text8((kr - 6) * 8 + j).Text = VB.Left(st14(20 + j, kr), iii - 1)
+                    kifa.Text8((kr - 6) * 8 + j).BackColor = System.Drawing.ColorTranslator.FromOle(CInt(VB.Right(st14(20 + j, kr), Len(st14(20 + j, kr)) - iii)))
+                End If
+            Next j
+met1:
+        Next kr
+        kifa.Show()
+    End Sub
+
 
 
 

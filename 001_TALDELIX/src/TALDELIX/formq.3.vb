@@ -45,6 +45,79 @@ Partial Friend Class formq
 
     Private Sub formq_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
     End Sub
+
+    ''' <summary>
+    ''' As formt.ch3jk: ikons = 1 for a scheme of several spans or with a console, otherwise 0 and
+    ''' span 1 (Option7 item 7) is selected.
+    ''' </summary>
+    Private Sub ch3jk()
+        ikons = 0
+        If balka.Combo6.SelectedIndex > 0 Then
+            ikons = 1
+        ElseIf Not balka.Check2.Item(2).Checked And Val(st12(2, 6)) > 0 Then
+            ikons = 1
+        ElseIf Not balka.Check2.Item(3).Checked And Val(st12(2, 12)) > 0 Then
+            ikons = 1
+        Else
+            Option7.Item(7).Checked = True
+        End If
+    End Sub
+
+    ' "Принять As по результатам основного расчета": the bottom bars of the main window.
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
+        If Not balka.errtg.Checked Then
+            MsgBox("Для выполнения команды в основном окне необходимо включить режим проверки, задать диаметр и количество стержней.", 48, "Продольное армирование")
+        ElseIf kchr = -1 Then
+            MsgBox("Для выполнения команды в основном окне необходимо задать диаметр стержней.", 48, "Продольное армирование")
+        ElseIf Val(balka.krst.Text) = 0 Then
+            MsgBox("Для выполнения команды в основном окне необходимо задать количество стержней.", 48, "Продольное армирование")
+        Else
+            Text1.Text = Val(balka.krst.Text)
+            Combo1.SelectedIndex = kchr
+        End If
+    End Sub
+
+    ' "Принять h0 с основной схемы": h0 = h - a of the main window, in mm, and the section width
+    ' b (the hidden Text6) with it.
+    Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
+        Text4.Text = Format((Val(balka.Text1(0).Text) * 100 - Val(balka.Text1(20).Text)) * 10, "0")
+        Text6.Text = Format(Val(balka.Text1(1).Text) * 1000, "0")
+    End Sub
+
+    ' "Принять Asw по результатам основного расчета": the stirrups of the main window.
+    Private Sub Command3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command3.Click
+        If Not balka.efrf1.Checked Then
+            MsgBox("Для выполнения команды в основном окне необходимо включить режим проверки, задать диаметр и количество стержней.", 48, "Поперечное армирование")
+        ElseIf kchp = -1 Then
+            MsgBox("Для выполнения команды в основном окне необходимо задать диаметр стержней.", 48, "Поперечное армирование")
+        ElseIf Val(balka.kst3.Text) = 0 Then
+            MsgBox("Для выполнения команды в основном окне необходимо задать количество стержней.", 48, "Поперечное армирование")
+        ElseIf Val(balka.shh.Text) = 0 Then
+            MsgBox("Для выполнения команды в основном окне необходимо задать шаг стержней.", 48, "Поперечное армирование")
+        Else
+            Text5.Text = Val(balka.kst3.Text)
+            Text3.Text = Val(balka.shh.Text)
+            Combo3.SelectedIndex = kchp
+        End If
+    End Sub
+
+    ' Loads from the main scheme at the left (Check1) or right (Check2) support replace the loads
+    ' of Frame2 and take h0 from the main scheme too.
+    Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check1.CheckStateChanged, Check2.CheckStateChanged
+        Frame2.Visible = Not (Check1.CheckState = System.Windows.Forms.CheckState.Checked Or Check2.CheckState = System.Windows.Forms.CheckState.Checked)
+        If eventSender.CheckState = System.Windows.Forms.CheckState.Checked Then Command2_Click(Command2, New System.EventArgs())
+    End Sub
+
+    ' X1 = L/3 (Check3) and C = 2h0 (Check5), or the values typed in Text15 and Text16.
+    Private Sub Check3_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check3.CheckStateChanged
+        Text15.Visible = (Check3.CheckState = System.Windows.Forms.CheckState.Unchecked)
+        Label16.Visible = Text15.Visible
+    End Sub
+
+    Private Sub Check5_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check5.CheckStateChanged
+        Text16.Visible = (Check5.CheckState = System.Windows.Forms.CheckState.Unchecked)
+        Label17.Visible = Text16.Visible
+    End Sub
     Private Sub Option7_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option7.CheckedChanged
         ' CheckedChanged fires for the button being cleared as well as the one being set. Only the
         ' newly checked button is handled.

@@ -195,6 +195,11 @@ ERR2:
 	End Sub
 	
 	
+	' "Расчет для текущего пролета".
+	Private Sub Command5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command5.Click
+		ere1()
+	End Sub
+	
 	Private Sub formt_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		' Hides the window first, so it disappears whether or not closing is cancelled.
 		Me.Visible = False
