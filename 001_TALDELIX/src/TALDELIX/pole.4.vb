@@ -12,7 +12,7 @@ Partial Public Class pole
     Friend WithEvents ToolStripButton20 As System.Windows.Forms.ToolStripButton
 
 
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         ' Of the four display controls, only pic1 stays visible after this handler.
         dg1.Visible = False
         pic1.Visible = True

@@ -6,7 +6,7 @@ Namespace TALDELIX
 Partial Public Class pole
 	Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         Dim MO As Single, MOpr As Single, Mmax As Single
         Dim zn As Single, zo As Single
         Dim ns As String, sTck As String

@@ -17,7 +17,7 @@ Partial Public Class pole
     Public WithEvents Combo2 As ComboBox
     Public WithEvents Combo3 As ComboBox
 
-    Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
 
         Dim i, j As Short
         Dim str1 As String = ""
@@ -80,7 +80,7 @@ err_:
 
     End Sub
 
-    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
         ' The flag is set before the call so that ToolStripButton4_Click runs with b_otchet
         ' already True.
         b_otchet = True
@@ -91,7 +91,7 @@ err_:
     ''' Exactly one of dg1, dg2, pic1 and rtb1 is shown at a time. Copy, paste, insert, delete and
     ''' clear act on whichever grid is visible.
     ''' </summary>
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         dg1.Visible = True
         pic1.Visible = False
         dg2.Visible = False
@@ -116,19 +116,19 @@ err_:
         End If
     End Sub
 
-    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
         If pic1.Visible = True Then ris()
     End Sub
 
-    Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs) Handles ToolStripButton8.Click
         If pic1.Visible = True Then ris()
     End Sub
 
-    Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
         If pic1.Visible = True Then ris()
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
         If RadioButton1.Checked = True Then
             ComboBox1.Visible = True
         Else
@@ -136,7 +136,7 @@ err_:
         End If
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton2.CheckedChanged
         If RadioButton2.Checked = True Then
             ComboBox2.Visible = True
         Else
@@ -144,7 +144,7 @@ err_:
         End If
     End Sub
 
-    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
         dg2.Visible = True
         pic1.Visible = False
         dg1.Visible = False
@@ -154,7 +154,7 @@ err_:
         ToolStripButton20.Enabled = True
     End Sub
 
-    Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs) Handles ToolStripButton12.Click
         ' Diagrams need the results of the force calculation, which b_pole marks as done.
         If Not b_pole Then
             MsgBox("Выполните расчет усилий.", MsgBoxStyle.Exclamation, "Расчет")
@@ -178,7 +178,7 @@ err_:
         ris()
     End Sub
 
-    Private Sub ToolStripButton13_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton13_Click(sender As Object, e As EventArgs) Handles ToolStripButton13.Click
         If Not b_pole Then
             MsgBox("Выполните расчет усилий.", MsgBoxStyle.Exclamation, "Расчет")
             Exit Sub
@@ -197,14 +197,14 @@ err_:
         ris()
     End Sub
 
-    Private Sub dg1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dg1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dg1.CellContentClick
     End Sub
 
-    Private Sub ToolStripButton11_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton11_Click(sender As Object, e As EventArgs) Handles ToolStripButton11.Click
         If pic1.Visible = True Then ris()
     End Sub
 
-    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
         If balka.kl.Visible = True Then
             MsgBox("В деморежиме недоступно!", MsgBoxStyle.Information, "Расчет плиты")
             Exit Sub
@@ -284,7 +284,7 @@ err_:
         MsgBox("Ошибка заполнения таблицы. " & Err.Description, MsgBoxStyle.Critical, "Ошибка")
     End Sub
 
-    Private Sub ToolStripButton20_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton20_Click(sender As Object, e As EventArgs) Handles ToolStripButton20.Click
         Dim otv As Short
 
         If dg1.Visible = True Or dg2.Visible = True Then
@@ -308,7 +308,7 @@ err_:
 
     End Sub
 
-    Private Sub ToolStripButton18_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton18_Click(sender As Object, e As EventArgs) Handles ToolStripButton18.Click
         Dim otv As Short
 
 
@@ -350,7 +350,7 @@ err_:
         End If
     End Sub
 
-    Private Sub ToolStripButton19_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton19_Click(sender As Object, e As EventArgs) Handles ToolStripButton19.Click
         Dim otv As Short
 
         If dg1.RowCount = 0 And dg1.Visible = True Then
@@ -446,7 +446,7 @@ err_:
         Close()
     End Sub
 
-    Private Sub Combo2_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub Combo2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Combo2.SelectedIndexChanged
 
         ' Combo2 and Combo3 mirror each other. Setting an index that is already selected does not
         ' raise SelectedIndexChanged, so the two handlers do not loop.
@@ -462,11 +462,11 @@ err_:
         End If
     End Sub
 
-    Private Sub Combo3_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub Combo3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Combo3.SelectedIndexChanged
         Combo2.SelectedIndex = Combo3.SelectedIndex
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         If ComboBox1.SelectedIndex < 0 Then Exit Sub
         Dim str As String = ComboBox1.SelectedItem.ToString
         ' The text after "=" and one more character is taken and rounded to a whole number. For
@@ -475,7 +475,7 @@ err_:
         TextBox4.Text = Format(Val(Strings.Right(str, Len(str) - InStr(str, "=") - 1)), "0")
     End Sub
 
-    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         If ComboBox2.SelectedIndex < 0 Then Exit Sub
         Dim str As String = ComboBox2.SelectedItem.ToString
         ' Same parsing as ComboBox1. Both lists write to the same TextBox4, so the most recent

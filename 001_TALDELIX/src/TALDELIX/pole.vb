@@ -25,6 +25,11 @@ Partial Public Class pole
     Dim nj1_10(7, 24), nj1_11(7, 14) As Single
     Dim b_load As Boolean = False
     Dim b_otchet As Boolean = False
+    ' Cell results of ToolStripButton4_Click that ris draws (slots listed there) and their extremes.
+    Dim nmas(,,) As Single
+    Dim nmin, nmax, nx_delta, ny_delta As Single
+    Dim nmx_min, nmx_max, nmy_min, nmy_max As Single
+    Dim nmx_min_dl, nmx_max_dl, nmy_min_dl, nmy_max_dl As Single
 
     Public Sub New()
         InitializeComponent()
