@@ -72,7 +72,7 @@ Partial Class Form5_pr
 		'_Text1_6
 		'
 		Me.Text1.SetIndex(Me._Text1_6, CType(6, Short))
-		Me._Text1_6.Location = New System.Drawing.Point(140, 12)
+		Me._Text1_6.Location = New System.Drawing.Point(176, 12)
 		Me._Text1_6.Name = "_Text1_6"
 		Me._Text1_6.Size = New System.Drawing.Size(70, 20)
 		Me._Text1_6.TabIndex = 0
@@ -88,7 +88,7 @@ Partial Class Form5_pr
 		'_Text1_7
 		'
 		Me.Text1.SetIndex(Me._Text1_7, CType(7, Short))
-		Me._Text1_7.Location = New System.Drawing.Point(140, 38)
+		Me._Text1_7.Location = New System.Drawing.Point(176, 38)
 		Me._Text1_7.Name = "_Text1_7"
 		Me._Text1_7.Size = New System.Drawing.Size(70, 20)
 		Me._Text1_7.TabIndex = 1
@@ -104,7 +104,7 @@ Partial Class Form5_pr
 		'_Text1_8
 		'
 		Me.Text1.SetIndex(Me._Text1_8, CType(8, Short))
-		Me._Text1_8.Location = New System.Drawing.Point(140, 64)
+		Me._Text1_8.Location = New System.Drawing.Point(176, 64)
 		Me._Text1_8.Name = "_Text1_8"
 		Me._Text1_8.Size = New System.Drawing.Size(70, 20)
 		Me._Text1_8.TabIndex = 2
@@ -120,7 +120,7 @@ Partial Class Form5_pr
 		'_Text1_9
 		'
 		Me.Text1.SetIndex(Me._Text1_9, CType(9, Short))
-		Me._Text1_9.Location = New System.Drawing.Point(140, 90)
+		Me._Text1_9.Location = New System.Drawing.Point(176, 90)
 		Me._Text1_9.Name = "_Text1_9"
 		Me._Text1_9.Size = New System.Drawing.Size(70, 20)
 		Me._Text1_9.TabIndex = 3
@@ -136,7 +136,7 @@ Partial Class Form5_pr
 		'_Text1_10
 		'
 		Me.Text1.SetIndex(Me._Text1_10, CType(10, Short))
-		Me._Text1_10.Location = New System.Drawing.Point(140, 116)
+		Me._Text1_10.Location = New System.Drawing.Point(176, 116)
 		Me._Text1_10.Name = "_Text1_10"
 		Me._Text1_10.Size = New System.Drawing.Size(70, 20)
 		Me._Text1_10.TabIndex = 4
@@ -152,7 +152,7 @@ Partial Class Form5_pr
 		'_Text1_11
 		'
 		Me.Text1.SetIndex(Me._Text1_11, CType(11, Short))
-		Me._Text1_11.Location = New System.Drawing.Point(140, 142)
+		Me._Text1_11.Location = New System.Drawing.Point(176, 142)
 		Me._Text1_11.Name = "_Text1_11"
 		Me._Text1_11.Size = New System.Drawing.Size(70, 20)
 		Me._Text1_11.TabIndex = 5
@@ -168,14 +168,14 @@ Partial Class Form5_pr
 		'_Text1_12
 		'
 		Me.Text1.SetIndex(Me._Text1_12, CType(12, Short))
-		Me._Text1_12.Location = New System.Drawing.Point(140, 168)
+		Me._Text1_12.Location = New System.Drawing.Point(176, 168)
 		Me._Text1_12.Name = "_Text1_12"
 		Me._Text1_12.Size = New System.Drawing.Size(70, 20)
 		Me._Text1_12.TabIndex = 6
 		'
 		'Command1
 		'
-		Me.Command1.Location = New System.Drawing.Point(130, 196)
+		Me.Command1.Location = New System.Drawing.Point(166, 196)
 		Me.Command1.Name = "Command1"
 		Me.Command1.Size = New System.Drawing.Size(80, 24)
 		Me.Command1.TabIndex = 7
@@ -186,7 +186,7 @@ Partial Class Form5_pr
 		Me.AcceptButton = Me.Command1
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-		Me.ClientSize = New System.Drawing.Size(224, 232)
+		Me.ClientSize = New System.Drawing.Size(260, 232)
 		Me.Controls.Add(Me._Label1_6)
 		Me.Controls.Add(Me._Label1_7)
 		Me.Controls.Add(Me._Label1_8)

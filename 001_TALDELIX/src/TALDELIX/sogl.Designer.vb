@@ -48,7 +48,7 @@ Partial Class sogl
 		'
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-		Me.ClientSize = New System.Drawing.Size(276, 48)
+		Me.ClientSize = New System.Drawing.Size(290, 60)
 		Me.Controls.Add(Me.Command1)
 		Me.Controls.Add(Me.Command2)
 		Me.ControlBox = False
