@@ -9,6 +9,7 @@ Partial Public Class pole
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.ToolStrip2 = New System.Windows.Forms.ToolStrip()
         Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButton10 = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButton2 = New System.Windows.Forms.ToolStripButton()
@@ -96,6 +97,7 @@ Partial Public Class pole
         Me.pic1 = New System.Windows.Forms.PictureBox()
         Me.rtb1 = New System.Windows.Forms.RichTextBox()
         Me.ToolStrip1.SuspendLayout()
+        Me.ToolStrip2.SuspendLayout()
         CType(Me.dg1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.dg2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pic1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -103,11 +105,19 @@ Partial Public Class pole
         '
         'ToolStrip1
         '
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.ToolStripButton10, Me.ToolStripButton2, Me.ToolStripSeparator4, Me.ToolStripButton18, Me.ToolStripButton19, Me.ToolStripButton20, Me.ToolStripButton5, Me.ToolStripButton3, Me.ToolStripSeparator7, Me.ToolStripDropDownButton1, Me.ToolStripButton4, Me.ToolStripButton6, Me.ToolStripButton12, Me.ToolStripButton13, Me.ToolStripButton14, Me.ToolStripButton15, Me.ToolStripButton16, Me.ToolStripButton17, Me.ToolStripButton7, Me.ToolStripButton8, Me.ToolStripButton9, Me.ToolStripButton11, Me.ToolStripButton21, Me.ToolStripButton22, Me.ToolStripButton23, Me.ToolStripSeparator6, Me.ToolStripProgressBar1})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.ToolStripButton10, Me.ToolStripButton2, Me.ToolStripSeparator4, Me.ToolStripButton18, Me.ToolStripButton19, Me.ToolStripButton20, Me.ToolStripButton5, Me.ToolStripButton3, Me.ToolStripSeparator7, Me.ToolStripButton7, Me.ToolStripButton8, Me.ToolStripButton9, Me.ToolStripButton11})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(1000, 25)
         Me.ToolStrip1.TabIndex = 0
+        '
+        'ToolStrip2
+        '
+        Me.ToolStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripDropDownButton1, Me.ToolStripButton4, Me.ToolStripButton6, Me.ToolStripButton12, Me.ToolStripButton13, Me.ToolStripButton14, Me.ToolStripButton15, Me.ToolStripButton16, Me.ToolStripButton17, Me.ToolStripButton21, Me.ToolStripButton22, Me.ToolStripButton23, Me.ToolStripSeparator6, Me.ToolStripProgressBar1})
+        Me.ToolStrip2.Location = New System.Drawing.Point(0, 25)
+        Me.ToolStrip2.Name = "ToolStrip2"
+        Me.ToolStrip2.Size = New System.Drawing.Size(1000, 25)
+        Me.ToolStrip2.TabIndex = 0
         '
         'ToolStripButton1
         '
@@ -284,13 +294,13 @@ Partial Public Class pole
         'Label1
         '
         Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(8, 37)
+        Me.Label1.Location = New System.Drawing.Point(8, 62)
         Me.Label1.Name = "Label1"
         Me.Label1.Text = "Толщина плиты h, мм"
         '
         'TextBox1
         '
-        Me.TextBox1.Location = New System.Drawing.Point(242, 34)
+        Me.TextBox1.Location = New System.Drawing.Point(242, 59)
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.Size = New System.Drawing.Size(80, 20)
         Me.TextBox1.TabIndex = 1
@@ -298,13 +308,13 @@ Partial Public Class pole
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(8, 62)
+        Me.Label2.Location = New System.Drawing.Point(8, 87)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Грунт основания:"
         '
         'RadioButton1
         '
-        Me.RadioButton1.Location = New System.Drawing.Point(8, 84)
+        Me.RadioButton1.Location = New System.Drawing.Point(8, 109)
         Me.RadioButton1.Name = "RadioButton1"
         Me.RadioButton1.Size = New System.Drawing.Size(16, 16)
         Me.RadioButton1.TabIndex = 2
@@ -312,7 +322,7 @@ Partial Public Class pole
         'ComboBox1
         '
         Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboBox1.Location = New System.Drawing.Point(28, 81)
+        Me.ComboBox1.Location = New System.Drawing.Point(28, 106)
         Me.ComboBox1.Name = "ComboBox1"
         Me.ComboBox1.Size = New System.Drawing.Size(294, 21)
         Me.ComboBox1.TabIndex = 3
@@ -320,7 +330,7 @@ Partial Public Class pole
         '
         'RadioButton2
         '
-        Me.RadioButton2.Location = New System.Drawing.Point(8, 111)
+        Me.RadioButton2.Location = New System.Drawing.Point(8, 136)
         Me.RadioButton2.Name = "RadioButton2"
         Me.RadioButton2.Size = New System.Drawing.Size(16, 16)
         Me.RadioButton2.TabIndex = 4
@@ -328,7 +338,7 @@ Partial Public Class pole
         'ComboBox2
         '
         Me.ComboBox2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboBox2.Location = New System.Drawing.Point(28, 108)
+        Me.ComboBox2.Location = New System.Drawing.Point(28, 133)
         Me.ComboBox2.Name = "ComboBox2"
         Me.ComboBox2.Size = New System.Drawing.Size(294, 21)
         Me.ComboBox2.TabIndex = 5
@@ -337,20 +347,20 @@ Partial Public Class pole
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New System.Drawing.Point(8, 138)
+        Me.Label7.Location = New System.Drawing.Point(8, 163)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Ks, МН/м3"
         '
         'TextBox4
         '
-        Me.TextBox4.Location = New System.Drawing.Point(242, 135)
+        Me.TextBox4.Location = New System.Drawing.Point(242, 160)
         Me.TextBox4.Name = "TextBox4"
         Me.TextBox4.Size = New System.Drawing.Size(80, 20)
         Me.TextBox4.TabIndex = 6
         '
         'CheckBox1
         '
-        Me.CheckBox1.Location = New System.Drawing.Point(8, 160)
+        Me.CheckBox1.Location = New System.Drawing.Point(8, 185)
         Me.CheckBox1.Name = "CheckBox1"
         Me.CheckBox1.Size = New System.Drawing.Size(314, 30)
         Me.CheckBox1.TabIndex = 7
@@ -358,7 +368,7 @@ Partial Public Class pole
         '
         'CheckBox2
         '
-        Me.CheckBox2.Location = New System.Drawing.Point(8, 193)
+        Me.CheckBox2.Location = New System.Drawing.Point(8, 218)
         Me.CheckBox2.Name = "CheckBox2"
         Me.CheckBox2.Size = New System.Drawing.Size(314, 17)
         Me.CheckBox2.TabIndex = 8
@@ -366,7 +376,7 @@ Partial Public Class pole
         '
         'CheckBox4
         '
-        Me.CheckBox4.Location = New System.Drawing.Point(8, 213)
+        Me.CheckBox4.Location = New System.Drawing.Point(8, 238)
         Me.CheckBox4.Name = "CheckBox4"
         Me.CheckBox4.Size = New System.Drawing.Size(314, 17)
         Me.CheckBox4.TabIndex = 9
@@ -374,7 +384,7 @@ Partial Public Class pole
         '
         'CheckBox5
         '
-        Me.CheckBox5.Location = New System.Drawing.Point(8, 233)
+        Me.CheckBox5.Location = New System.Drawing.Point(8, 258)
         Me.CheckBox5.Name = "CheckBox5"
         Me.CheckBox5.Size = New System.Drawing.Size(314, 17)
         Me.CheckBox5.TabIndex = 10
@@ -383,35 +393,35 @@ Partial Public Class pole
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(62, 258)
+        Me.Label5.Location = New System.Drawing.Point(62, 283)
         Me.Label5.Name = "Label5"
         Me.Label5.Text = "d, мм"
         '
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(114, 258)
+        Me.Label6.Location = New System.Drawing.Point(114, 283)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "Rs, кг/см2"
         '
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(218, 258)
+        Me.Label8.Location = New System.Drawing.Point(218, 283)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "шаг, мм"
         '
         '_Label3_22
         '
         Me._Label3_22.AutoSize = True
-        Me._Label3_22.Location = New System.Drawing.Point(270, 258)
+        Me._Label3_22.Location = New System.Drawing.Point(270, 283)
         Me._Label3_22.Name = "_Label3_22"
         Me._Label3_22.Text = "до оси, мм"
         '
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(8, 277)
+        Me.Label3.Location = New System.Drawing.Point(8, 302)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Верхняя"
         '
@@ -419,7 +429,7 @@ Partial Public Class pole
         '
         Me.Combo22.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.Combo22.Items.AddRange(New Object() {"нет", "6", "7", "8", "9", "10", "12", "14", "16", "18", "20", "22", "25", "28", "32", "36", "40"})
-        Me.Combo22.Location = New System.Drawing.Point(62, 274)
+        Me.Combo22.Location = New System.Drawing.Point(62, 299)
         Me.Combo22.Name = "Combo22"
         Me.Combo22.Size = New System.Drawing.Size(48, 21)
         Me.Combo22.TabIndex = 11
@@ -427,21 +437,21 @@ Partial Public Class pole
         'Combo2
         '
         Me.Combo2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.Combo2.Location = New System.Drawing.Point(114, 274)
+        Me.Combo2.Location = New System.Drawing.Point(114, 299)
         Me.Combo2.Name = "Combo2"
         Me.Combo2.Size = New System.Drawing.Size(100, 21)
         Me.Combo2.TabIndex = 12
         '
         'TextBox2
         '
-        Me.TextBox2.Location = New System.Drawing.Point(218, 274)
+        Me.TextBox2.Location = New System.Drawing.Point(218, 299)
         Me.TextBox2.Name = "TextBox2"
         Me.TextBox2.Size = New System.Drawing.Size(48, 20)
         Me.TextBox2.TabIndex = 13
         '
         '_Text1_2
         '
-        Me._Text1_2.Location = New System.Drawing.Point(270, 274)
+        Me._Text1_2.Location = New System.Drawing.Point(270, 299)
         Me._Text1_2.Name = "_Text1_2"
         Me._Text1_2.Size = New System.Drawing.Size(52, 20)
         Me._Text1_2.TabIndex = 14
@@ -449,7 +459,7 @@ Partial Public Class pole
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(8, 304)
+        Me.Label4.Location = New System.Drawing.Point(8, 329)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Нижняя"
         '
@@ -457,7 +467,7 @@ Partial Public Class pole
         '
         Me.Combo33.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.Combo33.Items.AddRange(New Object() {"нет", "6", "7", "8", "9", "10", "12", "14", "16", "18", "20", "22", "25", "28", "32", "36", "40"})
-        Me.Combo33.Location = New System.Drawing.Point(62, 301)
+        Me.Combo33.Location = New System.Drawing.Point(62, 326)
         Me.Combo33.Name = "Combo33"
         Me.Combo33.Size = New System.Drawing.Size(48, 21)
         Me.Combo33.TabIndex = 15
@@ -465,21 +475,21 @@ Partial Public Class pole
         'Combo3
         '
         Me.Combo3.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.Combo3.Location = New System.Drawing.Point(114, 301)
+        Me.Combo3.Location = New System.Drawing.Point(114, 326)
         Me.Combo3.Name = "Combo3"
         Me.Combo3.Size = New System.Drawing.Size(100, 21)
         Me.Combo3.TabIndex = 16
         '
         'TextBox3
         '
-        Me.TextBox3.Location = New System.Drawing.Point(218, 301)
+        Me.TextBox3.Location = New System.Drawing.Point(218, 326)
         Me.TextBox3.Name = "TextBox3"
         Me.TextBox3.Size = New System.Drawing.Size(48, 20)
         Me.TextBox3.TabIndex = 17
         '
         '_Text1_3
         '
-        Me._Text1_3.Location = New System.Drawing.Point(270, 301)
+        Me._Text1_3.Location = New System.Drawing.Point(270, 326)
         Me._Text1_3.Name = "_Text1_3"
         Me._Text1_3.Size = New System.Drawing.Size(52, 20)
         Me._Text1_3.TabIndex = 18
@@ -487,20 +497,20 @@ Partial Public Class pole
         '_Label3_15
         '
         Me._Label3_15.AutoSize = True
-        Me._Label3_15.Location = New System.Drawing.Point(8, 334)
+        Me._Label3_15.Location = New System.Drawing.Point(8, 359)
         Me._Label3_15.Name = "_Label3_15"
         Me._Label3_15.Text = "Размер конечного элемента, мм"
         '
         't4
         '
-        Me.t4.Location = New System.Drawing.Point(242, 331)
+        Me.t4.Location = New System.Drawing.Point(242, 356)
         Me.t4.Name = "t4"
         Me.t4.Size = New System.Drawing.Size(80, 20)
         Me.t4.TabIndex = 19
         '
         'CheckBox3
         '
-        Me.CheckBox3.Location = New System.Drawing.Point(8, 357)
+        Me.CheckBox3.Location = New System.Drawing.Point(8, 382)
         Me.CheckBox3.Name = "CheckBox3"
         Me.CheckBox3.Size = New System.Drawing.Size(314, 17)
         Me.CheckBox3.TabIndex = 20
@@ -508,7 +518,7 @@ Partial Public Class pole
         '
         'List_x
         '
-        Me.List_x.Location = New System.Drawing.Point(8, 390)
+        Me.List_x.Location = New System.Drawing.Point(8, 415)
         Me.List_x.Name = "List_x"
         Me.List_x.Size = New System.Drawing.Size(20, 17)
         Me.List_x.Sorted = True
@@ -516,7 +526,7 @@ Partial Public Class pole
         '
         'List_y
         '
-        Me.List_y.Location = New System.Drawing.Point(8, 390)
+        Me.List_y.Location = New System.Drawing.Point(8, 415)
         Me.List_y.Name = "List_y"
         Me.List_y.Size = New System.Drawing.Size(20, 17)
         Me.List_y.Sorted = True
@@ -524,28 +534,28 @@ Partial Public Class pole
         '
         'List1
         '
-        Me.List1.Location = New System.Drawing.Point(8, 390)
+        Me.List1.Location = New System.Drawing.Point(8, 415)
         Me.List1.Name = "List1"
         Me.List1.Size = New System.Drawing.Size(20, 17)
         Me.List1.Visible = False
         '
         'Text7
         '
-        Me.Text7.Location = New System.Drawing.Point(8, 390)
+        Me.Text7.Location = New System.Drawing.Point(8, 415)
         Me.Text7.Name = "Text7"
         Me.Text7.Size = New System.Drawing.Size(20, 20)
         Me.Text7.Visible = False
         '
         'TextBox5
         '
-        Me.TextBox5.Location = New System.Drawing.Point(8, 390)
+        Me.TextBox5.Location = New System.Drawing.Point(8, 415)
         Me.TextBox5.Name = "TextBox5"
         Me.TextBox5.Size = New System.Drawing.Size(20, 20)
         Me.TextBox5.Visible = False
         '
         'CheckBox6
         '
-        Me.CheckBox6.Location = New System.Drawing.Point(8, 390)
+        Me.CheckBox6.Location = New System.Drawing.Point(8, 415)
         Me.CheckBox6.Name = "CheckBox6"
         Me.CheckBox6.Size = New System.Drawing.Size(20, 17)
         Me.CheckBox6.Visible = False
@@ -555,7 +565,7 @@ Partial Public Class pole
         Me.dg1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.dg1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dg1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column1, Me.Column2, Me.Цвет, Me.Column3, Me.Column4, Me.Column5, Me.Column6, Me.Column7})
-        Me.dg1.Location = New System.Drawing.Point(330, 28)
+        Me.dg1.Location = New System.Drawing.Point(330, 53)
         Me.dg1.Name = "dg1"
         Me.dg1.Size = New System.Drawing.Size(664, 566)
         Me.dg1.TabIndex = 21
@@ -615,7 +625,7 @@ Partial Public Class pole
         Me.dg2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.dg2.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dg2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column9, Me.Column10, Me.Column11, Me.Column12, Me.Column13, Me.Column14, Me.Column15, Me.Column16, Me.Column17, Me.Column18})
-        Me.dg2.Location = New System.Drawing.Point(330, 28)
+        Me.dg2.Location = New System.Drawing.Point(330, 53)
         Me.dg2.Name = "dg2"
         Me.dg2.Size = New System.Drawing.Size(664, 566)
         Me.dg2.TabIndex = 22
@@ -686,7 +696,7 @@ Partial Public Class pole
         '
         Me.pic1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.pic1.BackColor = System.Drawing.Color.White
-        Me.pic1.Location = New System.Drawing.Point(330, 28)
+        Me.pic1.Location = New System.Drawing.Point(330, 53)
         Me.pic1.Name = "pic1"
         Me.pic1.Size = New System.Drawing.Size(664, 566)
         Me.pic1.TabStop = False
@@ -695,7 +705,7 @@ Partial Public Class pole
         'rtb1
         '
         Me.rtb1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.rtb1.Location = New System.Drawing.Point(330, 28)
+        Me.rtb1.Location = New System.Drawing.Point(330, 53)
         Me.rtb1.Name = "rtb1"
         Me.rtb1.Size = New System.Drawing.Size(664, 566)
         Me.rtb1.TabIndex = 23
@@ -706,7 +716,7 @@ Partial Public Class pole
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1000, 600)
+        Me.ClientSize = New System.Drawing.Size(1000, 625)
         Me.Controls.Add(Me.rtb1)
         Me.Controls.Add(Me.pic1)
         Me.Controls.Add(Me.dg2)
@@ -747,12 +757,15 @@ Partial Public Class pole
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.TextBox1)
         Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.ToolStrip2)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "pole"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Расчет плиты"
         Me.ToolStrip1.ResumeLayout(False)
         Me.ToolStrip1.PerformLayout()
+        Me.ToolStrip2.ResumeLayout(False)
+        Me.ToolStrip2.PerformLayout()
         CType(Me.dg1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.dg2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pic1, System.ComponentModel.ISupportInitialize).EndInit()
@@ -762,6 +775,7 @@ Partial Public Class pole
     End Sub
 
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
