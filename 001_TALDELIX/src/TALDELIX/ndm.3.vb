@@ -22,7 +22,7 @@ Partial Friend Class ndm
 	''' 8.1.30): bilinear (Check1: trilinear) concrete diagram, concrete in tension only with Check2,
 	''' bilinear bar diagram. nkfn is N/Nult with Mx and My kept, nkfm is M/Mult with N kept; -1
 	''' when no load level holds. N (t3, т, compression positive), Mx (Text1) and My (Text2, т·м)
-	''' act about X0Y; Mx bends along Y.
+	''' act about X0Y; a positive Mx compresses the +Y side, a positive My the +X side.
 	''' </summary>
 	Private Sub ndm_ras()
 		Dim i As Integer
