@@ -102,9 +102,11 @@ Partial Friend Class balka
         Next i
         If v(5) <> "#" Then GoTo 2
         kop3 = 1
+        On Error GoTo 5
         For i = 0 To 20
             Text1(i).Text = t(i)
         Next i
+        On Error GoTo 2
         ktr = v(0) : krs = v(1) : Command4.Text = v(2) : kbet = v(3) : usv.Checked = v(4) : Check1.CheckState = v(6)
         a6.Checked = rd() : a8.Checked = rd() : a10.Checked = rd() : a12.Checked = rd()
         For i = 0 To 32
@@ -574,6 +576,9 @@ Partial Friend Class balka
         Exit Sub
 3:
         Resume 1
+5:
+        ' As in the save, an element of Text1 that the form lacks (Text1(4)) is passed over.
+        Resume Next
     End Sub
 
     ''' <summary>
