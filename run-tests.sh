@@ -3,12 +3,9 @@
 # Prints the runner's totals as "N passed, N failed"; exits non-zero when a build or a test fails.
 set -eo pipefail
 cd "$(dirname "$0")"
-TESTS="002_Killfile/tests/KillfileTests.vbproj"
-DLLS=""
-for p in $TESTS; do
-  dotnet build "$p" -nologo -v q -clp:ErrorsOnly
-  DLLS="$DLLS $(dirname $p)/bin/Debug/net48/$(basename $p .vbproj).dll"
-done
+dotnet build 002_Killfile/tests -nologo -v q -clp:ErrorsOnly
+dotnet build 001_TALDELIX/tests -nologo -v q -clp:ErrorsOnly
+BIN=001_TALDELIX/tests/bin/Debug/net48
 if [ -z "$DISPLAY" ]; then
   export DISPLAY=:99
   Xvfb $DISPLAY -screen 0 1280x1024x24 >/dev/null 2>&1 &
@@ -18,10 +15,13 @@ if [ -z "$DISPLAY" ]; then
   OPID=$!
   trap 'kill $OPID $XPID 2>/dev/null' EXIT
 fi
-export MONO_IOMAP=all
-RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+sh stubs/seed-registry
+export MONO_IOMAP=all PATH="$PWD/stubs/path:$PATH"
 RESULT=$(mktemp --suffix=.xml)
-mono "$RUNNER" $DLLS -noshadow -xml "$RESULT" || true
+# The design program's tests start as a user starts it, with no command line: AppTests.exe hosts the runner.
+export XUNIT_CONSOLE=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+export XUNIT_ARGS="$PWD/002_Killfile/tests/bin/Debug/net48/KillfileTests.dll $PWD/$BIN/AppTests.exe -noshadow -xml $RESULT"
+mono $BIN/AppTests.exe || true
 python3 - "$RESULT" <<'PY'
 import sys, xml.etree.ElementTree as ET
 a = ET.parse(sys.argv[1]).getroot().findall('assembly')

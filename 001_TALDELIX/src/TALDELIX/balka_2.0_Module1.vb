@@ -131,7 +131,7 @@ Module Module1
     Public b_key As Boolean = False
     Public b_licenz_napomin As Boolean = True
     Public b_licenz_napomin1 As Boolean = False
-    Public sdir_ As String = AppDomain.CurrentDomain.BaseDirectory
+    Public sdir_ As String = ""
     Public stempdir As String = ""
     Public stempdir_ As String = ""
     Public stempdir_common As String = ""
