@@ -90,7 +90,8 @@ LOOP888:
             GoTo METEXIT
         End If
 
-        If ivn = 1 And ivn1 = 0 Then Call ivnivn() : GoTo METEXIT
+        ' ivnivn clears kwall1 after its calculation; a refused N input would otherwise leave it set.
+        If ivn = 1 And ivn1 = 0 Then Call ivnivn() : kwall1 = 0 : GoTo METEXIT
         If kpod = 1 Then
             ' DoEvents lets clicks through while kpod = 1. Pressing button 0 then sets kpod = -2
             ' and returns.
