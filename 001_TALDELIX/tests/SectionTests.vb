@@ -14,6 +14,12 @@ Public Class SectionTests
         Program.Start()
         WaitFor(Function() My.MyProject.Forms.balka.Frame5.Enabled, 90)
         f = Ui(Function() My.MyProject.Forms.balka)
+        ' As a user's first click on it: the main form's first Activated sets the forces mode and
+        ' lets its input handlers run (IsInitializing). Mono under Xvfb does not always raise it.
+        Dim init = GetType(balka).GetField("IsInitializing", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Ui(Sub()
+               If Not CBool(init.GetValue(f)) Then GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+           End Sub)
     End Sub
 
     ' The inputs every test starts from: forces mode, design of the bottom bars, B15, beam,
@@ -176,7 +182,7 @@ Public Class SectionTests
                        Base()
                        f.errtg.PerformClick() : f.hkdj.PerformClick()
                        Press(f.cmdrasch(1))
-                       f.Option3(7).Checked = True
+                       f.Option3(6).Checked = True
                        Reply("3") : f.krst.PerformClick()
                        Press(f.cmdrasch(1))
                        Dim t = {f.Text5.Text, f.Text8(0).Text, f.shp.Text, f.SB1.Items(1).Text, f.SB1.Items(3).Text, f.SB1.Items(5).Text}
@@ -188,10 +194,13 @@ Public Class SectionTests
                        Return t.Concat({f.ergr.Checked.ToString(), f.Option3(9).Checked.ToString()}).ToArray()
                    End Function)
         Assert.Contains("В режиме проверки необходимо задать диаметр растянутой арматуры !", Said)
-        ' 3 bars of 16 mm given: As = 6.03, Mu = 377309 as in design, M/Mu = 0.80.
+        ' 3 bars of 14 mm given: As = 4.62 cm2, x = Rs As/(Rb b) = 11.104 cm < xiR h0, so
+        ' Mu = Rs As (h0 - x/2) = 17325 * 19.448 = 336934 kg*cm, M/Mu = 0.89.
         Assert.Contains("Проверка растянутой арматуры:", r(0))
-        Assert.Contains("Фактическая площадь (растянутая), cм2: 6.03", r(0))
-        Assert.Equal("Mа:0.80", r(1))
+        Assert.Contains("Фактическая площадь (растянутая), cм2: 4.62", r(0))
+        Assert.Contains("Высота сжатой зоны X, cм: 11.104", r(0))
+        Assert.Contains("M <= Rs*As*(h0-0.5*X)=33693", r(0))
+        Assert.Equal("Mа:0.89", r(1))
         ' 3 bars across b = 200 mm with a = 50 mm: (200 - 100)/2 = 50 mm.
         Assert.StartsWith("50 - Шаг нижней арматуры", r(2))
         Assert.Equal({"Прод: проверка", "Шаг нижн: 50", "Кол-во нижн: 3"}, r.Skip(3).Take(3).ToArray())
