@@ -87,11 +87,11 @@ goo:
 			Text1.Item(23).Text = Text1.Item(24).Text
 			Text1.Item(24).Text = dum
 			
-			' Items 9 and 7 are swapped together with A/B and A1/B1 so each stays paired with its
-			' axis.
-			dum = Text1.Item(9).Text
-			Text1.Item(9).Text = Text1.Item(7).Text
-			Text1.Item(7).Text = dum
+			' The bar steps a (Text9) and b (Text7) are swapped together with A/B and A1/B1 so each
+			' stays paired with its axis.
+			dum = Text9.Text
+			Text9.Text = Text7.Text
+			Text7.Text = dum
 			
 			dum = Text1.Item(0).Text
 			Text1.Item(0).Text = Text1.Item(1).Text
