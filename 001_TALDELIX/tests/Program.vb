@@ -11,7 +11,7 @@ Public Module Program
     Private host As Control
     Private ReadOnly answers As New Queue(Of Object)
     Public ReadOnly Said As New List(Of String)
-    Private ReadOnly handled As New HashSet(Of Form)
+    Private ReadOnly given As New Dictionary(Of Form, Object)
     Private started As Boolean
 
     Public Sub Start()
@@ -35,36 +35,46 @@ Public Module Program
         t.Start()
         ready.WaitOne()
         WaitFor(Function() My.MyProject.Forms.balka.Visible, 60)
+        ' A user's first click on the main window activates it: its first Activated sets the forces
+        ' mode and lets the input handlers run. Mono under Xvfb does not always raise it by itself.
+        Dim f = My.MyProject.Forms.balka
+        Dim init = GetType(TALDELIX.balka).GetField("IsInitializing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Thread.Sleep(2000)
+        Ui(Sub()
+               If Not CBool(init.GetValue(f)) Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+           End Sub)
     End Sub
 
-    ' Next answer: a MsgBoxResult for a message box, a String for an input box.
+    ' Next answer: a DialogResult for a message box (the button of that name), a String for an input box.
     Public Sub Reply(a As Object)
         SyncLock answers
             answers.Enqueue(a)
         End SyncLock
     End Sub
 
+    ' A box keeps its answer until it closes, and is pressed again while it stays open (a box that
+    ' another box covered ignores the first press).
     Private Sub Answer(sender As Object, e As EventArgs)
         For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-            If Not f.Modal OrElse handled.Contains(f) Then Continue For
-            handled.Add(f)
+            If Not f.Modal OrElse Not f.Enabled Then Continue For
             Dim a As Object = Nothing
-            SyncLock answers
-                If answers.Count > 0 Then a = answers.Dequeue()
-            End SyncLock
             Dim fld = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Dim buttons = f.Controls.OfType(Of Button)().ToList()
-            If fld IsNot Nothing Then
-                Said.Add(CStr(fld.GetValue(f)))
-            Else
+            If Not given.TryGetValue(f, a) Then
+                SyncLock answers
+                    If answers.Count > 0 Then a = answers.Dequeue()
+                End SyncLock
+                Said.Add(If(fld IsNot Nothing, CStr(fld.GetValue(f)), f.Text))
+                given(f) = a
+            End If
+            If fld Is Nothing Then
                 Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
                 If box IsNot Nothing Then box.Text = If(CStr(a), "")
-                Said.Add(f.Text)
                 a = DialogResult.OK
             End If
-            Dim b = buttons.FirstOrDefault(Function(x) a IsNot Nothing AndAlso x.DialogResult = CType(a, DialogResult))
+            Dim buttons = f.Controls.OfType(Of Button)().ToList()
+            Dim b = buttons.FirstOrDefault(Function(x) a IsNot Nothing AndAlso x.Text.Replace("&", "") = a.ToString())
             If b Is Nothing Then b = buttons.FirstOrDefault()
-            b.PerformClick()
+            If b IsNot Nothing Then b.PerformClick()
         Next
     End Sub
 
