@@ -20,7 +20,7 @@ export MONO_IOMAP=all PATH="$PWD/stubs/path:$PATH"
 RESULT=$(mktemp --suffix=.xml)
 # The design program's tests start as a user starts it, with no command line: AppTests.exe hosts the runner.
 export XUNIT_CONSOLE=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-export XUNIT_ARGS="$PWD/002_Killfile/tests/bin/Debug/net48/KillfileTests.dll $PWD/$BIN/AppTests.exe -noshadow -xml $RESULT"
+export XUNIT_ARGS="$PWD/002_Killfile/tests/bin/Debug/net48/KillfileTests.dll $PWD/$BIN/AppTests.exe -noshadow -appdomains denied -xml $RESULT"
 mono $BIN/AppTests.exe || true
 python3 - "$RESULT" <<'PY'
 import sys, xml.etree.ElementTree as ET

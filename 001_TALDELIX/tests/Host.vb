@@ -2,8 +2,9 @@
 ' which has no command line of its own: the design program reads Command() to tell a user's start
 ' from another program's call, so its tests must start as a user starts it.
 Public Module Host
-    Public Function Main() As Integer
+    Public Sub Main()
         Dim args = Environment.GetEnvironmentVariable("XUNIT_ARGS").Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
-        Return AppDomain.CurrentDomain.ExecuteAssembly(Environment.GetEnvironmentVariable("XUNIT_CONSOLE"), args)
-    End Function
+        ' Exit at once: the program's UI thread would keep the process up.
+        Environment.Exit(AppDomain.CurrentDomain.ExecuteAssembly(Environment.GetEnvironmentVariable("XUNIT_CONSOLE"), args))
+    End Sub
 End Module

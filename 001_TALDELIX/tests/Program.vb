@@ -55,6 +55,7 @@ Public Module Program
     ' A box keeps its answer until it closes, and is pressed again while it stays open (a box that
     ' another box covered ignores the first press).
     Private Sub Answer(sender As Object, e As EventArgs)
+        For Each k In given.Keys.Where(Function(x) Not x.Visible).ToList() : given.Remove(k) : Next
         For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
             If Not f.Modal OrElse Not f.Enabled Then Continue For
             Dim a As Object = Nothing
@@ -73,6 +74,7 @@ Public Module Program
             End If
             Dim buttons = f.Controls.OfType(Of Button)().ToList()
             Dim b = buttons.FirstOrDefault(Function(x) a IsNot Nothing AndAlso x.Text.Replace("&", "") = a.ToString())
+            If b Is Nothing AndAlso fld Is Nothing AndAlso Equals(given(f), DialogResult.OK) Then b = TryCast(f.AcceptButton, Button)
             If b Is Nothing Then b = buttons.FirstOrDefault()
             If b IsNot Nothing Then b.PerformClick()
         Next
