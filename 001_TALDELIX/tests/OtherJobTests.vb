@@ -15,6 +15,9 @@ Public Class OtherJobTests
 
     ' The beam of the section jobs: h = 0.3 m, b = 0.2 m, B25, M = 300000 kg*cm, Q = 3, q = 2.
     Private Sub SetSection()
+        ' Forces mode, with the M, Q, N inputs shown (Command7 toggles the scheme mode).
+        If b.rasch_prolet.Visible Then b.Command7.PerformClick()
+        If Not b.Text1(17).Visible Then b.Command7.PerformClick() : b.Command7.PerformClick()
         b.m(9).PerformClick()
         b.Text1(0).Text = "0.3" : b.Text1(1).Text = "0.2"
         b.Text1(17).Text = "300000" : b.Text1(16).Text = "3" : b.Text1(27).Text = "2"

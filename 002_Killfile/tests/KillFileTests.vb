@@ -9,7 +9,7 @@ Public Class KillFileTests
     Public Sub New()
         dir = Path.Combine(Path.GetTempPath(), "killfile_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Killfile.exe"), Path.Combine(dir, "Killfile.exe"))
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(KillFileTests).Assembly.Location), "Killfile.exe"), Path.Combine(dir, "Killfile.exe"))
     End Sub
 
     Private Sub Run(args As String, ParamArray files() As String)
