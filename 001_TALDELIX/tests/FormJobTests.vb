@@ -324,8 +324,8 @@ Public Class FormJobTests
 
     ' Job 14: two spans of 4 m (Form5_pr) with q = 1 t/m and a torque of 1 tm on span 1 only. formt
     ' opens in place of the main form for span 1 alone and draws the section from the bars given;
-    ' "Расчет для текущего пролета" (ere1) pastes the pictures into the report window. The
-    ' torsion factors themselves are computed by neither copy of the program.
+    ' "Расчет для текущего пролета" (ere1) pastes the pictures into the report window without a
+    ' clipboard error. The torsion factors themselves are computed by neither copy of the program.
     <Fact>
     Public Sub TorsionOpensForTheSpanWithTorqueAndReports()
         Dim t = Ui(Function() My.MyProject.Forms.formt)

@@ -49,7 +49,7 @@ Partial Friend Class balka
             Else
 
                 ' The title bar is updated only when a new name was chosen here.
-                Me.Text = "ZENMETRO  ЖБК ( " & sf & " )"
+                Me.Text = "GIPRO  ЖБК ( " & sf & " )"
             End If
 
         End If

@@ -64,6 +64,20 @@ Partial Friend Class balka
         Next i
         kbet = i
 
+        ' Each span's stored section, reinforcement settings and covers start as the form shows
+        ' them, as their edits store them while the spans share one value; the stored results
+        ' start empty ("---"). Choosing a span reads them all back.
+        For i = 6 To 12
+            st12(0, i) = Text1(0).Text
+            st12(1, i) = Text1(1).Text
+        Next i
+        Call zapoma()
+        Call zapoma1()
+        Call chist()
+        ' The diagrams' scan step in pixels (Toolbar2 -/+), as a choice of spans sets it; the Q
+        ' diagram loops with it as its Step.
+        kmas = 8
+
         ' The start sequence: the licence checks of Timer2 and yyy, and Timer8, whose first pass
         ' starts Timer5 -> Timer6 -> Timer7 -> Timer8 (30 s in all). Timer10 counts dott down and
         ' then unlocks the input frames, as after "Ввести ответный ключ".
@@ -562,7 +576,7 @@ Partial Friend Class balka
         Command9(13).Visible = (kfw = 17925)
         balka_Resize(Me, New System.EventArgs())
         sf = getfileOpen.FileName
-        Me.Text = "ZENMETRO  ЖБК ( " & sf & " )"
+        Me.Text = "GIPRO  ЖБК ( " & sf & " )"
         ' The checks of h and b that Text1_TextChanged skips while file 1 is open.
         Text1_TextChanged(Text1(0), New System.EventArgs())
         Text1_TextChanged(Text1(1), New System.EventArgs())

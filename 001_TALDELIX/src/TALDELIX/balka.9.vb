@@ -181,7 +181,7 @@ Metka17:
         Text8(1).BackColor = Text7(31).BackColor
         Text23.BackColor = Text7(32).BackColor
         Text24.BackColor = Text7(33).BackColor
-        Text25.BackColor = Text7(34).BackColor
+        Text25.BackColor = _Text7_34.BackColor
     End Sub
     Private Sub cmd56()
         Call Command1_Click(Command1, New System.EventArgs()) : Combo1(1).Visible = False : Command1.Visible = False : Image1.Visible = False : rasch_prolet.Visible = True

@@ -1,0 +1,254 @@
+Imports System.Drawing
+Imports System.IO
+Imports System.Linq
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+
+' Jobs 3-6 and 22: the multi-span beam by static scheme ("Расчет на усилия", spans, "L", "Расчет",
+' kifa), "Попереч", the calculation with report (Form3) and the report window, the enlarged drawings (F4).
+Public Class SchemeReportTests
+    Private ReadOnly b As TALDELIX.balka
+
+    Public Sub New()
+        Program.Start()
+        WaitFor(Function() My.MyProject.Forms.balka.Frame5.Enabled, 90)
+        b = Ui(Function() My.MyProject.Forms.balka)
+    End Sub
+
+    ' A user's click on a control that has no PerformClick (a picture) or is hidden ("Попереч").
+    Private Shared Sub Click(c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ' Scheme mode, two spans of 4 m (set in Form5_pr), h 0.3 m, b 0.2 m, q = 1 t/m on each span.
+    Private Sub TwoSpans()
+        Ui(Sub()
+               If Not b.rasch_prolet.Visible Then b.Command7.PerformClick()
+               b.Combo6.SelectedIndex = 1
+               b.Text1(0).Text = "0.3"
+               b.Text1(1).Text = "0.2"
+               b.Command9(13).PerformClick()
+               My.MyProject.Forms.Form5_pr.Text1(7).Text = "4"
+               My.MyProject.Forms.Form5_pr.Text1(8).Text = "4"
+               My.MyProject.Forms.Form5_pr.Command1.PerformClick()
+           End Sub)
+        WaitFor(Function() b.Enabled AndAlso Not b.Timer12(2).Enabled, 10)
+        Ui(Sub()
+               For i = 7 To 8
+                   b.Option7(i).Checked = True
+                   b.Text10.Text = "1"
+               Next
+           End Sub)
+    End Sub
+
+    ' Back to one span and the forces mode the program starts in.
+    Private Sub Forces()
+        Ui(Sub()
+               My.MyProject.Forms.kifa.Close()
+               My.MyProject.Forms.F4.Close()
+               b.Combo6.SelectedIndex = 0
+               If b.rasch_prolet.Visible Then b.Command7.PerformClick()
+           End Sub)
+    End Sub
+
+    Private Shared Function Moments(s As String) As List(Of Double)
+        Return Regex.Matches(s, "MAX Момент, кг\*см:\s*(\d+)").Cast(Of Match)().Select(Function(x) Val(x.Groups(1).Value)).ToList()
+    End Function
+
+    ' q = 1 + 1.1 * 2.5 t/m3 * 0.3 * 0.2 (own weight) = 1.165 t/m on two equal spans of 4 m:
+    ' support moment qL²/8 = 2.33 tm, span moment 9qL²/128 = 1.311 tm, support shear 5qL/8 = 2.9125 t.
+    <Fact>
+    Public Sub TwoSpanSchemeGivesContinuousBeamMomentsAndFactorsPerSpan()
+        Try
+            TwoSpans()
+            Ui(Sub()
+                   b.rasch_prolet.PerformClick()
+                   Dim k = My.MyProject.Forms.kifa
+                   Assert.True(k.Visible)
+                   ' kifa holds 8 boxes a span from the left cantilever: span 1 is 9..16, span 2 17..24.
+                   Assert.StartsWith("M", k.Text8(10).Text)
+                   Assert.Equal(k.Text8(10).Text, k.Text8(18).Text)
+                   Assert.Equal("---", k.Text8(26).Text)
+                   b.Option7(7).Checked = True
+                   Dim m = Moments(b.Text5.Text)
+                   Assert.Contains(m, Function(v) Math.Abs(v - 233000) < 2330)
+                   Assert.Contains(m, Function(v) Math.Abs(v - 131100) < 1311)
+                   Assert.Matches("Qmax, кг -\s*291[23]", b.Text5.Text)
+                   Assert.Equal(k.Text8(10).Text, b.Text8(0).Text)
+               End Sub)
+        Finally
+            Forces()
+        End Try
+    End Sub
+
+    ' "Попереч" (hidden, no code shows it) recalculates the chosen span 2: its support moment qL²/8
+    ' and the shear at its end support 3qL/8 = 1.747 t, which the concrete takes alone (Qb).
+    <Fact>
+    Public Sub PoperechRecalculatesTheChosenSpan()
+        Try
+            TwoSpans()
+            Ui(Sub()
+                   b.rasch_prolet.PerformClick()
+                   My.MyProject.Forms.kifa.Close()
+                   b.Option7(8).Checked = True
+                   b.Text5.Text = ""
+                   b.Text8(3).Text = ""
+                   Click(b.Command2)
+                   Assert.Contains(Moments(b.Text5.Text), Function(v) Math.Abs(v - 233000) < 2330)
+                   Assert.Matches("Qmax, кг -\s*174[78]", b.Text5.Text)
+                   Assert.StartsWith("Qb:", b.Text8(3).Text)
+               End Sub)
+        Finally
+            Forces()
+        End Try
+    End Sub
+
+    ' M = 200000 kg*cm, b = 20 cm, h0 = 30 - 5 = 25 cm, Rb = 78.5, Rs = 3750 kg/cm2 (B15, A-III):
+    ' am = M/(Rb b h0²) = 0.20382, As = Rb b h0 (1 - sqrt(1 - 2 am))/Rs = 2.412 cm2.
+    <Fact>
+    Public Sub ReportShowsTheCalculationStepsInForm3()
+        Forces()
+        Ui(Sub()
+               b.Text1(0).Text = "0.3"
+               b.Text1(1).Text = "0.2"
+               b.Text1(17).Text = "200000"
+               b.Text1(16).Text = "1000"
+               b.Text1(26).Text = "1000"
+               b.Text1(27).Text = "1000"
+               b.ere.PerformClick()
+               Dim f = My.MyProject.Forms.Form3
+               Assert.True(f.Visible)
+               Assert.Contains("Ам = М/Rb/b/h0/h0 = 0.20382", f.R1.Text)
+               Assert.Contains("Аs,треб = Rb*b*h0*(1-корень(1-2*Aм))/Rs = 2.412см2", f.R1.Text)
+               f.Close()
+           End Sub)
+    End Sub
+
+    ' The report is named after the saved design in the main caption; "open" writes a copy
+    ' (a.rtf -> axxx.rtf) for the system's viewer (none here).
+    <Fact>
+    Public Sub ReportWindowSavesTheReportBesideTheDesignAndSetsTheFontSize()
+        Dim d = Path.Combine(Path.GetTempPath(), "h10report")
+        If Directory.Exists(d) Then Directory.Delete(d, True)
+        Directory.CreateDirectory(d)
+        Dim caption = Ui(Function() b.Text)
+        Try
+            Ui(Sub()
+                   b.Text = "GIPRO  ЖБК ( " & Path.Combine(d, "a.b63") & " )"
+                   Dim f = My.MyProject.Forms.Form3
+                   f.Show()
+                   f.Activate()
+               End Sub)
+            WaitFor(Function() My.MyProject.Forms.Form3.Text.EndsWith("rtf )"), 10)
+            Ui(Sub()
+                   Dim f = My.MyProject.Forms.Form3
+                   f.R1.Text = "Report As = 2.412"
+                   f.shr12.PerformClick()
+                   Assert.Equal(12, f.R1.Font.Size)
+                   Assert.True(f.shr12.Checked)
+                   Assert.False(f.shr8.Checked)
+                   Said.Clear()
+                   f.dsf.PerformClick()
+                   Assert.Contains("Отчет сохранен !", Said)
+                   f.ert.PerformClick()
+                   f.Close()
+               End Sub)
+            ' Windows drops the trailing blank of the name the title gives ("a.rtf "); Linux keeps it.
+            Dim saved = Directory.GetFiles(d, "a.rtf*").Single()
+            Assert.Contains("Report As = 2.412", File.ReadAllText(saved))
+            Assert.True(File.Exists(Path.Combine(d, "axxx.rtf")))
+        Finally
+            Ui(Sub() b.Text = caption)
+            Directory.Delete(d, True)
+        End Try
+    End Sub
+
+    ' Demo mode allows two spans; Form5_pr takes a comma as the decimal point and shows only the
+    ' spans in use.
+    <Fact>
+    Public Sub SchemeSpanCountAndLengthRules()
+        Try
+            Said.Clear()
+            Ui(Sub()
+                   If Not b.rasch_prolet.Visible Then b.Command7.PerformClick()
+                   b.Combo6.SelectedIndex = 3
+                   Assert.Equal(1, b.Combo6.SelectedIndex)
+                   Assert.Contains("В деморежиме не более 2 пролетов.", Said)
+                   b.Command9(13).PerformClick()
+                   Dim f = My.MyProject.Forms.Form5_pr
+                   Assert.True(f.Text1(8).Visible)
+                   Assert.False(f.Text1(9).Visible)
+                   f.Text1(8).Text = "4,5"
+                   f.Command1.PerformClick()
+                   Assert.Equal("4.5", TALDELIX.Module1.st12(2, 8))
+               End Sub)
+            WaitFor(Function() b.Enabled AndAlso Not b.Timer12(2).Enabled, 10)
+        Finally
+            Forces()
+        End Try
+    End Sub
+
+    ' The scheme report needs a span (not an empty cantilever); the report window needs a saved design.
+    <Fact>
+    Public Sub ReportRefusals()
+        Try
+            Said.Clear()
+            Ui(Sub()
+                   If Not b.rasch_prolet.Visible Then b.Command7.PerformClick()
+                   b.Combo6.SelectedIndex = 1
+                   b.Option7(6).Checked = True
+                   b.ere.PerformClick()
+                   Assert.Contains("Выберите активный пролет для формирования отчета по расчету", Said)
+                   Dim f = My.MyProject.Forms.Form3
+                   f.Text = "Отчет"
+                   f.dsf.PerformClick()
+                   f.ert.PerformClick()
+                   Assert.Equal(2, Said.Where(Function(x) x = "Сохраните предварительно расчет !").Count())
+                   f.Close()
+               End Sub)
+        Finally
+            Forces()
+        End Try
+    End Sub
+
+    ' Whether the picture holds a drawn pixel right of x0 (unlike its corner's background).
+    Private Shared Function Drawn(img As Bitmap, x0 As Integer) As Boolean
+        For x = x0 To img.Width - 1
+            For y = 0 To img.Height - 1
+                If img.GetPixel(x, y) <> img.GetPixel(1, 1) Then Return True
+            Next
+        Next
+        Return False
+    End Function
+
+    ' Clicking a picture redraws it at F4's size and shows it there; M/T switch the lower diagram.
+    <Fact>
+    Public Sub PicturesOpenEnlargedInF4()
+        Try
+            TwoSpans()
+            Ui(Sub()
+                   Dim f = My.MyProject.Forms.F4
+                   For Each p In {b.p2, b.p3, b.p4}
+                       f.P1.Image = Nothing
+                       Click(p)
+                       Assert.True(f.Visible)
+                       Assert.Equal(f.P1.Width, f.P1.Image.Width)
+                       Assert.True(Drawn(CType(f.P1.Image, Bitmap), p.Width + 10))
+                   Next
+                   Assert.Equal("Эпюра M (тм)", f.Text)
+                   b.Command9(6).PerformClick()
+                   Assert.True(b.p5.Visible)
+                   Assert.Equal("Эпюра T (тм)", b.Frame12.Text)
+                   Click(b.p5)
+                   Assert.Equal("Эпюра T (тм)", f.Text)
+                   b.Command9(5).PerformClick()
+                   Assert.True(b.p4.Visible)
+                   Assert.False(b.p5.Visible)
+                   Click(f.P1)
+                   Assert.False(f.Visible)
+               End Sub)
+        Finally
+            Forces()
+        End Try
+    End Sub
+End Class
