@@ -84,13 +84,14 @@ Public Class OtherJobTests
     <Fact>
     Public Sub SlabOnGradeGivesTheMomentUnderTheLoad()
         ' pole reads its tables when it is activated.
+        ' B25 first: the message its menu gives must not take the activation from pole.
+        Ui(Sub() b.m(9).PerformClick())
         Ui(Sub()
                b.Button1.PerformClick()
                My.MyProject.Forms.pole.Activate()
            End Sub)
         WaitFor(Function() Form.ActiveForm Is My.MyProject.Forms.pole, 10)
         Dim r = Ui(Function()
-                       b.m(9).PerformClick()
                        Dim p = My.MyProject.Forms.pole
                        p.TextBox1.Text = "100" : p.TextBox4.Text = "50" : p.t4.Text = ""
                        p.RadioButton1.Checked = False : p.RadioButton2.Checked = False
