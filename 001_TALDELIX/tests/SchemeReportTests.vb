@@ -124,8 +124,8 @@ Public Class SchemeReportTests
            End Sub)
     End Sub
 
-    ' The report is named after the saved design in the main caption; "open" writes a copy
-    ' (a.rtf -> axxx.rtf) for the system's viewer (none here).
+    ' The report is named after the design saved as a.b63, from the main caption; "open" writes a
+    ' copy (a.rtf -> axxx.rtf) for the system's viewer (none here).
     <Fact>
     Public Sub ReportWindowSavesTheReportBesideTheDesignAndSetsTheFontSize()
         Dim d = Path.Combine(Path.GetTempPath(), "h10report")
@@ -134,7 +134,9 @@ Public Class SchemeReportTests
         Dim caption = Ui(Function() b.Text)
         Try
             Ui(Sub()
-                   b.Text = "GIPRO  ЖБК ( " & Path.Combine(d, "a.b63") & " )"
+                   b.getfileSave.FileName = Path.Combine(d, "a.b63")
+                   Reply(DialogResult.OK)
+                   b.mnuSAVEAS.PerformClick()
                    Dim f = My.MyProject.Forms.Form3
                    f.Show()
                    f.Activate()
