@@ -239,7 +239,8 @@ Public Class FormJobTests
     End Function
 
     ' Job 16: 300 x 300 mm, four bars d20 (two vertical rows at X = -+100 mm, 50 mm from the
-    ' faces) under N = 100 t alone: Nult = Rb A + Rsc As.
+    ' faces) under N = 100 t alone: Nult = Rb A + Rsc As (K = N/Nult, found by bisection and shown
+    ' to 3 places, so within 0.002).
     <Fact>
     Public Sub NdmAxialCompressionMatchesRbARscAs()
         Dim rb = Ui(Function() Val(b.Text1(5).Text))
@@ -253,7 +254,8 @@ Public Class FormJobTests
                 Ui(Sub() f.Command2.PerformClick())
             Next
             Ui(Sub() f.Command1.PerformClick())
-            Assert.Equal(100000 / (rb * 900 + rsc * 4 * Math.PI), Val(Ui(Function() f.Text6.Text)), 3)
+            Dim k = 100000 / (rb * 900 + rsc * 4 * Math.PI)
+            Assert.InRange(Val(Ui(Function() f.Text6.Text)), k - 0.002, k + 0.002)
         Finally
             Ui(Sub() f.Close())
         End Try
@@ -270,7 +272,8 @@ Public Class FormJobTests
             Assert.Equal("В демо режиме размер сечения не более 300мм.", Said(n))
             Assert.Equal("300", Ui(Function() f.t1.Text))
             Ui(Sub() f.Command1.PerformClick())
-            Assert.Equal(80000 / (rb * 900), Val(Ui(Function() f.Text6.Text)), 3)
+            Dim k = 80000 / (rb * 900)
+            Assert.InRange(Val(Ui(Function() f.Text6.Text)), k - 0.002, k + 0.002)
             Assert.Equal(&HFF, Ui(Function() System.Drawing.ColorTranslator.ToOle(f.Text6.BackColor)))
         Finally
             Ui(Sub() f.Close())
@@ -332,6 +335,7 @@ Public Class FormJobTests
         Try
             Ui(Sub()
                    If Not b.rasch_prolet.Visible Then b.Command7.PerformClick()
+                   b.Text1(2).Text = "4"
                    b.Combo6.SelectedIndex = 1
                    b.Text1(0).Text = "0.3"
                    b.Text1(1).Text = "0.2"
