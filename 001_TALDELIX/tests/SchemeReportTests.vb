@@ -81,6 +81,34 @@ Public Class SchemeReportTests
         End Try
     End Sub
 
+    ' Job 9, deflection: each span's deflection (kifa, Text25) is held to L/200 = 20 mm by default
+    ' (green); L/500 = 8 mm turns it red. It cannot be less than the short-term elastic deflection
+    ' of the uncracked beam, q L^4/(185 Eb Ired) = 11.65/1.1 * 400^4/(185 * 244730 * 50703) = 1.18 mm (B15, kg and cm).
+    <Fact>
+    Public Sub DeflectionPerSpanIsHeldToTheChosenLimit()
+        Try
+            TwoSpans()
+            Ui(Sub()
+                   b.rasch_prolet.PerformClick()
+                   Dim k = My.MyProject.Forms.kifa
+                   Assert.InRange(Val(k.Text8(14).Text), 1.18, 20)
+                   Assert.EndsWith(" мм", k.Text8(22).Text)
+                   b.Option7(7).Checked = True
+                   Assert.Equal(k.Text8(14).Text, b.Text25.Text)
+                   Assert.Contains("Максимально допустимый прогиб fult = 20.0мм", b.Text5.Text)
+                   Assert.Equal(&HFF00, ColorTranslator.ToOle(b.Text25.BackColor))
+                   b.f500.PerformClick()
+                   b.rasch_prolet.PerformClick()
+                   b.Option7(7).Checked = True
+                   Assert.Contains("fult = 8.0мм" & vbCrLf & "Превышено значение допустимого прогиба !", b.Text5.Text)
+                   Assert.Equal(&HFF, ColorTranslator.ToOle(b.Text25.BackColor))
+               End Sub)
+        Finally
+            Ui(Sub() b.f200.PerformClick())
+            Forces()
+        End Try
+    End Sub
+
     ' "Попереч" (hidden, no code shows it) recalculates the chosen span 2: its support moment qL²/8
     ' and the shear at its end support 3qL/8 = 1.747 t, which the concrete takes alone (Qb).
     <Fact>
