@@ -241,11 +241,12 @@ Public Class SchemeReportTests
         End Try
     End Sub
 
-    ' Whether the picture holds a drawn pixel right of x0 (unlike its corner's background).
-    Private Shared Function Drawn(img As Bitmap, x0 As Integer) As Boolean
+    ' Whether the picture holds a drawn pixel right of x0 (unlike its corner's background, or of
+    ' the OLE colour ink).
+    Private Shared Function Drawn(img As Bitmap, x0 As Integer, Optional ink As Integer = -1) As Boolean
         For x = x0 To img.Width - 1
             For y = 0 To img.Height - 1
-                If img.GetPixel(x, y) <> img.GetPixel(1, 1) Then Return True
+                If If(ink = -1, img.GetPixel(x, y) <> img.GetPixel(1, 1), ColorTranslator.ToOle(img.GetPixel(x, y)) = ink) Then Return True
             Next
         Next
         Return False
@@ -258,12 +259,13 @@ Public Class SchemeReportTests
             TwoSpans()
             Ui(Sub()
                    Dim f = My.MyProject.Forms.F4
+                   ' The Q curve is drawn in &HC0 and the M curve in &HC00000 (OLE colours).
                    For Each p In {b.p2, b.p3, b.p4}
                        f.P1.Image = Nothing
                        Click(p)
                        Assert.True(f.Visible)
                        Assert.Equal(f.P1.Width, f.P1.Image.Width)
-                       Assert.True(Drawn(CType(f.P1.Image, Bitmap), p.Width + 10))
+                       Assert.True(Drawn(CType(f.P1.Image, Bitmap), p.Width + 10, If(p Is b.p3, &HC0, If(p Is b.p4, &HC00000, -1))))
                    Next
                    Assert.Equal("Эпюра M (тм)", f.Text)
                    b.Command9(6).PerformClick()

@@ -75,8 +75,9 @@ Partial Friend Class balka
         Call zapoma1()
         Call chist()
         ' The diagrams' scan step in pixels (Toolbar2 -/+), as a choice of spans sets it; the Q
-        ' diagram loops with it as its Step.
-        kmas = 8
+        ' diagram loops with it as its Step. Their view (Toolbar1): ktip 1 joins dots of ktid
+        ' pixels, 2 hatches; 0 draws no curve. Their labels' precision, as the checked Option7(1).
+        kmas = 8 : ktip = 1 : ktid = 3 : stoze = "0.0"
 
         ' The start sequence: the licence checks of Timer2 and yyy, and Timer8, whose first pass
         ' starts Timer5 -> Timer6 -> Timer7 -> Timer8 (30 s in all). Timer10 counts dott down and
