@@ -82,7 +82,7 @@ Public Class OtherJobTests
     ' l = (D/Ks)^(1/4) = 0.4587 m: Mx = (1 + 0.2)/(4*pi) * integral of p*ker(r/l) over the load
     ' = 0.639 t*m/m; the pressure is 5/0.16 = 31.25 t/m2.
     <Fact>
-    Public Sub SlabOnGradeGivesTheMomentUnderTheLoad()
+    Public Sub SlabOnGradeGivesTheMomentUnderTheLoadAndItsPunching()
         ' pole reads its tables when it is activated.
         ' B25 first: the message its menu gives must not take the activation from pole.
         Ui(Sub() b.m(9).PerformClick())
@@ -100,11 +100,28 @@ Public Class OtherJobTests
                        p.dg1.Rows.Add("1", "5", "3000", "3000", "Прямоугольная", "400", "400")
                        p.dg2.Rows.Add("1", "3000", "3000", "Плита", "6000", "6000")
                        p.ToolStripButton4.PerformClick()
-                       p.Close()
                        Return {CStr(p.dg1(7, 0).Value), CStr(p.dg2(6, 0).Value)}
                    End Function)
         Assert.Equal("31.25", r(0))
         Assert.InRange(Val(r(1)), 0.634, 0.644)
+        ' "Продавливание" then takes a load number up to the count of loads (here one), and prodav's
+        ' Timer1 checks every load and reports the largest K.
+        Dim n = Said.Count
+        Reply("2") : Reply(DialogResult.OK) : Reply("1")
+        Ui(Sub()
+               My.MyProject.Forms.pole.ToolStripButton23.PerformClick()
+               My.MyProject.Forms.pole.ToolStripButton23.PerformClick()
+           End Sub)
+        WaitFor(Function() Said.Skip(n).Any(Function(x) x.StartsWith("Максимальный")), 20)
+        Dim k = Ui(Function() My.MyProject.Forms.prodav.Text2.Text)
+        Assert.Equal({"Продавливание", "Заданное число превышает количество заданных нагрузок!", "Продавливание",
+                      "Максимальный коэффицент использования бетонного сечения при расчете на продавливание К = " & k &
+                      ". Значение получено при расчете на нагрузку номер 1"}, Said.Skip(n))
+        Assert.InRange(Val(k), 0.01, 1)
+        Ui(Sub()
+               My.MyProject.Forms.prodav.Close()
+               My.MyProject.Forms.pole.Close()
+           End Sub)
     End Sub
 
     ' The load table's checks, in the order "Расчет усилий" meets them: demo caps of two load rows

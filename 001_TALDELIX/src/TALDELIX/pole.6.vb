@@ -549,8 +549,8 @@ err_:
         dg1.EndEdit()
         Dim otv As String = InputBox("Укажите номер загружения для расчета на продавливание (0 - расчет на все нагрузки):", "Продавливание", "")
 
-        ' Numbers above RowCount - 2 are rejected.
-        If Val(otv) > dg1.RowCount - 2 Then
+        ' Numbers above the count of loads are rejected: RowCount less the grid's new-row line.
+        If Val(otv) > dg1.RowCount - 1 Then
             MsgBox("Заданное число превышает количество заданных нагрузок!", MsgBoxStyle.Exclamation, "Продавливание")
             Exit Sub
         End If
