@@ -105,23 +105,6 @@ Namespace TALDELIX
 	Dim nysb_, nf_ As Single
 	
 	''' <summary>
-	''' The A alias converts lpSubKey to the system ANSI code page. Characters outside that page
-	''' arrive as '?', and the key is then not found. ulOptions must be 0. A handle written to
-	''' phkResult must later be passed to RegCloseKey. When the process runs as 32-bit on 64-bit
-	''' Windows, reads under HKEY_LOCAL_MACHINE\Software are redirected to the WOW6432Node view.
-	''' </summary>
-	
-	''' <summary>
-	''' Every parameter is a 64-bit number passed by value, so lpType, lpData and lpcbData take raw
-	''' addresses. With lpData set to 0, the call writes only the value's size through lpcbData,
-	''' which lets a caller learn the buffer size before a second call. String data comes back in
-	''' the ANSI code page.
-	''' </summary>
-	''' <summary>
-	''' Each handle that RegOpenKeyEx returned with ERROR_SUCCESS needs exactly one call here. The
-	''' predefined root constants need none.
-	''' </summary>
-	''' <summary>
 	''' Setting the high bit makes these root-key values negative as Integer; &amp;H80000000 is
 	''' -2147483648. That bit pattern is what the registry API reserves for predefined root keys.
 	''' </summary>

@@ -303,7 +303,7 @@ Partial Friend Class ndm
 			If Microsoft.VisualBasic.Right(My.Application.Info.DirectoryPath, 1) = "\" Then
 				sdir_ = My.Application.Info.DirectoryPath
 			Else
-				sdir_ = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar
+				sdir_ = My.Application.Info.DirectoryPath & "\"
 			End If
 			' A path ending in bin\ is cut back to its parent, keeping the trailing backslash.
 			If LCase(Microsoft.VisualBasic.Right(sdir_, 4)) = "bin\" Then sdir_ = Microsoft.VisualBasic.Left(sdir_, Len(sdir_) - 4)
