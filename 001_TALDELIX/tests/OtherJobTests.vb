@@ -83,14 +83,20 @@ Public Class OtherJobTests
     ' = 0.639 t*m/m; the pressure is 5/0.16 = 31.25 t/m2.
     <Fact>
     Public Sub SlabOnGradeGivesTheMomentUnderTheLoadAndItsPunching()
-        ' pole reads its tables when it is activated.
+        ' pole reads its tables when it is activated. Mono under Xvfb does not always raise its
+        ' Activated (as balka's at the start), which a user's click on the window then raises.
         ' B25 first: the message its menu gives must not take the activation from pole.
+        Dim activated = False
         Ui(Sub() b.m(9).PerformClick())
         Ui(Sub()
+               AddHandler My.MyProject.Forms.pole.Activated, Sub() activated = True
                b.Button1.PerformClick()
                My.MyProject.Forms.pole.Activate()
            End Sub)
         WaitFor(Function() Form.ActiveForm Is My.MyProject.Forms.pole, 10)
+        Ui(Sub()
+               If Not activated Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(My.MyProject.Forms.pole, {EventArgs.Empty})
+           End Sub)
         Dim r = Ui(Function()
                        Dim p = My.MyProject.Forms.pole
                        p.TextBox1.Text = "100" : p.TextBox4.Text = "50" : p.t4.Text = ""
