@@ -316,12 +316,15 @@ Partial Public Class pole
         '
         Me.RadioButton1.Location = New System.Drawing.Point(8, 109)
         Me.RadioButton1.Name = "RadioButton1"
-        Me.RadioButton1.Size = New System.Drawing.Size(16, 16)
+        Me.RadioButton1.Size = New System.Drawing.Size(314, 17)
         Me.RadioButton1.TabIndex = 2
+        Me.RadioButton1.Text = "Крупнообломочные и песчаные грунты"
         '
         'ComboBox1
         '
         Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        ' Ks, MN/m3, of the base soils: SP 29.13330.2011 "Полы", appendix Ж, table of the coefficient of subgrade reaction.
+        Me.ComboBox1.Items.AddRange(New Object() {"Крупнообломочный грунт, Ks = 100", "Песок гравелистый и крупный, Ks = 80", "Песок средней крупности, Ks = 60", "Песок мелкий, Ks = 50", "Песок пылеватый, Ks = 40"})
         Me.ComboBox1.Location = New System.Drawing.Point(28, 106)
         Me.ComboBox1.Name = "ComboBox1"
         Me.ComboBox1.Size = New System.Drawing.Size(294, 21)
@@ -332,12 +335,15 @@ Partial Public Class pole
         '
         Me.RadioButton2.Location = New System.Drawing.Point(8, 136)
         Me.RadioButton2.Name = "RadioButton2"
-        Me.RadioButton2.Size = New System.Drawing.Size(16, 16)
+        Me.RadioButton2.Size = New System.Drawing.Size(314, 17)
         Me.RadioButton2.TabIndex = 4
+        Me.RadioButton2.Text = "Глинистые грунты (супесь, суглинок, глина)"
         '
         'ComboBox2
         '
         Me.ComboBox2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        ' The clay soils of the same table, by their liquidity index IL.
+        Me.ComboBox2.Items.AddRange(New Object() {"Твердые, IL < 0, Ks = 80", "Полутвердые, 0 ≤ IL ≤ 0,25, Ks = 60", "Тугопластичные, 0,25 < IL ≤ 0,5, Ks = 40", "Мягкопластичные, 0,5 < IL ≤ 0,75, Ks = 20"})
         Me.ComboBox2.Location = New System.Drawing.Point(28, 133)
         Me.ComboBox2.Name = "ComboBox2"
         Me.ComboBox2.Size = New System.Drawing.Size(294, 21)
