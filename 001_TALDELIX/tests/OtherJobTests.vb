@@ -110,6 +110,21 @@ Public Class OtherJobTests
                    End Function)
         Assert.Equal("31.25", r(0))
         Assert.InRange(Val(r(1)), 0.634, 0.644)
+        ' A soil from each "Грунт основания" list puts its Ks in TextBox4, and the moment follows it
+        ' as it follows a typed Ks: a stiffer base (gravel, 100) gives less, a softer (clay, 20) more.
+        Dim g = Ui(Function()
+                       Dim p = My.MyProject.Forms.pole
+                       Dim s As New List(Of String)
+                       p.RadioButton1.Checked = True : p.ComboBox1.SelectedIndex = 0
+                       s.Add(p.TextBox4.Text) : p.ToolStripButton4.PerformClick() : s.Add(CStr(p.dg2(6, 0).Value))
+                       p.RadioButton2.Checked = True : p.ComboBox2.SelectedIndex = 3
+                       s.Add(p.TextBox4.Text) : p.ToolStripButton4.PerformClick() : s.Add(CStr(p.dg2(6, 0).Value))
+                       p.TextBox4.Text = "100" : p.ToolStripButton4.PerformClick() : s.Add(CStr(p.dg2(6, 0).Value))
+                       Return s
+                   End Function)
+        Assert.Equal({"100", "20"}, {g(0), g(2)})
+        Assert.Equal(g(4), g(1))
+        Assert.True(Val(g(1)) < Val(r(1)) And Val(r(1)) < Val(g(3)), String.Join(" ", g))
         ' "Продавливание" then takes a load number up to the count of loads (here one), and prodav's
         ' Timer1 checks every load and reports the largest K.
         Dim n = Said.Count
@@ -131,7 +146,7 @@ Public Class OtherJobTests
     End Sub
 
     ' The load table's checks, in the order "Расчет усилий" meets them: demo caps of two load rows
-    ' and 100 mm, a construction type, loads and slabs given.
+    ' and 100 mm, a soil picked from the checked list, a construction type, loads and slabs given.
     <Fact>
     Public Sub SlabOnGradeRefusesDemoSizesAndMissingInput()
         Said.Clear()
@@ -146,7 +161,9 @@ Public Class OtherJobTests
                p.ToolStripButton4.PerformClick()
                p.dg1.Rows.RemoveAt(2) : p.TextBox1.Text = "150"
                p.ToolStripButton4.PerformClick()
-               p.TextBox1.Text = "100" : p.ToolStripDropDownButton1.SelectedIndex = -1
+               p.TextBox1.Text = "100" : p.RadioButton1.Checked = True : p.ComboBox1.SelectedIndex = -1
+               p.ToolStripButton4.PerformClick()
+               p.RadioButton1.Checked = False : p.ToolStripDropDownButton1.SelectedIndex = -1
                p.ToolStripButton4.PerformClick()
                p.ToolStripDropDownButton1.SelectedIndex = 0
                p.ToolStripButton4.PerformClick()
@@ -155,7 +172,7 @@ Public Class OtherJobTests
                p.Close()
            End Sub)
         Assert.Equal({"Количество строк в таблице с нагрузками в деморежиме ограничено - не более двух строк!",
-                      "Толщина плиты в деморежиме ограничена - не более 100мм!", "Выберите тип конструкции.",
+                      "Толщина плиты в деморежиме ограничена - не более 100мм!", "Выберите грунт основания.", "Выберите тип конструкции.",
                       "Не заданы плиты.", "Не заданы нагрузки."}, Said)
     End Sub
 
