@@ -79,6 +79,14 @@ Partial Friend Class balka
         ' pixels, 2 hatches; 0 draws no curve. Their labels' precision, as the checked Option7(1).
         kmas = 8 : ktip = 1 : ktid = 3 : stoze = "0.0"
 
+        ' A start by the pile program (command line svaya) takes "start" and "end" from the marker
+        ' files of Timer166, in the forces mode that Command1 sets (as wall and ton do).
+        If VB.Left(Command(), 5) = "svaya" Then
+            IsInitializing = True
+            Command1_Click(Command1, New System.EventArgs())
+            b_astra = True : t_astra = Now : Timer166.Enabled = True
+        End If
+
         ' The start sequence: the licence checks of Timer2 and yyy, and Timer8, whose first pass
         ' starts Timer5 -> Timer6 -> Timer7 -> Timer8 (30 s in all). Timer10 counts dott down and
         ' then unlocks the input frames, as after "Ввести ответный ключ".
