@@ -7,23 +7,6 @@ Imports System.Threading
 ' the markers astra_bl and astra_bl_end, the answer 1.rmo and bl_tr_xxx). A process of its own,
 ' since the in-process harness starts the program with no command line.
 Public Class ServiceTests
-    ' A pedestal (iarm_sva 0), one pass a direction (ksk 1), no report; the four slab faces are
-    ' skipped (plus/minus). Mx: h = b = 0.3 m (the demo limit), a = 4 cm, C = 0.2 m, M = 300000 kg*cm, Q = 5000 kg,
-    ' 3 bars; My: M = 200000, Q = 3000; Rb = 78.5, Rbt = 6.83 kg/cm2, Rs = 3750.
-    Private Const Rms As String =
-        "#TRUE#,#TRUE#,#TRUE#,#TRUE#,#TRUE#,#TRUE#,#TRUE#,#TRUE#,#TRUE#,#TRUE#,#TRUE#,#TRUE#,#TRUE#,#TRUE#" & vbCrLf &
-        "0,0,0,0,0,0" & vbCrLf &
-        "0,0,0,0,0,""0"",1,""1""" & vbCrLf &
-        """6 баллов - сейсмика"",""0"",0,0" & vbCrLf &
-        "#FALSE#,""112"",""11.2"",""245000"",""3750 (A-III10-40)"",0,0,0,0,""0.4 (мм)"",""0.3 (мм)"",""1.1"",1,"""",""1800 (A-I)"",1,""0""" & vbCrLf &
-        "0.3,0.3,0.2,4,300000,1,5000,""3750 (A-III10-40)"",-1,78.5,6.83,-1,3,3,200" & vbCrLf &
-        "0.3,0.3,0.2,4,200000,1,3000,78.5,6.83,-1,3,3" & vbCrLf &
-        "0" & vbCrLf &
-        """plus"",1,0.5,4,0,0,""3750 (A-III10-40)"",78.5,6.83,1,-1,200" & vbCrLf &
-        """minus"",1,0,0.5,4,0,""3750 (A-III10-40)"",78.5,6.83,1,-1,200" & vbCrLf &
-        """plus"",1,0.5,4,0,0,""3750 (A-III10-40)"",78.5,6.83,1,-1,200" & vbCrLf &
-        """minus"",1,0,0.5,4,0,""3750 (A-III10-40)"",78.5,6.83,1,-1,200" & vbCrLf
-
     Private Shared Sub Until(cond As Func(Of Boolean), seconds As Integer)
         Dim till = DateTime.Now.AddSeconds(seconds)
         Do Until cond()
@@ -37,7 +20,11 @@ Public Class ServiceTests
         Dim dir = Path.Combine(Path.GetTempPath(), "svaya_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim f = Function(n As String) Path.Combine(dir, n)
-        File.WriteAllText(f("1.rms"), Rms)
+        ' 1.rms (tests/1.rms, the README's example): a pedestal (iarm_sva 0), one pass a direction
+        ' (ksk 1), no report; the four slab faces skipped (plus/minus). Mx: h = b = 0.3 m (the demo
+        ' limit), a = 4 cm, C = 0.2 m, M = 300000 kg*cm, Q = 5000 kg, 3 bars; My: M = 200000, Q = 3000;
+        ' Rb = 78.5, Rbt = 6.83 kg/cm2, Rs = 3750.
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "1.rms"), f("1.rms"))
         Dim si As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.exe") & """ svaya")
         si.WorkingDirectory = dir
         si.UseShellExecute = False
