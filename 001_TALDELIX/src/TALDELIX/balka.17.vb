@@ -60,8 +60,8 @@ Partial Friend Class balka
         s4 = "*"
         s5 = "*"
         s2 = "*"
-        ' Drive serial, board and processor IDs are read only when the program runs from a
-        ' drive-letter path, as in "C:\...". Otherwise s4 and s5 stay "*".
+        ' Drive serial and size, board and processor IDs are read only when the program runs from a
+        ' drive-letter path, as in "C:\...". Otherwise s4, s5 and s2 stay "*".
         If Mid(My.Application.Info.DirectoryPath, 2, 1) = ":" Then fdrv = fso.GetDrive(fso.GetDriveName(VB.Left(My.Application.Info.DirectoryPath, 2)))
         If Mid(My.Application.Info.DirectoryPath, 2, 1) = ":" Then s3 = GetMotherBoardID() & GetProcessorID()
         If Mid(My.Application.Info.DirectoryPath, 2, 1) = ":" Then
@@ -74,7 +74,7 @@ Partial Friend Class balka
             s4 = "|" & s3 & "|"
             s5 = Str(fdrv.SerialNumber)
         End If
-        s2 = Str(fdrv.TotalSize)
+        If Mid(My.Application.Info.DirectoryPath, 2, 1) = ":" Then s2 = Str(fdrv.TotalSize)
 
         ' kl stays disabled until this loop ends. DoEvents keeps messages flowing, so the menu
         ' must not be able to start this handler again while it waits for s11sys1 to become
