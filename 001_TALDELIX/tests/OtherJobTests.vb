@@ -293,18 +293,45 @@ Public Class OtherJobTests
         Assert.False(File.Exists(prx))
     End Sub
 
-    ' Job 29 (Ключ -> "Исходящий ключ"): the request reads the program drive's size
-    ' (Str(fdrv.TotalSize), balka.17.vb:77), and fdrv is looked up only for a program folder
-    ' with a drive letter; off Windows the request stops there, before any message, with the Ключ
-    ' menu left disabled.
+    ' Job 29 (Ключ -> "Исходящий ключ"): the request a user sends for a key. Off a drive-letter
+    ' folder the board, drive serial and drive size fields stay "*". No ends there; Yes saves the
+    ' request under the name typed into the dialog (the offered "*_BL_4.4.10" is a filter to it):
+    ' the text with its "code:" field (each letter of BL_4.4.10 shifted by its position), the
+    ' processor name, and one number per character. The Ключ menu is enabled again.
     <Fact>
-    Public Sub KeyRequestStopsAtTheProgramDriveOffWindows()
+    Public Sub KeyRequestShowsTheMachineAndSavesItOnYes()
+        Dim d = Path.Combine(Path.GetTempPath(), "h16key")
+        If Directory.Exists(d) Then Directory.Delete(d, True)
+        Directory.CreateDirectory(d)
         Said.Clear()
-        Dim ex = Record.Exception(Sub() Ui(Sub() b.m_kl_ish_Click(b.m_kl_ish, EventArgs.Empty)))
-        Assert.IsType(Of NullReferenceException)(ex?.GetBaseException())
-        Assert.False(Ui(Function() b.kl.Enabled))
-        Assert.Empty(Said)
-        Ui(Sub() b.kl.Enabled = True)
+        Reply(DialogResult.OK) : Reply(DialogResult.No)
+        Ui(Sub() b.m_kl_ish.PerformClick())
+        Assert.Equal(2, Said.Count)
+        Assert.Equal("Сохранить параметры ключа в файл на диск ?", Said(1))
+        Dim l = Said(0).Split({vbCrLf}, StringSplitOptions.None)
+        Assert.Matches("^Key: BL_4\.4\.10\* .*\* *\d+\* *\d+$", l(0))
+        Assert.Equal({"MB+P: *", "HD(#): *", "HD(s): *", "HP: " & Path.GetDirectoryName(GetType(balka).Assembly.Location)}, l.Skip(1).Take(4))
+        Assert.Matches("^STATUS: [AUE]$", l(7))
+        Assert.True(Ui(Function() b.kl.Enabled))
+        Said.Clear()
+        Reply(DialogResult.OK) : Reply(DialogResult.Yes) : Reply(DialogResult.OK)
+        Try
+            Ui(Sub() b.getfileSave.InitialDirectory = d)
+            Dim run = Threading.Tasks.Task.Run(Sub() Ui(Sub() b.m_kl_ish.PerformClick()))
+            Dim named = Function() Application.OpenForms.Cast(Of Form)().SelectMany(Function(x) x.Controls.OfType(Of ComboBox)()).FirstOrDefault(Function(c) c.Text.EndsWith("_BL_4.4.10"))
+            WaitFor(Function() named() IsNot Nothing, 20)
+            Assert.Equal("*_BL_4.4.10", Ui(Function() named().Text))
+            Ui(Sub() named().Text = Path.Combine(d, "0_BL_4.4.10"))
+            Assert.True(run.Wait(20000))
+            Dim f = File.ReadAllLines(Path.Combine(d, "0_BL_4.4.10.pkl"))
+            Dim s11 = String.Join(vbCrLf, f.Take(9)).Trim(""""c)
+            Assert.Equal(Said(0).Replace(vbCrLf & "MB+P", "*code:CNb83:599" & vbCrLf & "MB+P"), s11)
+            Assert.Equal(s11.Length, f.Length - 11)
+            Assert.True(Ui(Function() b.kl.Enabled))
+        Finally
+            Ui(Sub() b.getfileSave.InitialDirectory = "")
+            Directory.Delete(d, True)
+        End Try
     End Sub
 
     ' Job 32 (Помощь): "Информация о лицензии" tells demo mode; accepting "Лицензионное
