@@ -325,13 +325,16 @@ Public Class FormJobTests
         End Try
     End Sub
 
-    ' Job 14: two spans of 4 m (Form5_pr) with q = 1 t/m and a torque of 1 tm on span 1 only. formt
-    ' opens in place of the main form for span 1 alone and draws the section from the bars given;
-    ' "Расчет для текущего пролета" (ere1) pastes the pictures into the report window without a
-    ' clipboard error. The torsion factors themselves are computed by neither copy of the program.
+    ' Job 14: two spans of 4 m (Form5_pr) with q = 1 t/m and a torque t = 1 tm/m on span 1 only. formt
+    ' opens in place of the main form for span 1 alone, section 0.3 x 0.2 m, 2d16 top and bottom,
+    ' stirrups d12 (2 legs) at 50 mm. Hand calculation in t and m: T <= 0.1*Rb*b*b*h; a side face
+    ' (b and h swapped, 0.5 <= qsw1*h/Ns1 <= 1.5) governs T0 = 2*0.9*h0*Sqr(Ns1*qsw1*δ*h), δ =
+    ' h/(2b + h), h0 = b - a; T/(0.1*Rb*b*b*h) + Q/(0.3*Rb*b*h0). Along the span the largest T is
+    ' t*L/2 at the supports. The report only with "Отчет"; no stirrups is refused.
     <Fact>
-    Public Sub TorsionOpensForTheSpanWithTorqueAndReports()
+    Public Sub TorsionChecksTheSpanWithTorqueAndReports()
         Dim t = Ui(Function() My.MyProject.Forms.formt)
+        Dim r = Ui(Function() My.MyProject.Forms.Form3)
         Try
             Ui(Sub()
                    If Not b.rasch_prolet.Visible Then b.Command7.PerformClick()
@@ -354,14 +357,39 @@ Public Class FormJobTests
                    b.Text1(11).Text = "1"
                    b._Command9_4.PerformClick()
                    t.Text1.Text = "2" : t.Text2.Text = "2" : t.Combo1.SelectedIndex = 7 : t.Combo2.SelectedIndex = 7
+                   t.Text5.Text = "2" : t.Combo3.SelectedIndex = 5 : t.Text3.Text = "50"
+                   t.Check6.Checked = True
+                   t.Text13.Text = "1" : t.Text12.Text = "1" : t.Text11.Text = "2"
                End Sub)
             Assert.Equal("True False True False True", Ui(Function() String.Join(" ", t.Visible, b.Visible, t.Option7(7).Enabled, t.Option7(8).Enabled, t.P1.Image IsNot Nothing)))
+            Dim rb = Ui(Function() Val(b.Text1(5).Text)) * 10
+            Dim ns1 = Ui(Function() Val(b.Combo2.Text)) * 10 * 4.02 / 10000
+            Dim qsw1 = Ui(Function() Val(b.Combo4.Text)) * 10 * 1.131 / 10000 / 0.05
+            Dim k = Function(i As Integer) Val(Ui(Function() t.Text8(i).Text))
             Ui(Sub() t.Command5.PerformClick())
-            Assert.True(Ui(Function() My.MyProject.Forms.Form3.Visible))
+            Assert.Equal(1 / (0.1 * rb * 0.2 * 0.2 * 0.3), k(1), 2)
+            Assert.Equal(1 / (1.8 * 0.15 * Math.Sqrt(ns1 * qsw1 * 0.3 / 0.7 * 0.3)), k(0), 2)
+            Assert.Equal(1 / (0.1 * rb * 0.2 * 0.2 * 0.3) + 2 / (0.3 * rb * 0.2 * 0.25), k(4), 2)
+            Assert.Equal("Red Lime", Ui(Function() t.Text8(1).BackColor.Name & " " & t.Text8(0).BackColor.Name))
+            Assert.False(Ui(Function() r.Visible))
+            Ui(Sub()
+                   t.Check6.Checked = False
+                   t.Check4.Checked = True
+                   t.Command5.PerformClick()
+               End Sub)
+            Assert.Equal(2 / (0.1 * rb * 0.2 * 0.2 * 0.3), k(1), 2)
+            Assert.True(Ui(Function() r.Visible))
+            Assert.Contains("T <= 0.1*Rb*b*b*h = " & Format(0.1 * rb * 0.2 * 0.2 * 0.3, "0.0###") & "тм", Ui(Function() r.R1.Text))
             Assert.Equal(n, Said.Count)
+            Ui(Sub()
+                   t.Text5.Text = "0"
+                   t.Command5.PerformClick()
+               End Sub)
+            Assert.Equal("Для выполнения расчета задайте количество и диаметр хомутов.", Said(n))
+            Assert.Equal("--- --- --- --- ---", Ui(Function() String.Join(" ", Enumerable.Range(0, 5).Select(Function(i) t.Text8(i).Text))))
         Finally
             Ui(Sub()
-                   My.MyProject.Forms.Form3.Close()
+                   r.Close()
                    t.Close()
                    b.Text1(11).Text = "0"
                    b.Combo6.SelectedIndex = 0
