@@ -270,6 +270,7 @@ ERR2:
 			For j = 0 To 4
 				kolor(j, km(j))
 			Next j
+			If Check5.Checked And Not Check6.Checked Then marks(i, xm, km)
 			If Check4.Checked Then
 				Form3.R1.Text = ""
 				If Check6.Checked Then
@@ -297,12 +298,34 @@ ERR2:
 				For Each j In {1, 0, 2, 3, 4}
 					If km(j) >= 0 Then
 						If Not Check6.Checked Then Form3.R1.Text = Form3.R1.Text + "В сечении x = " + Format(xm(j) * 1000, "0") + "мм от левого конца:" + t
-						k = kt(j, tm(j), mm(j), qm(j), dm(j), True)
+						kt(j, tm(j), mm(j), qm(j), dm(j), True)
 					End If
 				Next j
 				ere1()
 			End If
 		End If
+	End Sub
+	
+	' Check5: the sections of the largest factors as red lines on the diagrams taken when the window
+	' opened, placed along the whole beam as balka draws it (30 px margins of its boxes).
+	Private Sub marks(ByVal i As Short, ByVal xm() As Double, ByVal km() As Double)
+		Dim j, k As Short
+		Dim s, xc As Double
+		Dim pic() As PictureBox = {p3, p4, p5}
+		Dim img() As Bitmap = {img33_, img44_, img55_}
+		Dim bp() As PictureBox = {balka.p3, balka.p4, balka.p5}
+		For j = 6 To 12
+			If j = i Then xc = s
+			If balka.Option7(j).Enabled And Not (j = 6 And balka.Check2(2).Checked) And Not (j = 12 And balka.Check2(3).Checked) Then s = s + Val(st12(2, j))
+		Next j
+		For k = 0 To 2
+			pic(k).Image = New Bitmap(img(k))
+			Dim g As Graphics = Graphics.FromImage(pic(k).Image)
+			For j = 0 To 4
+				If km(j) >= 0 Then g.DrawLine(Pens.Red, CSng(30 + (xc + xm(j)) * (bp(k).Width - 60) / s), 0, CSng(30 + (xc + xm(j)) * (bp(k).Width - 60) / s), img(k).Height)
+			Next j
+			g.Dispose()
+		Next k
 	End Sub
 	
 	' M (k = 1) or Q (k = 2) at x of the span checked here, from balka's single-section timer; T at x
