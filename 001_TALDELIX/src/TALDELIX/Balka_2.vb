@@ -340,7 +340,7 @@ gbegin:
 		Next i1
 		On Error GoTo 111
 		tlast = ""
-		FileSystem.FileOpen(1, stempdir_ & "zenmetro_new.txt", OpenMode.Input)
+		FileSystem.FileOpen(1, stempdir_ & "gipro_new.txt", OpenMode.Input)
 		On Error GoTo 555
 		Dim ss11, ss21, ss22, ss12, ss5, ss6, ss7 As String
 5:      FileSystem.Input(1, ss12)
@@ -364,10 +364,10 @@ gbegin:
 		If ss12 = "BL" And (Val(ss) < Val(ss11) Or Val(ss) = Val(ss11) And _
 		Val(ss1) < Val(ss21)) And tlast = "" Then tlast = "1" : GoTo 6
 		GoTo 5
-111:    MsgBox("Ошибка открытия файла zenmetro_new.txt.", 16, "Загрузка обновлений")
+111:    MsgBox("Ошибка открытия файла gipro_new.txt.", 16, "Загрузка обновлений")
 		Exit Sub
 555:    FileSystem.FileClose(1)
-		MsgBox("Ошибка чтения файла zenmetro_new.txt.", 16, "Загрузка обновлений")
+		MsgBox("Ошибка чтения файла gipro_new.txt.", 16, "Загрузка обновлений")
 		Exit Sub
 6:      FileSystem.FileClose(1)
 		' In a check with nonzero i_status, nothing is shown. Finding nothing resets the status to

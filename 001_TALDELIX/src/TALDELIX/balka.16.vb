@@ -272,7 +272,7 @@ Partial Friend Class balka
                     wcajp1.Headers.Add("User-Agent", "MyApp")
                 End If
 
-                wcajp1.DownloadFile("http://www.beamsoft.example/program/zenmetro_new.txt", stempdir_ & "zenmetro_new.txt")
+                wcajp1.DownloadFile("http://www.beamsoft.example/program/zenmetro_new.txt", stempdir_ & "gipro_new.txt")
             End Using
 
             ' The status is seeded with 1 before m_spravk15_Click runs. Afterwards, 1 means a new

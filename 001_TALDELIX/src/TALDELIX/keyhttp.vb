@@ -133,7 +133,7 @@ Err_keyact4:
             Visible = False
             Exit Sub
         End If
-		If i_srok1 = 6 Then GoTo Else4
+		If i_srok1 = 6 Then Resume Else4
 Err_keyact3: 
 		Resume Next
 		
@@ -268,6 +268,7 @@ Err_keyact11:
             stempdir = stempdir & "GIPRO\" & s_mm
             MkDir(stempdir)
             stempdir_ = stempdir & "\"
+            MkDir(stempdir_ & "new")
             stempdir_common = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData)
             If Strings.Right(stempdir_common, 1) <> "\" Then stempdir_common = stempdir_common & "\"
             If Not System.IO.Directory.Exists(stempdir_common & "GIPRO") Then MkDir(stempdir_common & "GIPRO")
