@@ -54,8 +54,9 @@ Partial Friend Class balka
                     Form3.R1.SelectionLength = Len(ks1)
                     Form3.R1.SelectionColor = System.Drawing.Color.Red
                     ' The new font keeps the current face and size but sets the style to bold
-                    ' only.
-                    Form3.R1.SelectionFont = New System.Drawing.Font(Form3.R1.SelectionFont, FontStyle.Bold)
+                    ' only. A selection spanning bold and plain text has no font under Mono: the
+                    ' box's own face is taken then.
+                    Form3.R1.SelectionFont = New System.Drawing.Font(If(Form3.R1.SelectionFont, Form3.R1.Font), FontStyle.Bold)
                     i3 = r + 1
                 Else : Exit Do
                 End If
@@ -73,7 +74,7 @@ Partial Friend Class balka
                 If r > 0 Then
                     Form3.R1.SelectionStart = r - 1
                     Form3.R1.SelectionLength = Len(ks1)
-                    Form3.R1.SelectionFont = New System.Drawing.Font(Form3.R1.SelectionFont, FontStyle.Bold)
+                    Form3.R1.SelectionFont = New System.Drawing.Font(If(Form3.R1.SelectionFont, Form3.R1.Font), FontStyle.Bold)
                     i3 = r + 1
                 Else : Exit Do
                 End If
@@ -88,7 +89,7 @@ Partial Friend Class balka
             Form3.R1.SelectionStart = r - 1
             Form3.R1.SelectionLength = l1 - r + 1
             Form3.R1.SelectionColor = System.Drawing.Color.Blue
-            Form3.R1.SelectionFont = New System.Drawing.Font(Form3.R1.SelectionFont, FontStyle.Bold)
+            Form3.R1.SelectionFont = New System.Drawing.Font(If(Form3.R1.SelectionFont, Form3.R1.Font), FontStyle.Bold)
             b = l1
         Next
 
@@ -102,7 +103,7 @@ Partial Friend Class balka
             Form3.R1.SelectionStart = r - 1
             Form3.R1.SelectionLength = l1 - r + 3
             Form3.R1.SelectionColor = System.Drawing.Color.Lime
-            Form3.R1.SelectionFont = New System.Drawing.Font(Form3.R1.SelectionFont, FontStyle.Bold)
+            Form3.R1.SelectionFont = New System.Drawing.Font(If(Form3.R1.SelectionFont, Form3.R1.Font), FontStyle.Bold)
             b = l1
         Next
         For b = 1 To Len(Form3.R1.Text)
@@ -112,7 +113,7 @@ Partial Friend Class balka
             Form3.R1.SelectionStart = r - 1
             Form3.R1.SelectionLength = l1 - r + 3
             Form3.R1.SelectionColor = System.Drawing.ColorTranslator.FromOle(&HC000C0)
-            Form3.R1.SelectionFont = New System.Drawing.Font(Form3.R1.SelectionFont, FontStyle.Bold)
+            Form3.R1.SelectionFont = New System.Drawing.Font(If(Form3.R1.SelectionFont, Form3.R1.Font), FontStyle.Bold)
             b = l1
         Next
     End Sub

@@ -245,7 +245,7 @@ Partial Friend Class formq
                     Form3.R1.SelectionStart = s - 1
                     Form3.R1.SelectionLength = Len(ob)
                     Form3.R1.SelectionColor = System.Drawing.Color.Red
-                    Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(Form3.R1.SelectionFont, True)
+                    Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)
                     ' The search continues one character past the match, so every occurrence of
                     ' the phrase is coloured.
                     i = s + 1
@@ -261,7 +261,7 @@ Partial Friend Class formq
                     Form3.R1.SelectionStart = s - 1
                     Form3.R1.SelectionLength = Len(ob)
                     Form3.R1.SelectionColor = System.Drawing.Color.Black
-                    Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(Form3.R1.SelectionFont, True)
+                    Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)
                     i = s + 1
                 End If
             Loop While s > 0
@@ -275,7 +275,7 @@ Partial Friend Class formq
             ' length of 4. When no "[" is left, the loop ends.
             Form3.R1.SelectionLength = s - S1 + 1
             Form3.R1.SelectionColor = System.Drawing.Color.Blue
-            Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(Form3.R1.SelectionFont, True)
+            Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)
             ' Next adds 1 to i, so the following search starts just after this "]".
             i = s
         Next
@@ -288,7 +288,7 @@ Partial Friend Class formq
             ' gives a length of 7.
             Form3.R1.SelectionLength = s - S1 + 3
             Form3.R1.SelectionColor = System.Drawing.Color.Lime
-            Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(Form3.R1.SelectionFont, True)
+            Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)
             i = s
         Next
         For i = 1 To Len(Form3.R1.Text)
@@ -298,7 +298,7 @@ Partial Friend Class formq
             Form3.R1.SelectionStart = S1 - 1
             Form3.R1.SelectionLength = s - S1 + 3
             Form3.R1.SelectionColor = System.Drawing.ColorTranslator.FromOle(&HC000C0)
-            Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(Form3.R1.SelectionFont, True)
+            Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)
             i = s
         Next
 

@@ -298,7 +298,7 @@ Partial Friend Class formt
                     Form3.R1.SelectionStart = i - 1
                     Form3.R1.SelectionLength = Len(st)
                     Form3.R1.SelectionColor = Color.Red
-                    Form3.R1.SelectionFont = VB6.FontChangeBold(Form3.R1.SelectionFont, True)
+                    Form3.R1.SelectionFont = VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)
                     ' Searching again from just past the match start finds every occurrence.
                     k = i + 1
                 Else
@@ -316,7 +316,7 @@ Partial Friend Class formt
                     Form3.R1.SelectionStart = i - 1
                     Form3.R1.SelectionLength = Len(st)
                     Form3.R1.SelectionColor = Color.Black
-                    Form3.R1.SelectionFont = VB6.FontChangeBold(Form3.R1.SelectionFont, True)
+                    Form3.R1.SelectionFont = VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)
                     k = i + 1
                 Else
                     Exit Do
@@ -332,7 +332,7 @@ Partial Friend Class formt
             Form3.R1.SelectionStart = i - 1
             Form3.R1.SelectionLength = j - i + 1
             Form3.R1.SelectionColor = Color.Blue
-            Form3.R1.SelectionFont = VB6.FontChangeBold(Form3.R1.SelectionFont, True)
+            Form3.R1.SelectionFont = VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)
             ' Jumps to the closing bracket; Next then moves one past it.
             k = j
         Next k
@@ -345,7 +345,7 @@ Partial Friend Class formt
             ' +3 takes in the closing "***"; for example, i = 10 and j = 20 select 13 characters.
             Form3.R1.SelectionLength = j - i + 3
             Form3.R1.SelectionColor = Color.Lime
-            Form3.R1.SelectionFont = VB6.FontChangeBold(Form3.R1.SelectionFont, True)
+            Form3.R1.SelectionFont = VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)
             k = j
         Next k
         max = Len(Form3.R1.Text)
@@ -357,7 +357,7 @@ Partial Friend Class formt
             Form3.R1.SelectionStart = i - 1
             Form3.R1.SelectionLength = j - i + 2
             Form3.R1.SelectionColor = System.Drawing.ColorTranslator.FromOle(&HC000C0)
-            Form3.R1.SelectionFont = VB6.FontChangeBold(Form3.R1.SelectionFont, True)
+            Form3.R1.SelectionFont = VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)
             k = j
         Next k
     End Sub 'перекраска
