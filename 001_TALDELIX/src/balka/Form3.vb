@@ -12,9 +12,9 @@ Partial Friend Class Form3
             Exit Sub
         End If
         If LCase(Microsoft.VisualBasic.Right(Me.Text, 5)) = "rtf )" Then
-            ' The path is title characters 9 to Len-1: the first eight characters and the closing
-            ' ")" are dropped.
-            R1.SaveFile(Microsoft.VisualBasic.Mid(Me.Text, 9, Microsoft.VisualBasic.Len(Me.Text) - 9))
+            ' The path is title characters 9 to Len-2: the first eight characters and the closing
+            ' " )" are dropped.
+            R1.SaveFile(Microsoft.VisualBasic.Mid(Me.Text, 9, Microsoft.VisualBasic.Len(Me.Text) - 10))
         End If
         i = MsgBox("Отчет сохранен !", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Сохранение отчета")
         Exit Sub
