@@ -134,6 +134,8 @@ labl3:
 			Command9(13).Visible = False
 			stxt_ = Text1(2).Text
 			kfw = 9960
+			' Shown before the swap, so Text1_TextChanged no longer takes Text1(2) as a span length.
+			Combo1(1).Visible = True
 			Text1(2).Text = stxt1_
 			If kpod = 0 Then
 				Text5.Visible = False
@@ -141,7 +143,6 @@ labl3:
 			End If
 			rasch_prolet.Visible = False
 			cmdrasch(1).Visible = True
-			Combo1(1).Visible = True
 			Image1.Visible = True
 			qrmmaxcrc3 = 0
 			' Command() returns the program's command-line arguments, so the recalculation runs
