@@ -18,6 +18,14 @@ Partial Friend Class balka
         If ss <> "" Then Text10.Text = ss
         ' Moves focus off the field so the next click enters it again and prompts again. Setting
         ' Text above has already fired TextChanged, which does the redraw.
+        BeginInvoke(New MethodInvoker(AddressOf LeaveBox))
+    End Sub
+
+    ' Posted by the _Enter handlers, to run after Enter: under Mono a focus change made inside
+    ' Enter does not take, and the click that entered the box holds the mouse after it, so every
+    ' later click in the window went back to the box.
+    Private Sub LeaveBox()
+        ActiveControl.Capture = False
         Command9(7).Focus()
     End Sub
 
@@ -27,7 +35,7 @@ Partial Friend Class balka
         ks = InStr(1, ss, ",")
         If ks > 0 Then ss = Microsoft.VisualBasic.Left(ss, ks - 1) & "." & Microsoft.VisualBasic.Right(ss, Len(ss) - ks)
         If ss <> "" Then Text100.Text = ss
-        Command9(7).Focus()
+        BeginInvoke(New MethodInvoker(AddressOf LeaveBox))
     End Sub
 
     Private Sub Text14_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text14.Enter
@@ -36,7 +44,7 @@ Partial Friend Class balka
         ks = InStr(1, ss, ",")
         If ks > 0 Then ss = Microsoft.VisualBasic.Left(ss, ks - 1) & "." & Microsoft.VisualBasic.Right(ss, Len(ss) - ks)
         If ss <> "" Then Text14.Text = ss
-        Command9(7).Focus()
+        BeginInvoke(New MethodInvoker(AddressOf LeaveBox))
     End Sub
 
     Private Sub Text140_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text140.Enter
@@ -45,7 +53,7 @@ Partial Friend Class balka
         ks = InStr(1, ss, ",")
         If ks > 0 Then ss = Microsoft.VisualBasic.Left(ss, ks - 1) & "." & Microsoft.VisualBasic.Right(ss, Len(ss) - ks)
         If ss <> "" Then Text140.Text = ss
-        Command9(7).Focus()
+        BeginInvoke(New MethodInvoker(AddressOf LeaveBox))
     End Sub
 
     Private Sub Text16_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text16.Enter
@@ -54,7 +62,7 @@ Partial Friend Class balka
         ks = InStr(1, ss, ",")
         If ks > 0 Then ss = Microsoft.VisualBasic.Left(ss, ks - 1) & "." & Microsoft.VisualBasic.Right(ss, Len(ss) - ks)
         If ss <> "" Then Text16.Text = ss
-        Command9(7).Focus()
+        BeginInvoke(New MethodInvoker(AddressOf LeaveBox))
     End Sub
 
     Private Sub Text160_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text160.Enter
@@ -63,7 +71,7 @@ Partial Friend Class balka
         ks = InStr(1, ss, ",")
         If ks > 0 Then ss = Microsoft.VisualBasic.Left(ss, ks - 1) & "." & Microsoft.VisualBasic.Right(ss, Len(ss) - ks)
         If ss <> "" Then Text160.Text = ss
-        Command9(7).Focus()
+        BeginInvoke(New MethodInvoker(AddressOf LeaveBox))
     End Sub
 
     ''' <summary>
