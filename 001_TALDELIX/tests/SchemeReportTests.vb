@@ -20,6 +20,11 @@ Public Class SchemeReportTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ' A user's left button going down on a control, as the window system hands it on (WM_LBUTTONDOWN).
+    Private Shared Sub ButtonDown(c As Control)
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {Message.Create(c.Handle, &H201, IntPtr.Zero, IntPtr.Zero)})
+    End Sub
+
     ' Scheme mode, two spans of 4 m (set in Form5_pr), h 0.3 m, b 0.2 m, q = 1 t/m on each span.
     Private Sub TwoSpans()
         Ui(Sub()
@@ -133,6 +138,9 @@ Public Class SchemeReportTests
 
     ' M = 200000 kg*cm, b = 20 cm, h0 = 30 - 5 = 25 cm, Rb = 78.5, Rs = 3750 kg/cm2 (B15, A-III):
     ' am = M/(Rb b h0²) = 0.20382, As = Rb b h0 (1 - sqrt(1 - 2 am))/Rs = 2.412 cm2.
+    ' Then a failing check (Qh0 = 20000 > 0.3 Rb b h0 = 14718.75 kg at b = 25 cm), with the report
+    ' window left open (Mono drops the box's formatting when it shows the window anew), and a
+    ' scheme span, whose report bolds phrases that hold others already bolded.
     <Fact>
     Public Sub ReportShowsTheCalculationStepsInForm3()
         Forces()
@@ -148,8 +156,31 @@ Public Class SchemeReportTests
                Assert.True(f.Visible)
                Assert.Contains("Ам = М/Rb/b/h0/h0 = 0.20382", f.R1.Text)
                Assert.Contains("Аs,треб = Rb*b*h0*(1-корень(1-2*Aм))/Rs = 2.412см2", f.R1.Text)
+               b.Text1(1).Text = "0.25"
+               b.Text1(16).Text = "3000"
+               b.Text1(26).Text = "20000"
+               b.ere.PerformClick()
+               Const failed = "Проверка не выполняется : Qh0>0.3*Rb*b*h0"
+               f.R1.SelectionStart = f.R1.Text.IndexOf(failed)
+               f.R1.SelectionLength = failed.Length
+               Assert.Equal(Color.Red, f.R1.SelectionColor)
+               Assert.True(f.R1.SelectionFont.Bold)
                f.Close()
+               b.Text1(1).Text = "0.2"
+               b.Text1(26).Text = "1000"
            End Sub)
+        Try
+            TwoSpans()
+            Ui(Sub()
+                   b.ere.PerformClick()
+                   Dim f = My.MyProject.Forms.Form3
+                   Assert.True(f.Visible)
+                   Assert.Contains("РАСЧЕТ ПРОЛЕТА № 2", f.R1.Text)
+                   f.Close()
+               End Sub)
+        Finally
+            Forces()
+        End Try
     End Sub
 
     ' The report is named after the design saved as a.b63, from the main caption; "open" writes a
@@ -183,13 +214,49 @@ Public Class SchemeReportTests
                    f.ert.PerformClick()
                    f.Close()
                End Sub)
-            ' Windows drops the trailing blank of the name the title gives ("a.rtf "); Linux keeps it.
-            Dim saved = Directory.GetFiles(d, "a.rtf*").Single()
-            Assert.Contains("Report As = 2.412", File.ReadAllText(saved))
+            ' The title's path without its " )": a.rtf, an RTF file (a name with a trailing blank was
+            ' saved as plain text).
+            Dim saved = File.ReadAllText(Path.Combine(d, "a.rtf"))
+            Assert.StartsWith("{\rtf", saved)
+            Assert.Contains("Report As = 2.412", saved)
             Assert.True(File.Exists(Path.Combine(d, "axxx.rtf")))
         Finally
             Ui(Sub() b.Text = caption)
             Directory.Delete(d, True)
+        End Try
+    End Sub
+
+    ' "Расчет на усилия" goes to the scheme and back: Text1(2) shows each mode's own length (the
+    ' element's, empty, in forces mode; the chosen span's in the scheme), the spans keep theirs, and
+    ' forces mode calculates again. A click on the q box prompts once and hands the focus to "P".
+    <Fact>
+    Public Sub SchemeAndBackKeepEachModesInputs()
+        Try
+            Forces()
+            Ui(Sub() b.Text1(2).Text = "")
+            TwoSpans()
+            Reply("2")
+            Ui(Sub() ButtonDown(b.Text10))
+            WaitFor(Function() b.ActiveControl Is b.Command9(7), 10)
+            Ui(Sub()
+                   Assert.False(b.Text10.Capture)
+                   Assert.Equal("2", b.Text10.Text)
+                   Assert.Equal("4", b.Text1(2).Text)
+                   b.Command7.PerformClick()
+                   Assert.True(b.cmdrasch(1).Visible)
+                   Assert.Equal("", b.Text1(2).Text)
+                   Assert.Equal({"4", "4"}, {TALDELIX.Module1.st12(2, 7), TALDELIX.Module1.st12(2, 8)})
+                   b.Text1(17).Text = "200000"
+                   b.Text1(16).Text = "1000"
+                   b.Text1(27).Text = "1000"
+                   b.Text8(0).Text = ""
+                   b.cmdrasch(1).PerformClick()
+                   Assert.StartsWith("M", b.Text8(0).Text)
+                   b.Command7.PerformClick()
+                   Assert.Equal("4", b.Text1(2).Text)
+               End Sub)
+        Finally
+            Forces()
         End Try
     End Sub
 
