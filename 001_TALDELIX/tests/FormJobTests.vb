@@ -388,9 +388,14 @@ Public Class FormJobTests
             Assert.Equal("Для выполнения расчета задайте количество и диаметр хомутов.", Said(n))
             Assert.Equal("--- --- --- --- ---", Ui(Function() String.Join(" ", Enumerable.Range(0, 5).Select(Function(i) t.Text8(i).Text))))
         Finally
+            ' Closing formt starts balka's Timer14 (1 ms), which redraws the scheme: it runs before
+            ' the way back to forces mode, as it does for a user.
             Ui(Sub()
                    r.Close()
                    t.Close()
+               End Sub)
+            WaitFor(Function() Not b.Timer14.Enabled, 10)
+            Ui(Sub()
                    b.Text1(11).Text = "0"
                    b.Combo6.SelectedIndex = 0
                    If b.rasch_prolet.Visible Then b.Command7.PerformClick()
