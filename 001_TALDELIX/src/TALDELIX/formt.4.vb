@@ -202,7 +202,7 @@ ERR2:
 	' the given forces (Check6), at the section C (Text7) or along the span with the step Text9.
 	Private Sub Command5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command5.Click
 		Dim i, j, k, n As Short
-		Dim L, x, d, t1, m1, q1 As Double
+		Dim L, x, d, t1, m1, q1, kk As Double
 		Dim km(4), xm(4), dm(4), tm(4), mm(4), qm(4) As Double
 		Dim kc As Boolean = Check1.Checked Or Check2.Checked Or Check3.Checked
 		Dim t As String = vbCrLf
@@ -259,8 +259,9 @@ ERR2:
 					If i = 6 Or i <> 12 And L - x < x Then d = L - x
 				End If
 				For j = 0 To 4
-					If (j < 2 And Check1.Checked Or j = 2 And Check2.Checked Or j > 2 And Check3.Checked) AndAlso kt(j, t1, m1, q1, d, False) > km(j) Then
-						km(j) = kt(j, t1, m1, q1, d, False) : xm(j) = x : dm(j) = d : tm(j) = t1 : mm(j) = m1 : qm(j) = q1
+					If j < 2 And Check1.Checked Or j = 2 And Check2.Checked Or j > 2 And Check3.Checked Then
+						kk = kt(j, t1, m1, q1, d, False)
+						If kk > km(j) Then km(j) = kk : xm(j) = x : dm(j) = d : tm(j) = t1 : mm(j) = m1 : qm(j) = q1
 					End If
 				Next j
 				If n > 0 Then pb1.Value = 100 * k / n : Label17.Text = Format(100 * k / n, "0") & "%" : System.Windows.Forms.Application.DoEvents()
@@ -397,7 +398,7 @@ ERR2:
 			t0 = tt0(trs * tas1, tb, th, th - ta1, d)
 			lim = tt0(trs * tas2, tb, th, th - ta2, d)
 			If j = 2 And m1 >= 0 Or j = 0 And t0 < lim Then lim = t0
-			If j = 0 And tt0(trs * tas3, th, tb, tb - ta1, d) < lim Then lim = tt0(trs * tas3, th, tb, tb - ta1, d)
+			If j = 0 Then lim = Math.Min(lim, tt0(trs * tas3, th, tb, tb - ta1, d))
 			s = "[Прочность пространственного сечения на действие " + IIf(j = 0, "T", "T+M") + " согласно требований СП63.13330.2018 п.8.1.38, 8.1.39]" + t + s + t + "T0 = 0.9*h0*(Ns1*b/c+qsw1*b/(2h+b)*c) = " + Format(lim, "0.0###") + "тм"
 			kt = t1 / lim
 			If j = 2 Then
