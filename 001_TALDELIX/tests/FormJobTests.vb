@@ -330,7 +330,8 @@ Public Class FormJobTests
     ' stirrups d12 (2 legs) at 50 mm. Hand calculation in t and m: T <= 0.1*Rb*b*b*h; a side face
     ' (b and h swapped, 0.5 <= qsw1*h/Ns1 <= 1.5) governs T0 = 2*0.9*h0*Sqr(Ns1*qsw1*δ*h), δ =
     ' h/(2b + h), h0 = b - a; T/(0.1*Rb*b*b*h) + Q/(0.3*Rb*b*h0). Along the span the largest T is
-    ' t*L/2 at the supports. The report only with "Отчет"; no stirrups is refused.
+    ' t*L/2 at the supports; after the scan Check6 ticked and unticked shows the diagrams again. The
+    ' report only with "Отчет"; no stirrups is refused.
     <Fact>
     Public Sub TorsionChecksTheSpanWithTorqueAndReports()
         Dim t = Ui(Function() My.MyProject.Forms.formt)
@@ -376,7 +377,10 @@ Public Class FormJobTests
                    t.Check6.Checked = False
                    t.Check4.Checked = True
                    t.Command5.PerformClick()
+                   t.Check6.Checked = True
+                   t.Check6.Checked = False
                End Sub)
+            Assert.True(Ui(Function() t.p3.Image IsNot Nothing And t.p4.Image IsNot Nothing))
             Assert.Equal(2 / (0.1 * rb * 0.2 * 0.2 * 0.3), k(1), 2)
             Assert.True(Ui(Function() r.Visible))
             Assert.Contains("T <= 0.1*Rb*b*b*h = " & Format(0.1 * rb * 0.2 * 0.2 * 0.3, "0.0###") & "тм", Ui(Function() r.R1.Text))

@@ -267,6 +267,12 @@ ERR2:
 				If n > 0 Then pb1.Value = 100 * k / n : Label17.Text = Format(100 * k / n, "0") & "%" : System.Windows.Forms.Application.DoEvents()
 			Next k
 			iqtrans = 0 : tmrtmr = 0 : qmtrans_tm = 0 : qmtrans_tq = 0 : qmtrans_tt = 0
+			' balka's single-section pass leaves its Q and M boxes empty; its Timer14 draws them again as
+			' they were when this window opened, so that Check6 can copy them.
+			If Not Check6.Checked Then balka.Timer14.Enabled = True
+			Do While balka.Timer14.Enabled
+				System.Windows.Forms.Application.DoEvents()
+			Loop
 			pb1.Visible = False : Label17.Visible = False
 			For j = 0 To 4
 				kolor(j, km(j))
