@@ -251,7 +251,11 @@ kon3:		pen1.DashStyle = Drawing2D.DashStyle.Solid
 				CSng(P1.ClientRectangle.Height / 2 + kx / 2), CSng(P1.ClientRectangle.Width / 2 - ky / 2 + i - 10), CSng(P1.ClientRectangle.Height / 2 + kx / 2 + 10))
 		Next i
 
-stop3:		P1.Image = grbm
+stop3:		gr.Dispose()
+		aa.Dispose()
+		Dim oldImage As Image = P1.Image
+		P1.Image = grbm
+		If oldImage IsNot Nothing Then oldImage.Dispose()
 	End Sub
 	Private Sub Text3_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text3.TextChanged
 		Dim Index As Short
