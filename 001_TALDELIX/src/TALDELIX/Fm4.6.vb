@@ -483,7 +483,7 @@ Partial Friend Class Fm4
 			ak(3) = 0.0044
 			ak(4) = 0.0062
 			ak(5) = 0.0076
-			ak(6) = 0.087
+			ak(6) = 0.0087
 			ak(7) = 0.0084
 			ad(0) = 0.0078
 			ad(1) = 0.0173
@@ -550,7 +550,7 @@ Partial Friend Class Fm4
 			ak(3) = 0.0044
 			ak(4) = 0.0062
 			ak(5) = 0.0076
-			ak(6) = 0.087
+			ak(6) = 0.0087
 			ak(7) = 0.0084
 			ad(0) = 0.0078
 			ad(1) = 0.0173
@@ -639,7 +639,7 @@ Partial Friend Class Fm4
 					mb = (qlx / qly - i / 10) / h * (bk(j + 1) - bk(j)) + bk(j)
 					mw = (qlx / qly - i / 10) / h * (bd(j + 1) - bd(j)) + bd(j)
 					mq = qr * qlx * qly
-					Text3(4).Text = VB6.Format(Val(Text3(4).Text) + md * qr * qlx ^ 2 * 100000, "0")
+					Text3(4).Text = VB6.Format(Val(Text3(4).Text) + md * qr * qly ^ 2 * 100000, "0")
 					Text3(5).Text = VB6.Format(Val(Text3(5).Text) + mk * qr * qly ^ 2 * 100000, "0")
 					Text3(2).Text = VB6.Format(Val(Text3(2).Text) + mb * qr * qly ^ 2 * 100000, "0")
 					Text3(3).Text = VB6.Format(Val(Text3(3).Text) + mb * qr * qly ^ 2 * 100000, "0")
@@ -695,7 +695,7 @@ Partial Friend Class Fm4
 					mb = (qlx / qly - i / 10) / h * (bk(j + 1) - bk(j)) + bk(j)
 					mw = (qlx / qly - i / 10) / h * (bd(j + 1) - bd(j)) + bd(j)
 					mq = qr * qlx * qly
-					Text3(4).Text = VB6.Format(Val(Text3(4).Text) + md * qr * qlx ^ 2 * 100000, "0")
+					Text3(4).Text = VB6.Format(Val(Text3(4).Text) + md * qr * qly ^ 2 * 100000, "0")
 					Text3(5).Text = VB6.Format(Val(Text3(5).Text) + mk * qr * qly ^ 2 * 100000, "0")
 					Text3(2).Text = VB6.Format(Val(Text3(2).Text) + mb * qr * qly ^ 2 * 100000, "0")
 					Text3(3).Text = VB6.Format(Val(Text3(3).Text) + mb * qr * qly ^ 2 * 100000, "0")
