@@ -482,11 +482,11 @@ Partial Class prodav
             Text2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF&)
             If ris < 0.9 Then Text2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
             If ris > 1 Then Text2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF&)
-            ris = rabs0
-            Text3.Text = VB6.Format(ris, "0.0##")
+            ris1 = rabs0
+            Text3.Text = VB6.Format(ris1, "0.0##")
             Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF&)
-            If ris < 0.9 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
-            If ris > 1 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF&)
+            If ris1 < 0.9 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
+            If ris1 > 1 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF&)
         Else
             R1.Text = R1.Text & "Выполняем проверку условия 8.93:" & ak
             R1.Text = R1.Text & "N/u+Ma/Wa+Mb/Wb = " & VB6.Format(qun / ur + rabs, "0.0######") & " <= Rbt*h = " & VB6.Format(qurbt * quh0, "0.0##") & "т/м" & ak
@@ -632,10 +632,10 @@ Partial Class prodav
             R1.Text = R1.Text & "Mba,ult = Rbt*Wa*h = " & VB6.Format(mbaultq, "0.0##") & "тм" & ak
             R1.Text = R1.Text & "Предельный момент, воспринимаемый бетоном в плоскости Мb:" & ak
             R1.Text = R1.Text & "Mbb,ult = Rbt*Wb*h = " & VB6.Format(mbbultq, "0.0##") & "тм" & ak
-            mswaultq = 0.8 * Val(Combo4.Text) * il1 * qs_d / 1000 * wa / ur
+            mswaultq = 0.8 * Val(Combo4.Text) * il2 * qs_d / 1000 * wa / ur
             R1.Text = R1.Text & "Предельный момент, воспринимаемый арматурой в плоскости Ма:" & ak
             R1.Text = R1.Text & "Мswa,ult = 0.8*Rsw*(Ks)*Asw*Wa/u= " & VB6.Format(mswaultq, "0.0##") & "тм" & ak
-            mswbultq = 0.8 * Val(Combo4.Text) * il1 * qs_d / 1000 * wb / ur
+            mswbultq = 0.8 * Val(Combo4.Text) * il2 * qs_d / 1000 * wb / ur
             R1.Text = R1.Text & "Предельный момент, воспринимаемый арматурой в плоскости Мb:" & ak
             R1.Text = R1.Text & "Мswb,ult = 0.8*Rsw*(Ks)*Asw*Wb/u= " & VB6.Format(mswbultq, "0.0##") & "тм" & ak
             If mswaultq > mbaultq Then
@@ -1121,10 +1121,10 @@ Partial Class prodav
             R1.Text = R1.Text & "Mba,ult = Rbt*Wa*h = " & VB6.Format(mbaultq, "0.0##") & "тм" & ak
             R1.Text = R1.Text & "Предельный момент, воспринимаемый бетоном в плоскости Мb:" & ak
             R1.Text = R1.Text & "Mbb,ult = Rbt*Wb*h = " & VB6.Format(mbbultq, "0.0##") & "тм" & ak
-            mswaultq = 0.8 * Val(Combo4.Text) * il1 * qs_d / 1000 * wa / ur
+            mswaultq = 0.8 * Val(Combo4.Text) * il2 * qs_d / 1000 * wa / ur
             R1.Text = R1.Text & "Предельный момент, воспринимаемый арматурой в плоскости Ма:" & ak
             R1.Text = R1.Text & "Мswa,ult = 0.8*Rsw*(Ks)*Asw*Wa/u= " & VB6.Format(mswaultq, "0.0##") & "тм" & ak
-            mswbultq = 0.8 * Val(Combo4.Text) * il1 * qs_d / 1000 * wb / ur
+            mswbultq = 0.8 * Val(Combo4.Text) * il2 * qs_d / 1000 * wb / ur
             R1.Text = R1.Text & "Предельный момент, воспринимаемый арматурой в плоскости Мb:" & ak
             R1.Text = R1.Text & "Мswb,ult = 0.8*Rsw*(Ks)*Asw*Wb/u= " & VB6.Format(mswbultq, "0.0##") & "тм" & ak
             If mswaultq > mbaultq Then
