@@ -162,7 +162,6 @@ proverkan:
 
         qrmmaxcrc3 = 0
         sys9 = sys8
-        MsgBox("!!!!!!")
         If kot = 4 Then GoTo METEXIT
 
 LOOP1000:
@@ -228,7 +227,7 @@ LOOP777:
             GoTo MET1
         Else
             If b_otchet = True Then Text5.Text = Text5.Text + "Для восприятия МАХ момента недостаточно бетонного сечения : Mmax > Rbt*W =" + Format((Int(qrbt * Mb * 1000) / 1000), "0.00###") + "кг*см" + s13
-            If _Toolbar4_Button1.Checked = False Then Form3.R1.Text = Form3.R1.Text + "Момент сопротивления вычисляем без учета свеса полок" + s13
+            If kot = 1 And _Toolbar4_Button1.Checked = False Then Form3.R1.Text = Form3.R1.Text + "Момент сопротивления вычисляем без учета свеса полок" + s13
             If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Для восприятия МАХ момента недостаточно бетонного сечения : Mmax > Rbt*b*h*h/6 =" + Format((Int(qrbt * Mb * 1000) / 1000), "0.00###") + "кг*см " + s13
             Text8(1).BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
             Text8(1).Text = "Mb:" + Format(qm / (qrbt * Mb), "0.00")
@@ -745,7 +744,7 @@ pppr:
             ' marked "%".
             If pr_arm1 > 0.0000000001 And k33 <> 0 And ((k33 * qd(k3)) / qb / (qh - c)) * 100 < pr_arm1 Then
                 sss = "%"
-                If kot = 1 And errtg.Checked = True Then Form3.R1.Text = Form3.R1.Text + "Не проходит по проценту армирования - " + Format(Val(snos), "0.0##") + "%" + s13
+                If kot = 1 And errtg.Checked = True Then Form3.R1.Text = Form3.R1.Text + "Не проходит по проценту армирования - " + Format(((k33 * qd(k3)) / qb / (qh - c)) * 100, "0.0##") + "%" + s13
             Else
                 sss = ""
             End If
