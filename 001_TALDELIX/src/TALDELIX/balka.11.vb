@@ -994,11 +994,11 @@ Partial Friend Class balka
 				Form3.R1.Text = Form3.R1.Text & "Расчет выполняем как для бетона с силикатным заполнителем " & vbNewLine
 				If qa0 >= qar Then
 					Form3.R1.Text = Form3.R1.Text & "По расчету требуется установка сжатой арматуры - принимаем предел огнестойкости 0 минут !" & s13
-					Exit Sub
-				End If
+				Else
 				Form3.R1.Text = Form3.R1.Text & "Значение длительной части нормативного момента Мн = " & Format(Val(Text1(17).Text) / Val(kprklkf1.Text) * Val(Text1(28).Text), "0") & "кг*см" & vbNewLine
 				Form3.R1.Text = Form3.R1.Text & "Прочность сечения без установки сжатой арматуры по расчету на действие Мn обеспечена при прогреве бетона до 500 градусов на толщину = " & Format(i_tpr, "0") & "мм" & vbNewLine
 				Form3.R1.Text = Form3.R1.Text & "При этом по рисункам А.1 и А.2 приложения 'А' предел огнестойкости по потере несущей способности " & Format(p2, "0") & " мин" & vbNewLine
+				End If
 			End If
 		End If
 		' Text29 shows R<qr>/<p2> when iogne is 1 and R<qr>/-- when it is 2. Any other iogne
