@@ -307,10 +307,13 @@ rtg:            '1577
                 ' &H302 is WM_PASTE. Sent to the box's window handle, it pastes the clipboard at
                 ' the caret set just above.
                 SendMessage(iR, &H302, 0, 0)
+                On Error GoTo ii
                 My.Computer.Clipboard.Clear()
+                On Error GoTo 0
 rt:
                 If _Toolbar4_Button1.Checked = True Then GoTo sled 'не делать рисунки
 
+                On Error GoTo ii
                 My.Computer.Clipboard.Clear()
                 My.Computer.Clipboard.SetImage(Image6.Image)
                 k_bufer = 0
@@ -321,6 +324,7 @@ rt:
                     k_bufer = k_bufer + 1
                     If k_bufer = 3 Then bufer()
                 End While
+                On Error GoTo 0
                 ' The caption starts with a Latin "C" in "Cечение", both where it is written and
                 ' in every search for it. Any edit to one copy must be made to all of them, or
                 ' InStr returns 0 and the drawing is not pasted.
@@ -369,7 +373,9 @@ sled:
                 Dim iRrr As Integer
                 iRrr = TALDELIX.Form3.R1.Handle.ToInt32
                 SendMessage(iRrr, &H302, 0, 0)
+                On Error GoTo ii
                 My.Computer.Clipboard.Clear()
+                On Error GoTo 0
                 ' &H8000000F is the OLE code for the system control colour. It restores P1's
                 ' normal background after the white one used while copying the drawing.
                 P1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
@@ -805,9 +811,12 @@ aw12:
                 Dim iR As Integer
                 iR = TALDELIX.Form3.R1.Handle.ToInt32
                 SendMessage(iR, &H302, 0, 0)
+                On Error GoTo ii
                 My.Computer.Clipboard.Clear()
+                On Error GoTo 0
 rt1:
                 If _Toolbar4_Button1.Checked = True Then GoTo ww11 'не делать рисунки
+                On Error GoTo ii
                 My.Computer.Clipboard.Clear()
                 My.Computer.Clipboard.SetImage(Image6.Image)
                 k_bufer = 0
@@ -816,6 +825,7 @@ rt1:
                     k_bufer = k_bufer + 1
                     If k_bufer = 3 Then bufer()
                 End While
+                On Error GoTo 0
                 d = InStr(1, (TALDELIX.Form3.R1.Text), "Рисунок. Cечение")
                 If d <> 0 Then TALDELIX.Form3.R1.SelectionStart = d - 2
                 If d <> 0 Then TALDELIX.Form3.R1.SelectionLength = 0
