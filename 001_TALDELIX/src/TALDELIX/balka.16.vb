@@ -310,8 +310,8 @@ Partial Friend Class balka
         On Error GoTo 4
         ' Str puts a leading space in front of non-negative numbers, so the comparisons below must
         ' include it.
-        m_s = Str(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width \ VB6.TwipsPerPixelX)
-        m = Str(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height \ VB6.TwipsPerPixelY)
+        m_s = Str(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width)
+        m = Str(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height)
 
         ' With And, the form is resized unless the width matches 800 or the height matches 600.
         ' Any error jumps to 4 and leaves the size as it is.
@@ -644,7 +644,7 @@ Partial Friend Class balka
             End If
             ha = InStr(1, tx, ",", CompareMethod.Text)
             If ha > 0 Then tx = Microsoft.VisualBasic.Left(tx, ha - 1) & "." & Microsoft.VisualBasic.Right(tx, Len(tx) - ha)
-            tx = Format(Val(tx), "0.0#")
+            tx = Format(Val(tx), "0.0#####")
             ha = InStr(1, tx, ",", CompareMethod.Text)
             If ha > 0 Then tx = Microsoft.VisualBasic.Left(tx, ha - 1) & "." & Microsoft.VisualBasic.Right(tx, Len(tx) - ha)
             hthy(index).Text = tx & " - Относительные деформации сжатого бетона (Eb2 - п.6.1.20 СП63.13330.2018)"
