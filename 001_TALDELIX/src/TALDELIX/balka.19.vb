@@ -863,11 +863,28 @@ Partial Friend Class balka
 5:
         ' Used only during the first Text1 loop. A failed write is replaced by an empty record and
         ' the loop resumes, so that block still holds exactly 21 records and later positions do
-        ' not shift.
-        WriteLine(1, "")
+        ' not shift. If the empty record cannot be written either, the file is closed and the save
+        ' stops.
+        If Not WriteEmptyRecordOrClose() Then
+            MsgBox("Ошибка записи файла", MsgBoxStyle.Critical, "Сохранение данных")
+            Resume 1
+        End If
         Resume Next
 
     End Sub
+
+    Private Function WriteEmptyRecordOrClose() As Boolean
+        Try
+            WriteLine(1, "")
+            Return True
+        Catch
+            Try
+                FileClose(1)
+            Catch
+            End Try
+            Return False
+        End Try
+    End Function
 
 End Class
 End Namespace
