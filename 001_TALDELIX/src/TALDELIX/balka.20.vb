@@ -235,9 +235,9 @@ If Val(ss) >= Val(Text1(2).Text) -0.001 And Option7(6).Checked = True  Then MsgB
             k = InStr(1, ss, ",", 1)
             If k > 0 Then ss = VB.Left(ss, k - 1) & "." & VB.Right(ss, Len(ss) - k)
 
-            ' Start positions have no positive lower bound here; with Option7(6) checked only
-            ' negative values are refused.
-            If Val(ss) < 0 And Option7(6).Checked = True Then MsgBox("Привязка должна иметь положительное или нулевое значение!", MsgBoxStyle.Critical, "Неверное значение") : GoTo 280
+            ' Start positions have no positive lower bound here; only negative values are
+            ' refused.
+            If Val(ss) < 0 Then MsgBox("Привязка должна иметь положительное или нулевое значение!", MsgBoxStyle.Critical, "Неверное значение") : GoTo 280
 
             If Combo6.SelectedIndex = 0 Then
 
@@ -269,6 +269,7 @@ If Val(ss) >= Val(Text1(2).Text) -0.001 And Option7(6).Checked = True  Then MsgB
             ss = Format(Val(ss), "0.0##")
             k = InStr(1, ss, ",", 1)
             If k > 0 Then ss = VB.Left(ss, k - 1) & "." & VB.Right(ss, Len(ss) - k)
+            If Val(ss) <= 0 Then MsgBox("Длина участка должна быть больше нуля.", MsgBoxStyle.Critical, "Неверное значение") : GoTo 248
             ' A segment running past the span by more than 0.001 m is cut to end at the span, e.g.
             ' span 6, start 4.5, length 2 gives length 1.5. Jumping to 249 re-formats and rechecks
             ' the shortened length.
