@@ -363,8 +363,8 @@ Partial Friend Class balka
 		Dim liki As Short
 		liki = F4.P1.ClientRectangle.Height
 		' Both guards prevent a division by zero in the step below.
-		If qlob = 0 Then Exit Sub
-		If Val(shf55) = 0 Then Exit Sub
+		If qlob = 0 Then grr.Dispose() : Exit Sub
+		If Val(shf55) = 0 Then grr.Dispose() : Exit Sub
 		pen1.Width = 1
 		pen1.Color = Color.Black
 		pen1.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
@@ -385,6 +385,7 @@ Partial Friend Class balka
 		Next jk
 		' pen1 is shared, so the solid style is restored after drawing.
 		pen1.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
+		grr.Dispose()
 
 	End Sub
 #End Region
