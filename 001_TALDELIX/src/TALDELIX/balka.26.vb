@@ -9,25 +9,25 @@ Partial Friend Class balka
     Private Sub Toolbar2_ButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _Toolbar2_Button1.Click, _Toolbar2_Button2.Click, _Toolbar2_Button3.Click, _Toolbar2_Button4.Click
         Dim Button As ToolStripItem = CType(eventSender, ToolStripItem)
         ' Items 1 and 2 move the boundary between the upper panel (Frame11, p3) and the lower one
-        ' (Frame12, p4, p5) by 100 units. The side that shrinks must not already be under 1000
-        ' high.
+        ' (Frame12, p4, p5) by 100 twips. The side that shrinks must not already be under 1000
+        ' twips high.
         If Button.Owner.Items.IndexOf(Button) = 1 Then
-            If Frame11.Height < 1000 Then Exit Sub
-            Frame11.Height = VB6.TwipsToPixelsY(Frame11.Height - 100)
-            p3.Height = VB6.TwipsToPixelsY(p3.Height - 100)
-            Frame12.Top = VB6.TwipsToPixelsY(Frame12.Top - 100)
-            Frame12.Height = VB6.TwipsToPixelsY(Frame12.Height + 100)
-            p4.Height = VB6.TwipsToPixelsY(p4.Height + 100)
-            p5.Height = VB6.TwipsToPixelsY(p5.Height + 100)
+            If VB6.PixelsToTwipsY(Frame11.Height) < 1000 Then Exit Sub
+            Frame11.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame11.Height) - 100)
+            p3.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p3.Height) - 100)
+            Frame12.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame12.Top) - 100)
+            Frame12.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame12.Height) + 100)
+            p4.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p4.Height) + 100)
+            p5.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p5.Height) + 100)
         Else
             If Button.Owner.Items.IndexOf(Button) = 2 Then
-                If Frame12.Height < 1000 Then Exit Sub
-                Frame11.Height = VB6.TwipsToPixelsY(Frame11.Height + 100)
-                p3.Height = VB6.TwipsToPixelsY(p3.Height + 100)
-                Frame12.Top = VB6.TwipsToPixelsY(Frame12.Top + 100)
-                Frame12.Height = VB6.TwipsToPixelsY(Frame12.Height - 100)
-                p4.Height = VB6.TwipsToPixelsY(p4.Height - 100)
-                p5.Height = VB6.TwipsToPixelsY(p5.Height - 100)
+                If VB6.PixelsToTwipsY(Frame12.Height) < 1000 Then Exit Sub
+                Frame11.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame11.Height) + 100)
+                p3.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p3.Height) + 100)
+                Frame12.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame12.Top) + 100)
+                Frame12.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame12.Height) - 100)
+                p4.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p4.Height) - 100)
+                p5.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p5.Height) - 100)
             End If
         End If
 
@@ -111,7 +111,7 @@ Partial Friend Class balka
         CheckBox1.Visible = False
         Label1(1).Text = "b(м) :"
         If Button.Owner.Items.IndexOf(Button) = 1 Then
-            Image6.Image = Image.FromFile(sdir_ & "s1-1.gif")
+            SetImage6(sdir_ & "s1-1.gif")
             _Toolbar4_Button2.Checked = False : _Toolbar4_Button3.Checked = False : _Toolbar4_Button4.Checked = False
             Label1(1).Visible = False : Label1(2).Visible = False : Text1(22).Visible = False
             Label1(3).Visible = False : Text1(15).Visible = False : Text1(23).Visible = False
@@ -134,7 +134,7 @@ Partial Friend Class balka
             End If
 
             If Button.Owner.Items.IndexOf(Button) = 2 Then
-                Image6.Image = Image.FromFile(sdir_ & "s3-1_1.gif")
+                SetImage6(sdir_ & "s3-1_1.gif")
                 _Toolbar4_Button1.Checked = False : _Toolbar4_Button3.Checked = False : _Toolbar4_Button4.Checked = False
                 Label1(1).Visible = True : Label1(2).Visible = True : Label1(3).Visible = True : Text1(15).Visible = True : Text1(22).Visible = True : Text1(23).Visible = True
                 Label1(1).Text = "b'/b1(м) :"
@@ -142,14 +142,14 @@ Partial Friend Class balka
 
             If Button.Owner.Items.IndexOf(Button) = 3 Then
                 Label1(1).Text = "b'(м) :"
-                Image6.Image = Image.FromFile(sdir_ & "s4-1-1.gif")
+                SetImage6(sdir_ & "s4-1-1.gif")
                 _Toolbar4_Button2.Checked = False : _Toolbar4_Button1.Checked = False : _Toolbar4_Button4.Checked = False
                 Label1(1).Visible = True : Label1(3).Visible = True : Text1(15).Visible = True : Text1(23).Visible = True
                 Label1(2).Visible = False : Text1(22).Visible = False
             End If
 
             If Button.Owner.Items.IndexOf(Button) = 4 Then
-                Image6.Image = Image.FromFile(sdir_ & "s5-1_1.gif") : _Toolbar4_Button2.Checked = False : _Toolbar4_Button3.Checked = False : _Toolbar4_Button1.Checked = False
+                SetImage6(sdir_ & "s5-1_1.gif") : _Toolbar4_Button2.Checked = False : _Toolbar4_Button3.Checked = False : _Toolbar4_Button1.Checked = False
                 Label1(1).Text = "b1(м) :" : Label1(1).Visible = True : Label1(3).Visible = True : Text1(15).Visible = True : Text1(23).Visible = True
                 Label1(2).Visible = False : Text1(22).Visible = False
             End If
@@ -193,6 +193,11 @@ Partial Friend Class balka
 
 
 metka:
+    End Sub
+    Private Sub SetImage6(ByVal path As String)
+        Dim old As Image = Image6.Image
+        Image6.Image = Image.FromFile(path)
+        If old IsNot Nothing Then old.Dispose()
     End Sub
     Public Sub usv_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles usv.Click
         ' The menu check and Check2(0) are kept in step in both directions.
