@@ -193,10 +193,10 @@ Partial Class balka
                 ' Rbt*b/3.84, and 6*0.64 = 3.84.
                 If q <= qrbt * qb / 6 / 0.64 Then
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text + ("Условие выполняется") + vbNewLine
-                    ' This reads as (L >= 2.4*h0 And Combo1(1) hidden) Or kfw = 9960. Text1(2) is
+                    ' This reads as L >= 2.4*h0 Or Combo1(1) shown Or kfw = 9960. Text1(2) is
                     ' the span in m, so *100 gives cm. If the next condition also holds, it runs
-                    ' later and C = L/2 wins. When neither applies, cproj stays 0.
-                    If (Val(Text1.Item(2).Text) * 100 >= (2.4 * qh0) And Combo1.Item(1).Visible = False Or kfw = 9960) Then
+                    ' later and C = L/2 wins. One of the two always sets cproj.
+                    If (Val(Text1.Item(2).Text) * 100 >= (2.4 * qh0) Or Combo1.Item(1).Visible = True Or kfw = 9960) Then
                         If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Принимаем С = 2.4*h0 = " + Format(2.4 * qh0 * 10, "0") + "мм" + vbNewLine
                         cproj = 2.4 * qh0
                     End If
@@ -271,7 +271,7 @@ Partial Class balka
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверяем условие q <= Rbt*b/6 = " + Format(qrbt * qb / 6 * 100, "0.0") + "кг/м" + vbNewLine
                     If q <= qrbt * qb / 6 Then
                         If kot = 1 Then Form3.R1.Text = Form3.R1.Text + ("Условие выполняется") + vbNewLine
-                        If (Val(Text1.Item(2).Text) * 100 >= 3 * qh0 And Combo1.Item(1).Visible = False Or kfw = 9960) Then
+                        If (Val(Text1.Item(2).Text) * 100 >= 3 * qh0 Or Combo1.Item(1).Visible = True Or kfw = 9960) Then
                             If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Принимаем С = 3*h0 = " + Format(3 * qh0 * 10, "0") + "мм" + vbNewLine
                             cproj = 3 * qh0
                         End If
