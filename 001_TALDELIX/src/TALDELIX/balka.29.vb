@@ -276,25 +276,25 @@ Partial Class balka
                         If b_otchet = True Then Text5.Text = Text5.Text & "Принимаем А0=A" & vbCrLf
                         Avp0 = Avp
                     End If
-                    If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие Q/(Rbt*b*h0) <= 1.5/A+0.1875*A0 = " & Format$((1.5 * qh0) / qc + 0.1875 * Avp0, "0.000") & vbCrLf
+                    If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие Q/(Rbt*b*h0) <= 1.5/A+0.1875*A0 = " & Format$(1.5 / Avp + 0.1875 * Avp0, "0.000") & vbCrLf
 
 
                     If b_otchet = True Then Text5.Text = Text5.Text & "Расчетное значение Q=" & Format$(qras, "0") & "кг" & vbCrLf
-                    If qras / (qrbt * qb * qh0) <= (1.5 * qh0) / qc + 0.1875 * Avp0 Then
+                    If qras / (qrbt * qb * qh0) <= 1.5 / Avp + 0.1875 * Avp0 Then
                         If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Условие выполняется - вычисляем значение qsw:" & vbCrLf
-                        If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "qsw = 0.25*Rbt*b*(1.5/A+0.1875*A0)/(Q/(Rbt*b*h0)) = " & Format$((0.25 * qrbt * qb * ((1.5 * qh0) / qc + 0.1875 * Avp0)) / (qras / (qrbt * qb * qh0)), "0.0") & "кг/см" & vbCrLf
-                        If b_otchet = True Then Text5.Text = Text5.Text & "Требуемое qsw=0.25*Rbt*b*(1.5/A+0.1875*A0)/(Q/(Rbt*b*h0))=" & Format$((0.25 * qrbt * qb * ((1.5 * qh0) / qc + 0.1875 * Avp0)) / (qras / (qrbt * qb * qh0)), "0.0") & "кг/см" & vbCrLf
+                        If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "qsw = 0.25*Rbt*b*(1.5/A+0.1875*A0)/(Q/(Rbt*b*h0)) = " & Format$((0.25 * qrbt * qb * (1.5 / Avp + 0.1875 * Avp0)) / (qras / (qrbt * qb * qh0)), "0.0") & "кг/см" & vbCrLf
+                        If b_otchet = True Then Text5.Text = Text5.Text & "Требуемое qsw=0.25*Rbt*b*(1.5/A+0.1875*A0)/(Q/(Rbt*b*h0))=" & Format$((0.25 * qrbt * qb * (1.5 / Avp + 0.1875 * Avp0)) / (qras / (qrbt * qb * qh0)), "0.0") & "кг/см" & vbCrLf
 
-                        qsw = (0.25 * qrbt * qb * ((1.5 * qh0) / qc + 0.1875 * Avp0)) / (qras / (qrbt * qb * qh0))
+                        qsw = (0.25 * qrbt * qb * (1.5 / Avp + 0.1875 * Avp0)) / (qras / (qrbt * qb * qh0))
                         qsw1 = qsw
 
 
                     Else
                         If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Условие не выполняется - вычисляем значение qsw по формуле:" & vbCrLf
-                        If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "qsw = Rbt*b*(Q/Rbt/b/h0-1.5/A)/(0.75*A0) = " & Format$(qrbt * qb * ((qras / qrbt / qb / qh0) - (1.5 * qh0) / qc) / (0.75 * Avp0), "0.0") & "кг/см" & vbCrLf
-                        If b_otchet = True Then Text5.Text = Text5.Text & "Требуемое qsw=Rbt*b*(Q/Rbt/b/h0-1.5/A)/(0.75*A0)=" & Format$(qrbt * qb * ((qras / qrbt / qb / qh0) - (1.5 * qh0) / qc) / (0.75 * Avp0), "0.0") & "кг/см" & vbCrLf
+                        If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "qsw = Rbt*b*(Q/Rbt/b/h0-1.5/A)/(0.75*A0) = " & Format$(qrbt * qb * ((qras / qrbt / qb / qh0) - 1.5 / Avp) / (0.75 * Avp0), "0.0") & "кг/см" & vbCrLf
+                        If b_otchet = True Then Text5.Text = Text5.Text & "Требуемое qsw=Rbt*b*(Q/Rbt/b/h0-1.5/A)/(0.75*A0)=" & Format$(qrbt * qb * ((qras / qrbt / qb / qh0) - 1.5 / Avp) / (0.75 * Avp0), "0.0") & "кг/см" & vbCrLf
 
-                        qsw = qrbt * qb * ((qras / qrbt / qb / qh0) - (1.5 * qh0) / qc) / (0.75 * Avp0)              'если A<0 то qsw<0
+                        qsw = qrbt * qb * ((qras / qrbt / qb / qh0) - 1.5 / Avp) / (0.75 * Avp0)              'если A<0 то qsw<0
                         qsw1 = qsw
 
                     End If
@@ -575,6 +575,8 @@ Partial Class balka
                         If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Выполняем проверку qsw >= (Qmax/qh0-3*q)/3.5 = " & _
                         Format$((qmax / qh0 - 3 * q) / 3.5, "0.0") & "кг/см" & vbCrLf
                         If qsw < (qmax / qh0 - 3 * q) / 3.5 Then
+                            qsw = (qmax / qh0 - 3 * q) / 3.5
+                            qsw1 = qsw
                             If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Так как проверка не выполняется, " & vbCrLf
                             If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Принимаем qsw = (Qmax/qh0-3*q)/3.5 = " & Format$((qmax / qh0 - 3 * q) / 3.5, "0.0") & "кг/см, то" & vbCrLf
                             If b_otchet = True Then Text5.Text = Text5.Text & "Так как qsw<(Qmax/qh0-3*q)/3.5=" & Format$((qmax / qh0 - 3 * q) / 3.5, "0.0") & "кг/см, то" & vbCrLf
