@@ -620,8 +620,8 @@ tag1:
 				jm(endSpan - 7, 7) = jm(endSpan - 7, 7) + qmz2_all * Val(st12(2, endSpan - 1))
 				jm(endSpan - 7, 8) = jm(endSpan - 7, 8) + qmz2 * Val(st12(2, endSpan - 1))
 			Else
-				jm(endSpan - 8, 7) = jm(endSpan - 8, 7) + qmz2_all * Val(st12(2, endSpan - 2))
-				jm(endSpan - 8, 8) = jm(endSpan - 8, 8) + qmz2 * Val(st12(2, endSpan - 2))
+				jm(endSpan - 8, 7) = jm(endSpan - 8, 7) + qmz2_all * Val(st12(2, endSpan - 1))
+				jm(endSpan - 8, 8) = jm(endSpan - 8, 8) + qmz2 * Val(st12(2, endSpan - 1))
 			End If
 		End If
 		
