@@ -246,7 +246,7 @@ Partial Friend Class balka
                     x = 0
                     qmaxleftall = qprip * qpril * x / 4 * (1 - (4 / 3 * (x ^ 2) / qpril ^ 2)) - (0.052083333333333336 * qprip * qpril ^ 2) + qmaxleftall
                     x = qpril
-                    qmaxrightall = qprip * qpril * x / 4 * (1 - (4 / 3 * (x ^ 2) / qpril ^ 2)) - (0.052083333333333336 * qprip * qpril ^ 2) + qmaxrightall
+                    qmaxrightall = qprip * qpril * (qpril - x) / 4 * (1 - ((4 / 3) * ((qpril - x) ^ 2) / qpril ^ 2)) - (0.052083333333333336 * qprip * qpril ^ 2) + qmaxrightall
 
                 End If
             End If
@@ -258,7 +258,7 @@ Partial Friend Class balka
                     x = 0
                     qmaxleft = qprip * qpril * x / 4 * (1 - (4 / 3 * (x ^ 2) / qpril ^ 2)) - (0.052083333333333336 * qprip * qpril ^ 2) + qmaxleft
                     x = qpril
-                    qmaxright = qprip * qpril * x / 4 * (1 - (4 / 3 * (x ^ 2) / qpril ^ 2)) - (0.052083333333333336 * qprip * qpril ^ 2) + qmaxright
+                    qmaxright = qprip * qpril * (qpril - x) / 4 * (1 - ((4 / 3) * ((qpril - x) ^ 2) / qpril ^ 2)) - (0.052083333333333336 * qprip * qpril ^ 2) + qmaxright
 
                 End If
             End If
