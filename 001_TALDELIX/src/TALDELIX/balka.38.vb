@@ -279,6 +279,10 @@ Partial Friend Class balka
             My.Forms.Form3.R1.SelectionStart = pos - 2
             My.Forms.Form3.R1.SelectionLength = 0
             Module2.SendMessage(My.Forms.Form3.R1.Handle.ToInt32, &H302, 0, 0)
+            grQ.Dispose()
+            bmpQ.Dispose()
+            grM.Dispose()
+            bmpM.Dispose()
             If Val(Text1(11).Text) <> 0 Or MS4.Rows > 2 Then
                 My.Computer.Clipboard.Clear()
                 imgW = p5.ClientRectangle.Width
@@ -299,6 +303,8 @@ Partial Friend Class balka
                 My.Forms.Form3.R1.SelectionStart = pos - 2
                 My.Forms.Form3.R1.SelectionLength = 0
                 Module2.SendMessage(My.Forms.Form3.R1.Handle.ToInt32, &H302, 0, 0)
+                grT.Dispose()
+                bmpT.Dispose()
             End If
             If qrmmaxcrc3 <> 0 Then
                 ' p2, p3 and p4 are copied again after Ch3 is cleared, so the short-term figures
@@ -353,6 +359,10 @@ Partial Friend Class balka
                 My.Forms.Form3.R1.SelectionStart = pos - 2
                 My.Forms.Form3.R1.SelectionLength = 0
                 Module2.SendMessage(My.Forms.Form3.R1.Handle.ToInt32, &H302, 0, 0)
+                grQk.Dispose()
+                bmpQk.Dispose()
+                grMk.Dispose()
+                bmpMk.Dispose()
             Else
                 ' pos - 1 is the exact start of the caption and the length covers the caption
                 ' alone. Only the caption text is removed; the line breaks around it stay.
@@ -697,6 +707,10 @@ Partial Friend Class balka
             My.Forms.Form3.R1.SelectionStart = pos - 2
             My.Forms.Form3.R1.SelectionLength = 0
             Module2.SendMessage(My.Forms.Form3.R1.Handle.ToInt32, &H302, 0, 0)
+            grQ.Dispose()
+            bmpQ.Dispose()
+            grM.Dispose()
+            bmpM.Dispose()
             ' Same condition as the torsion caption written earlier.
             If Val(Text1(11).Text) <> 0 Or MS4.Rows > 2 Then
                 My.Computer.Clipboard.Clear()
@@ -717,6 +731,8 @@ Partial Friend Class balka
                 My.Forms.Form3.R1.SelectionStart = pos - 2
                 My.Forms.Form3.R1.SelectionLength = 0
                 Module2.SendMessage(My.Forms.Form3.R1.Handle.ToInt32, &H302, 0, 0)
+                grT.Dispose()
+                bmpT.Dispose()
             End If
             ' Same qrmmaxcrc3 test as in the first branch. The short-term captions are filled or
             ' removed here.
@@ -770,6 +786,10 @@ Partial Friend Class balka
                 My.Forms.Form3.R1.SelectionStart = pos - 2
                 My.Forms.Form3.R1.SelectionLength = 0
                 Module2.SendMessage(My.Forms.Form3.R1.Handle.ToInt32, &H302, 0, 0)
+                grQk.Dispose()
+                bmpQk.Dispose()
+                grMk.Dispose()
+                bmpMk.Dispose()
             Else
                 pos = InStr(1, My.Forms.Form3.R1.Text, "Рисунок. Схема (кратковременные нагрузки)")
                 If pos > 0 Then
