@@ -158,8 +158,8 @@ Partial Friend Class balka
             sp = Text7.Item(36).Text
         End If
         irejrpl = 1
-        ' Abs accepts a negative entry; "0.0" keeps one decimal, e.g. 1200 gives "1.2".
-        Text1(0).Text = Format((Math.Abs(Val(sp)) / 1000), "0.0")
+        ' Abs accepts a negative entry; "0.0##" keeps up to three decimals, e.g. 1200 gives "1.2".
+        Text1(0).Text = Format((Math.Abs(Val(sp)) / 1000), "0.0##")
         dfr.Checked = True : efr.Checked = True
         cmdrasch_Click(cmdrasch(0), New System.EventArgs())
 metka1:
