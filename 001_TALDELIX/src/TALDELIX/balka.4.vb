@@ -337,10 +337,10 @@ LLL12:
         Input(5, txtTemp)
         Text1(1).Text = txtTemp
         ssoob = "Сетка S3"
-        ' This field is read but not used. shp is reset to 0 and then replaced by the next field.
-        ' pra is not set for S3, so it keeps the S2 text.
         Input(5, txtTemp)
-        shp.Text = "0 Шаг продольной арматуры,мм (0-произвольно)"
+        m_pr63.Checked = False
+        pra.Enabled = True
+        pra.Text = txtTemp & " Процент армирования (0-не учитывать)"
         Input(5, txtTemp)
         shp.Text = txtTemp & " Шаг продольной арматуры,мм (0-произвольно)"
 LLL21:
@@ -451,9 +451,7 @@ LLL32:
         Input(5, str3)
         Text1(0).Text = str3
 
-        ' In this set txtTemp still holds the value put into Text1(6), because the next field was
-        ' read into str3. So this formula uses Text1(6), not Text1(0).
-        Text1(27).Text = VB.Format(((Val(txtTemp) * 100 - Val(str2)) * 3), "0") & "/" & str1
+        Text1(27).Text = VB.Format(((Val(str3) * 100 - Val(str2)) * 3), "0") & "/" & str1
 
         Input(5, txtTemp)
         Text1(1).Text = txtTemp
@@ -519,11 +517,11 @@ LLL44:
         Text1(6).Text = txtTemp
         Input(5, str3)
         Text1(0).Text = str3
-        Text1(27).Text = VB.Format(((Val(txtTemp) * 100 - Val(str2)) * 3), "0") & "/" & str1
+        Text1(27).Text = VB.Format(((Val(str3) * 100 - Val(str2)) * 3), "0") & "/" & str1
 
         Input(5, txtTemp)
         Text1(1).Text = txtTemp
-        ssoob = "Сетка S5"
+        ssoob = "Сетка S6"
         Input(5, txtTemp)
         m_pr63.Checked = False
         pra.Enabled = True
@@ -556,8 +554,8 @@ LLL52:
         protokol()
 
 
-        FileClose(2)
-        FileClose(1)
+        FileClose(6)
+        FileClose(5)
         s_protokol = "Завершение записи " & stempdir_ & "1.rmo"
         protokol()
 
