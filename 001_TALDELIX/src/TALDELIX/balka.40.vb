@@ -18,8 +18,14 @@ Partial Class balka
         ' qrmmaxcrc3 is reset from this copy on every pass through dr2, so each retry starts from
         ' the entry value.
         Dim qr_div As Double = qrmmaxcrc3
-        ' Any runtime error here or in a called handler jumps to dod. The restore steps after dr9,
-        ' including those for the settings saved below, are then skipped.
+        Dim as3 As String = shh.Text
+        ' A Boolean converted to Int16 gives -1 for True and 0 for False, hence the comparisons
+        ' with -1 below. Both settings are switched off during the run and written back at the
+        ' end.
+        Dim i51 As Int16 = mnvrprt.Checked
+        i105 = mn_progib(0).Checked
+        ' Any runtime error here or in a called handler jumps to dod, which writes back the
+        ' settings saved above and the replaced field texts before showing the message.
         On Error GoTo dod
         kpaptr = 0
         kpaptr1 = 1
@@ -29,13 +35,6 @@ Partial Class balka
         zz = Text1(26).Text
         Dim as1 As String = Text1(27).Text
         Dim as2 As String = Text1(28).Text
-        Dim as3 As String = shh.Text
-
-        ' A Boolean converted to Int16 gives -1 for True and 0 for False, hence the comparisons
-        ' with -1 below. Both settings are switched off during the run and written back at the
-        ' end.
-        Dim i51 As Int16 = mnvrprt.Checked
-        i105 = mn_progib(0).Checked
 
 dr1:
         qmmx = 0 : qmmx1 = 0 : qmmx11 = 0
@@ -475,7 +474,7 @@ dr8:
                 qrx = 0
             Else
                 If qrkv = 0 Then qrkv = qrkp : qrdv = 1.2 : qrshv1 = qrshn1 : If qrdv > qrdn Then qrdv = qrdn
-                If qrkn = 0 Then qrkn = qrkv : qrdn = 1.2 : qrshn1 = qrshv1 : ktipr = 1 : If qrdn > qrdv Then qrdn = qrdv
+                If qrkn = 0 Then qrkn = qrkp : qrdn = 1.2 : qrshn1 = qrshv1 : ktipr = 1 : If qrdn > qrdv Then qrdn = qrdv
                 krzv = 1
                 qrx = 0
             End If
@@ -485,6 +484,12 @@ dr8:
 dr7:
         Exit Sub
 dod:
+        mnvrprt.Checked = i51
+        mn_progib(0).Checked = i105
+        dfr.Checked = True
+        efr.Checked = True
+        shh.Text = as3
+        If sarz <> "" Then krst.Text = sarz1 : ksst.Text = sarz2 : shp1.Text = sarz3 : shp.Text = sarz4 : sarz = ""
         MsgBox("При выполнении вычислений возникла ошибка. Проверьте правильность исходных данных.", MsgBoxStyle.Exclamation, "Ошибка ")
 
 
