@@ -91,7 +91,7 @@ Partial Friend Class balka
             If mn_progib(0).Checked Then Form3.R1.Text = Form3.R1.Text + vbCrLf + sprogib
             redss()
             ' From here on, a clipboard or paste failure jumps to L1, shows a message and resumes,
-            ' so the report still gets built. Only this branch installs the handler.
+            ' so the report still gets built. The other branch installs the same handler.
             On Error GoTo L1
 
             ' The scheme picture from Fm4.P1 is inserted only for modes 1 and 2. Mode 3 gets no
@@ -235,6 +235,7 @@ Partial Friend Class balka
             If lrpodsdp = 3 Then mxras_pod()
             If mn_progib(0).Checked Then Form3.R1.Text = Form3.R1.Text + vbCrLf + sprogib
             redss()
+            On Error GoTo L1
             If lrpodsdp < 3 Then
                 My.Computer.Clipboard.Clear()
                 My.Computer.Clipboard.SetImage(Fm4.P1.Image)
