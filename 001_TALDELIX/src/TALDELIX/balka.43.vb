@@ -519,7 +519,7 @@ Partial Friend Class balka
                     Abt = jb * yt
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Площадь сечения растянутого бетона Abt = y*b1 = " & Format(Abt, "0.0##") & "см2" & vbNewLine
                 Else
-                    Abt = h * (qh - jh0) + qb * (yt - (qh - jh0))
+                    Abt = jb * (qh - jh0) + qb * (yt - (qh - jh0))
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Площадь сечения растянутого бетона Abt = (h-h0)*b1+b*(y-(h-h0)) = " & Format(Abt, "0.0##") & "см2" & vbNewLine
                 End If
             End If
@@ -966,7 +966,7 @@ Partial Friend Class balka
                     Abt = jb * yt
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Площадь сечения растянутого бетона Abt = y*b1 = " & Format(Abt, "0.0##") & "см2" & vbNewLine
                 Else
-                    Abt = h * (qh - jh0) + qb * (yt - (qh - jh0))
+                    Abt = jb * (qh - jh0) + qb * (yt - (qh - jh0))
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Площадь сечения растянутого бетона Abt = (h-h0)*b1+b*(y-(h-h0)) = " & Format(Abt, "0.0##") & "см2" & vbNewLine
                 End If
             End If
