@@ -1027,8 +1027,8 @@ Partial Class balka
             mc_pod = (ae * s3 - 0.5 * (mxl + mxr) * (0.125 - s3)) * (ns4 / 10) ^ 2 * 10 * i4
             If kot = 1 And i4 = 1 Then sprogib = sprogib & "f = ((1/r)*S-0.5*((1/rl)+(1/rr))*(1/8-S))*L*L = " & Format(mc_pod, "0.0#") & "мм" & vbCrLf
             If kot = 1 And i4 = -1 Then sprogib = sprogib & "f = -((1/r)*S-0.5*((1/rl)+(1/rr))*(1/8-S))*L*L = " & Format(mc_pod, "0.0#") & "мм" & vbCrLf
-            If kot = 1 And i4 = 1 Then Text5.Text = Text5.Text & "f = ((1/r)*S-0.5*((1/rl)+(1/rr))*(1/8-S))*L*L = " & Format(mc_pod, "0.0#") & "мм" & vbCrLf
-            If kot = 1 And i4 = -1 Then Text5.Text = Text5.Text & "f = -((1/r)*S-0.5*((1/rl)+(1/rr))*(1/8-S))*L*L = " & Format(mc_pod, "0.0#") & "мм" & vbCrLf
+            If i4 = 1 Then Text5.Text = Text5.Text & "f = ((1/r)*S-0.5*((1/rl)+(1/rr))*(1/8-S))*L*L = " & Format(mc_pod, "0.0#") & "мм" & vbCrLf
+            If i4 = -1 Then Text5.Text = Text5.Text & "f = -((1/r)*S-0.5*((1/rl)+(1/rr))*(1/8-S))*L*L = " & Format(mc_pod, "0.0#") & "мм" & vbCrLf
 
         End If
 
@@ -1040,7 +1040,7 @@ Partial Class balka
             s1 = Text25.Text
             i2 = InStr(1, s1, ",", CompareMethod.Text)
             If i2 > 0 Then s1 = Strings.Left(s1, i2 - 1) & "." & Strings.Right(s1, Len(s1) - i2)
-            If Math.Abs(Val(s1)) > mc_pod Then
+            If Math.Abs(Val(s1)) > Math.Abs(mc_pod) Then
                 sprogib = ss2
             End If
         Else
