@@ -111,7 +111,7 @@ Partial Friend Class balka
             l1 = InStr(r + 1, Form3.R1.Text, ">>", 1)
             If r = 0 Then Exit Sub
             Form3.R1.SelectionStart = r - 1
-            Form3.R1.SelectionLength = l1 - r + 3
+            Form3.R1.SelectionLength = l1 - r + 2
             Form3.R1.SelectionColor = System.Drawing.ColorTranslator.FromOle(&HC000C0)
             Form3.R1.SelectionFont = New System.Drawing.Font(If(Form3.R1.SelectionFont, Form3.R1.Font), FontStyle.Bold)
             b = l1
