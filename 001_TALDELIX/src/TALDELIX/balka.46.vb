@@ -72,6 +72,7 @@ Partial Friend Class balka
 		If (ikonvnec = 0) Then
 			If (b_otchet = True) Then Text5.Text = Text5.Text + "Экцентриситет eа =" + Format(ea, "0.0#") + "см" + vbCrLf
 		End If
+		eaxc = ea
 		If (kcom = 1) Then qeax_cos1 = eaxc
 		If (kcom = 2) Then qeax_cos2 = eaxc
 
@@ -212,8 +213,8 @@ Partial Friend Class balka
 				If (b_otchet = True) Then Text5.Text = Text5.Text + "Ncr = " + Format(bpr, "0") + "кг" + vbCrLf
 			End If
 			' Stops before 1/(1-N/Ncr), which would be infinite or negative for N >= Ncr. qsvon =
-			' N/Ncr is left above 1. The guard is skipped when ikonvnec is not 0.
-			If (bpr < qdsvn And ikonvnec = 0) Then
+			' N/Ncr is left above 1. The guard applies whatever ikonvnec is.
+			If (bpr < qdsvn) Then
 				If (bpr > 0.0) Then qsvon = qdsvn / bpr
 				If (ikonvnec = 0 And kot = 1) Then Form3.R1.Text = Form3.R1.Text + "N > Ncr - необходимо увеличить размеры сечения !" + vbCrLf
 				If (ikonvnec = 0) Then Text5.Text = Text5.Text + "N > Ncr - необходимо увеличить размеры сечения !" + vbCrLf
@@ -225,7 +226,7 @@ Partial Friend Class balka
 			csi = 1 / (1 - qdsvn / bpr)
 			If (ikonvnec = 0 And kot = 1) Then Form3.R1.Text = Form3.R1.Text + "nv = nh = 1/(1-N/Ncr) = " + Format(csi, "0.0####") + vbCrLf
 			If (ikonvnec = 0) Then
-				If (b_otchet = True) Then Text5.Text = Text5.Text + "nv = nh = " + Format(csi, "0") + vbCrLf
+				If (b_otchet = True) Then Text5.Text = Text5.Text + "nv = nh = " + Format(csi, "0.0####") + vbCrLf
 			End If
 
 			mrs = qm * csi
@@ -349,7 +350,6 @@ statt:
 			If (ikonvnec = 0 And ktra = 1) Then Form3.R1.Text = Form3.R1.Text + "Высота сжатой зоны (формула 6.10 СП 295.1325800.2017):" + vbCrLf
 			Dim xn As Double
 			xn = (qdsvn + Val(Combo2.Text) * qas) / qrb / qb
-			If (ikonvnec = 0 And kot = 1) Then Form3.R1.Text = Form3.R1.Text + "х = (N+Rs*As)/Rb/b = " + Format(xn, "0.0#") + "см" + vbCrLf
 			If (ikonvnec = 0 And kot = 1) Then Form3.R1.Text = Form3.R1.Text + "х = (N+Rs*As)/Rb/b = " + Format(xn, "0.0#") + "см" + vbCrLf
 			If (ikonvnec = 0) Then
 				If (b_otchet = True) Then Text5.Text = Text5.Text + "Высота сжатой зоны х = " + Format(xn, "0.0#") + "см" + vbCrLf
