@@ -152,11 +152,11 @@ Partial Friend Class balka
             Text1(26).Text = Format(Math.Abs(qrmaxv2) * 1000, "0") ''''выбираем большее из иаименьших, т.к. Rs'<Rsw
             qhh1 = Val(Text1(0).Text) - Val(Text1(25).Text) / 100.0#
         End If
-        If Math.Abs(qrmaxn1) >= Val(Text1(26).Text) And qrmaxn1 <= 0.0# Then
+        If Math.Abs(qrmaxn1) * 1000 >= Val(Text1(26).Text) And qrmaxn1 <= 0.0# Then
             Text1(26).Text = Format(Math.Abs(qrmaxn1) * 1000, "0")  ''''выбираем большее из наибольших, т.к. Rs<Rs'
             qhh1 = Val(Text1(0).Text) - Val(Text1(20).Text) / 100.0#
         End If
-        If Math.Abs(qrmaxn2) >= Val(Text1(26).Text) Then
+        If Math.Abs(qrmaxn2) * 1000 >= Val(Text1(26).Text) Then
             Text1(26).Text = Format(Math.Abs(qrmaxn2) * 1000, "0") ''''выбираем большее из наибольших, т.к. Rs<Rs'
             qhh1 = Val(Text1(0).Text) - Val(Text1(25).Text) / 100.0#
         End If
