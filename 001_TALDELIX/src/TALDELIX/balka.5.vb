@@ -303,7 +303,9 @@ Partial Friend Class balka
         ssoob = "Сетка S3"
 
         Input(5, st)
-        shp.Text = "0 Шаг продольной арматуры,мм (0-произвольно)"
+        m_pr63.Checked = False
+        pra.Enabled = True
+        pra.Text = st & " Процент армирования (0-не учитывать)"
         Input(5, st) 'Kshag
         shp.Text = st & " Шаг продольной арматуры,мм (0-произвольно)"
 
