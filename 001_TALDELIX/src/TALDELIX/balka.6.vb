@@ -14,6 +14,7 @@ Partial Class balka
         Dim izgib_ As Short
         Dim kcombo As Short
         Dim ksvrot As Short
+        Dim b_mx_copy, b_my_copy As Boolean
         Dim bex, cpl, spd As Short
         Dim dih As Double
         Dim qsfy, qsfxf, qsfxr As String
@@ -36,6 +37,7 @@ Partial Class balka
         ' next field, so adding, removing or reordering a read shifts every later value. Several
         ' reads depend on flags read earlier (iarm_sva, ksk, s13, i_kvbur), so the file layout
         ' must follow the same conditions.
+        FileClose(5, 6)
         FileOpen(5, stempdir_ & "1.rms", OpenMode.Input)
         izgib = 0
         i_ndm = 1
@@ -346,7 +348,7 @@ Partial Class balka
         ere_Click(ere, New System.EventArgs)
         ' The copy taken on the last Mx pass with ksvrot = 1 is put back after the last Mx pass,
         ' which undoes changes made to the file by later passes.
-        If ksvrot = 1 And ksk <> 1 And ib_otchet = 1 Then FileCopy(stempdir_ & "sysmx.rrr", stempdir_ & "sysmx_copy.rrr")
+        If ksvrot = 1 And ksk <> 1 And ib_otchet = 1 Then FileCopy(stempdir_ & "sysmx.rrr", stempdir_ & "sysmx_copy.rrr") : b_mx_copy = True
         ' While the calculation leaves kpapvn above 1 and qrkn positive, the same pass reruns from
         ' its start with kcom lowered by one. The loop ends only when ere_Click changes one of
         ' these values.
@@ -453,7 +455,7 @@ Partial Class balka
             ' it.
             WriteLine(6, spo1, spo2, qsfactqsw1, kkolsva)
         End If
-        If ksk <> 1 And ib_otchet = 1 Then FileCopy(stempdir_ & "sysmx_copy.rrr", stempdir_ & "sysmx.rrr")
+        If ksk <> 1 And ib_otchet = 1 And b_mx_copy Then FileCopy(stempdir_ & "sysmx_copy.rrr", stempdir_ & "sysmx.rrr")
         ' Pile runs started with svaya_kr stop after the Mx passes and only close the files.
         If iarm_sva <> 0 And Strings.Left(Command(), 8) = "svaya_kr" Then GoTo 3483
         isttt = 0
@@ -623,7 +625,7 @@ Partial Class balka
         kkolsva = 0
         ere_Click(ere, New System.EventArgs)
         ' The copy is put back after the last My pass, just before the slab data is read.
-        If ksvrot = 1 And ksk <> 1 And ib_otchet = 1 Then FileCopy(stempdir_ & "sysmy.rrr", stempdir_ & "sysmy_copy.rrr")
+        If ksvrot = 1 And ksk <> 1 And ib_otchet = 1 Then FileCopy(stempdir_ & "sysmy.rrr", stempdir_ & "sysmy_copy.rrr") : b_my_copy = True
         If kpapvn > 1 And qrkn > 0 Then
             kcom = kcom - 1
 
@@ -722,7 +724,7 @@ Partial Class balka
             sv = Strings.Left(sv, bex - 1) & "." & Strings.Right(sv, Len(sv) - bex)
         End If
         qdsvzs = Val(sv)
-        If ksk <> 1 And ib_otchet = 1 Then FileCopy(stempdir_ & "sysmy_copy.rrr", stempdir_ & "sysmy.rrr")
+        If ksk <> 1 And ib_otchet = 1 And b_my_copy Then FileCopy(stempdir_ & "sysmy_copy.rrr", stempdir_ & "sysmy.rrr")
         'необхоимое кол-во продольных стержней в плите сверху и снизу (если 3 то рассчитывается колво в сваи /для плиты sn=S1)
         isttt = 0
         isv_d = 0 : isv_k = 0
@@ -794,7 +796,7 @@ Partial Class balka
         ' Slab passes take the spacing from the file. Both bar counts and the top spacing are
         ' forced to 0.
         krst.Text = "0 - Количество нижних стержней (0-произвольно)"
-        ksst.Text = "0 - Количество нижних стержней (0-произвольно)"
+        ksst.Text = "0 - Количество верхних стержней (0-произвольно)"
         shp.Text = kdsv_ & " Шаг продольной арматуры,мм (0-произвольно)"
         shp1.Text = "0 Шаг продольной арматуры,мм (0-произвольно)"
         ' "plus" on a top face means no calculation for it. The literal text goes into the record
