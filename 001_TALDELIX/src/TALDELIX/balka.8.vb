@@ -28,6 +28,7 @@ Partial Class balka
 		Dim sfco, sfco1, sfco2, sfco3, chehk, chehk1 As String
 		Dim sh33_ras, sh331_ras, sh332_ras, sh33_ras1, sh331_ras1, sh332_ras1 As String
 		Dim sh336, sh337 As Short
+		Dim kot_s As Integer
 		Dim sh33, sh331, sh332, sh333, sh334, sh335 As Double
 		Dim chrmb, chsm, chrm As Short
 		Dim dvm, kvm1, shvm, dnm, knm1, shnm As Double
@@ -80,9 +81,9 @@ Partial Class balka
 			dddlll()
 			qrkn = 0
 			qrkv = 0
-			' From here on, a runtime error jumps to L12, which only shows the message. That path
-			' skips the restore block at label 56, so the checkboxes and Text1 fields changed
-			' during the run keep their temporary values.
+			' From here on, a runtime error jumps to L12, which shows the message and then puts
+			' back the saved checkboxes and Text1 fields. The rest of the restore block at label
+			' 56 is skipped on that path.
 			On Error GoTo L12
 			' Text5's background is the failure flag for the whole routine. It starts gray here
 			' (OLE 14737632 is 0xE0E0E0), and any step that turns it OLE 255 (pure red) counts as
@@ -1887,7 +1888,7 @@ Partial Class balka
 							iqnull = 1
 							Text1.Item(27).Text = "0.00000001"
 						Else
-							If qrtqsv = 0 And q12tm = 0 And q11tm = 0 Then Continue Do
+							If qrtqsv = 0 And q12tm = 0 And q11tm = 0 Then Exit Do
 							Op6(1).Checked = True
 							Text1.Item(27).Text = Format(qrtqsv * 1000.0#, "0")
 						End If
@@ -2031,6 +2032,7 @@ Partial Class balka
 					Label13(0).Text = "> Итоговый расчет по поперечке"
 					Label13(0).Refresh()
 					Pb2.Value = ((Pb2.Value) + 1)
+					kot_s = kot
 					kot = 0
 					kazk = 1
 					qrkv = sh332
@@ -2042,6 +2044,7 @@ Partial Class balka
 					kazk = 0
 
 					Text5.Text = sqsw
+					kot = kot_s
 					Text8.Item(3).Text = skskw
 					' A ratio up to 0.9 shows green (OLE 65280), up to 1 yellow (OLE 65535), and
 					' above 1 red.
@@ -2168,7 +2171,7 @@ Partial Class balka
 						If _Toolbar4_Button1.Checked = False Then qrkv = 0
 					End If
 					If qrkn = 0 Then
-						qrkn = qrkv
+						qrkn = qrkp
 						qrdn = 1.2
 						qrshn1 = qrshv1
 						If qrdn > qrdv Then qrdn = qrdv
@@ -2192,6 +2195,21 @@ Partial Class balka
 
 L12:
 930:	MsgBox("При выполнении вычислений возникла ошибка. Проверьте правильность исходных данных.", MsgBoxStyle.Exclamation, "Ошибка ")
+		krnss = 0
+		mnvrprt.Checked = CBool(sostr)
+		mn_progib(0).Checked = CBool(i105)
+		Op6(0).Checked = CBool(sstrsh)
+		Op6(1).Checked = CBool(sstrsv)
+		Text1.Item(17).Text = sffuns1
+		Text1.Item(16).Text = sffuns2
+		Text1.Item(26).Text = sffuns3
+		b_cmd1 = True
+		Text1.Item(27).Text = sffuns4
+		b_cmd1 = False
+		Text1.Item(28).Text = sffuns5
+		shh.Text = sffuns6
+		dfr.Checked = CBool(snnnf)
+		efr.Checked = CBool(sbasl)
 
 	End Sub
 
