@@ -135,7 +135,7 @@ Metka46:
                 TextBox39.Text = Text1(20).Text : Text1(20).Text = Text1(25).Text : Text1(25).Text = TextBox39.Text
             End If
             If ColorTranslator.ToOle(Text5.BackColor) = vbRed Then Exit Sub
-            If qsw2_trans < qsw1 Then sqsw = Text1(27).Text : qsw2_trans = qsw1 : qswh0 = qh0 : sqsws = "справа" : iqsw = 1000 + indq
+            If qsw2_trans < qsw1 Then sqsw = Text1(27).Text : qsw2_trans = qsw1 : qswh0 = qh0 : sqsws = "слева" : iqsw = 1000 + indq
             Call sub_3985() : qtrans = 0 : qcmb1 = 0 : Exit For
 Metka17:
         Next indq
