@@ -36,7 +36,7 @@ Partial Friend Class balka
                     styi(i) = MS1.Text
                     MS1.Col = 2
                     strxi(i) = MS1.Text
-                    MS1.Col = 2
+                    MS1.Col = 3
                     stwi(i) = MS1.Text
                     ' Each entry is the x value padded to fixed width, then the original row
                     ' index, e.g. x = 2.5 in row 3 gives "00000002.500000 000003". Text order
@@ -53,7 +53,7 @@ Partial Friend Class balka
                     MS1.Text = styi(kdrop)
                     MS1.Col = 2
                     MS1.Text = strxi(kdrop)
-                    MS1.Col = 2
+                    MS1.Col = 3
                     MS1.Text = stwi(kdrop)
                 Next
             Next
@@ -126,7 +126,7 @@ Partial Friend Class balka
                     styi(i) = formq.MS1(kr).Text
                     formq.MS1(kr).Col = 2
                     strxi(i) = formq.MS1(kr).Text
-                    formq.MS1(kr).Col = 2
+                    formq.MS1(kr).Col = 3
                     stwi(i) = formq.MS1(kr).Text
                     formq.ComboBox1.Items.Add(Format$(Val(strxi(i)), "00000000.000000") + " " + Format(i, "000000"))
                 Next
@@ -137,7 +137,7 @@ Partial Friend Class balka
                     formq.MS1(kr).Text = styi(kdrop)
                     formq.MS1(kr).Col = 2
                     formq.MS1(kr).Text = strxi(kdrop)
-                    formq.MS1(kr).Col = 2
+                    formq.MS1(kr).Col = 3
                     formq.MS1(kr).Text = stwi(kdrop)
                 Next
             Next
@@ -204,7 +204,7 @@ Partial Friend Class balka
                 qrmax1 = qrmaxi(kr, 1)
                 qrmax2 = qrmaxi(kr, 2)
                 qrmaxv1 = qrmaxi(kr, 5)
-                qrmaxn1 = qrmaxi(kr, 5)
+                qrmaxn1 = qrmaxi(kr, 6)
                 qrmaxv2 = qrmaxi(kr, 7)
                 qrmaxn2 = qrmaxi(kr, 8)
                 qrmaxvh1 = qrmaxi(kr, 9)
@@ -340,7 +340,7 @@ met11:
             iop7 = 0
             iop9 = 0
             iop10 = 0
-            If kotp = 1 Then
+            If kotp = 1 And sr1 IsNot Nothing Then
                 Form3.R1.Text = sr1
                 sr1 = ""
                 sprogib = sprog
@@ -420,7 +420,7 @@ met1:
     ''' </summary>
     Private Sub zapohh()
         qrmaxi(itrpro, 5) = qrmaxv1
-        qrmaxi(itrpro, 5) = qrmaxn1
+        qrmaxi(itrpro, 6) = qrmaxn1
         qrmaxi(itrpro, 7) = qrmaxv2
         qrmaxi(itrpro, 8) = qrmaxn2
         qrmaxi(itrpro, 9) = qrmaxvh1
