@@ -215,7 +215,9 @@ Friend Class bdan
             If n > 0 Then ss = Strings.Left(ss, n - 1) & "." & Strings.Right(ss, Len(ss) - n)
             ' This assignment re-enters the handler. The new text has no comma, so it goes no
             ' deeper.
+            Dim p As Integer = Text2(Index).SelectionStart
             Text2(Index).Text = ss
+            Text2(Index).SelectionStart = p
         End If
         lanan()
     End Sub
