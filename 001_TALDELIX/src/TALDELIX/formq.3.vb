@@ -296,7 +296,7 @@ Partial Friend Class formq
             s = InStr(S1 + 1, Form3.R1.Text, ">>", CompareMethod.Text)
             If S1 = 0 Then Exit For
             Form3.R1.SelectionStart = S1 - 1
-            Form3.R1.SelectionLength = s - S1 + 3
+            Form3.R1.SelectionLength = s - S1 + 2
             Form3.R1.SelectionColor = System.Drawing.ColorTranslator.FromOle(&HC000C0)
             Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)
             i = s
