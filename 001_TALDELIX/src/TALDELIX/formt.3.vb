@@ -65,16 +65,18 @@ Partial Friend Class formt
         ' FreeFile returns 2 only when file number 1 is open and 2 is free; drawing is skipped in
         ' that state.
         If FreeFile() = 2 Then
+            gr.Dispose()
+            bmp.Dispose()
             Exit Sub
         End If
         gr.Clear(Color.White)
         nshom = Val(Text5.Text)
         ' Leg count may not exceed twice the bar count of either row; for example, 3 bars allow up
         ' to 6 legs. Exiting here leaves the previous picture in place.
-        If nshom > (Val(Text1.Text) * 2) Or nshom > Val(Text2.Text) * 2 Then MsgBox("Превышено МАХ допустимое количество поперечных стержней при заданном количестве продольных стержней!", MsgBoxStyle.Critical, "Сообщение") : Exit Sub
+        If nshom > (Val(Text1.Text) * 2) Or nshom > Val(Text2.Text) * 2 Then MsgBox("Превышено МАХ допустимое количество поперечных стержней при заданном количестве продольных стержней!", MsgBoxStyle.Critical, "Сообщение") : gr.Dispose() : bmp.Dispose() : Exit Sub
         ' Each row needs at least two bars, which also keeps the count − 1 divisors in the spacing
         ' steps from being zero.
-        If Val(Text1.Text) <= 1 Or Val(Text2.Text) <= 1 Then Exit Sub
+        If Val(Text1.Text) <= 1 Or Val(Text2.Text) <= 1 Then gr.Dispose() : bmp.Dispose() : Exit Sub
         ' ns is the largest of the three bar diameters. Stirrups are offset by ns/2 from bar
         ' centres so they clear the largest bar.
         ns = Val(Combo1.Text)
@@ -155,7 +157,7 @@ Partial Friend Class formt
                     nshom = nshom - 1
                 End If 'закрытие If
             End If 'закрытие поперечных стержней при чётном количестве стержней
-            kon1 = kon1 + (Val(balka.Text1(1).Text) * 1000 - 2 * Val(balka.Text1(25).Text) * 10) / (Val(Text2.Text) - 1) * p2 'шаг нижних стержней
+            kon1 = kon1 + (Val(balka.Text1(1).Text) * 1000 - 2 * Val(balka.Text1(20).Text) * 10) / (Val(Text2.Text) - 1) * p2 'шаг нижних стержней
         Next p
         kon2 = q + (w - Val(balka.Text1(25).Text) * 10) * p2 'координата нижних стержней
         For p = 1 To Val(Text6.Text)
@@ -177,7 +179,10 @@ Partial Friend Class formt
         A = 2 * (w - Val(balka.Text1(25).Text) * 10 + ns / 2) * p2
         gr.DrawRectangle(pen1, kon1, kon2, pererob, A)
         ' The image is replaced only after a full draw.
+        gr.Dispose()
+        Dim oldImg As Image = Me.P1.Image
         Me.P1.Image = bmp
+        If oldImg IsNot Nothing Then oldImg.Dispose()
     End Sub 'сформировали рисунок сечения
 
     ''' <summary>
