@@ -16,8 +16,8 @@ Partial Friend Class formt
 		redss()
 		Dim vik As Short
         ' When Check6 is checked, only P1 is pasted. The diagrams and tables are skipped.
-        If Check6.CheckState = CheckState.Checked Then GoTo 200
         On Error GoTo ERR2
+        If Check6.CheckState = CheckState.Checked Then GoTo 200
 		
         My.Computer.Clipboard.Clear()
         My.Computer.Clipboard.SetImage(balka.p2.Image)
