@@ -15,6 +15,9 @@ Partial Friend Class formt
             If components IsNot Nothing Then
                 components.Dispose()
             End If
+            If pen1 IsNot Nothing Then
+                pen1.Dispose()
+            End If
         End If
         MyBase.Dispose(Disposing)
     End Sub
