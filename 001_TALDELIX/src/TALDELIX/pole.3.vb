@@ -78,7 +78,9 @@ Partial Public Class pole
         graph.Clear(Color.White)
         ' The blank bitmap is shown before validation, so every early exit leaves a white picture
         ' instead of the previous plan.
+        Dim bitOld As System.Drawing.Image = pic1.Image
         pic1.Image = bit
+        If bitOld IsNot Nothing Then bitOld.Dispose()
 
         ' Every rejection below sets this to True. It stays False on a normal finish, including
         ' the early exit when i_ris is 0.
@@ -88,13 +90,13 @@ Partial Public Class pole
         If dg1.RowCount = 1 Then
             MsgBox("Не заданы нагрузки.", MsgBoxStyle.Critical, "Нагрузки")
             b_err = True
-            Exit Sub
+            GoTo 5
         End If
 
         If dg2.RowCount = 1 Then
             MsgBox("Не заданы плиты.", MsgBoxStyle.Critical, "Плиты")
             b_err = True
-            Exit Sub
+            GoTo 5
         End If
 
         ' The extent starts from the first load's centre instead of zero, so a plan far from the
@@ -117,25 +119,25 @@ Partial Public Class pole
             If (dg1.Item(0, i).Value = Nothing) Then
                 MsgBox("Не задан номер нагрузки.", MsgBoxStyle.Critical, "Номер нагрузки")
                 b_err = True
-                Exit Sub
+                GoTo 5
             End If
 
             If (dg1.Item(4, i).Value = Nothing) Then
                 MsgBox("Не задана форма следа.", MsgBoxStyle.Critical, "Форма следа")
                 b_err = True
-                Exit Sub
+                GoTo 5
             Else
                 If dg1.Item(4, i).Value.ToString = "Прямоугольная" Then
                     If (dg1.Item(5, i).Value = Nothing) Or (dg1.Item(6, i).Value = Nothing) Then
                         MsgBox("Не заданы размеры.", MsgBoxStyle.Critical, "Размеры")
                         b_err = True
-                        Exit Sub
+                        GoTo 5
                     End If
                 Else
                     If (dg1.Item(5, i).Value = Nothing) Then
                         MsgBox("Не задан диаметр.", MsgBoxStyle.Critical, "Размеры")
                         b_err = True
-                        Exit Sub
+                        GoTo 5
                     End If
 
                     ' A round load copies its diameter into column 6. Later checks, such as the
@@ -148,7 +150,7 @@ Partial Public Class pole
             If (dg1.Item(2, i).Value = Nothing) Or (dg1.Item(3, i).Value = Nothing) Then
                 MsgBox("Не заданы координаты.", MsgBoxStyle.Critical, "Координаты")
                 b_err = True
-                Exit Sub
+                GoTo 5
             End If
 
             If dg1.Item(4, i).Value.ToString = "Прямоугольная" Then
@@ -171,7 +173,7 @@ Partial Public Class pole
             If b_cir = False Then
                 MsgBox("Не задана форма следа.", MsgBoxStyle.Critical, "Форма следа")
                 b_err = True
-                Exit Sub
+                GoTo 5
             End If
 
             If dg1.Item(4, i).Value.ToString = "Прямоугольная" Then
@@ -236,25 +238,25 @@ Partial Public Class pole
             If (dg2.Item(0, i).Value = Nothing) Then
                 MsgBox("Не задан номер плиты.", MsgBoxStyle.Critical, "Номер плиты")
                 b_err = True
-                Exit Sub
+                GoTo 5
             End If
 
             If (dg2.Item(3, i).Value = Nothing) Then
                 MsgBox("Не задано заполнение плиты.", MsgBoxStyle.Critical, "Заполнение")
                 b_err = True
-                Exit Sub
+                GoTo 5
             End If
 
             If (dg2.Item(4, i).Value = Nothing) Or (dg2.Item(5, i).Value = Nothing) Then
                 MsgBox("Не заданы размеры.", MsgBoxStyle.Critical, "Размеры")
                 b_err = True
-                Exit Sub
+                GoTo 5
             End If
 
             If (dg2.Item(1, i).Value = Nothing) Or (dg2.Item(2, i).Value = Nothing) Then
                 MsgBox("Не заданы координаты.", MsgBoxStyle.Critical, "Координаты")
                 b_err = True
-                Exit Sub
+                GoTo 5
             End If
 
             dx = (Val(dg2.Item(4, i).Value)) / (2 * 1000)
@@ -300,7 +302,7 @@ Partial Public Class pole
                         graph.Clear(Color.White)
                         pic1.Image = bit
                         b_err = True
-                        Exit Sub
+                        GoTo 5
                     End If
 
                 End If
@@ -319,7 +321,7 @@ Partial Public Class pole
                         graph.Clear(Color.White)
                         pic1.Image = bit
                         b_err = True
-                        Exit Sub
+                        GoTo 5
                     End If
 
                 End If
@@ -362,7 +364,7 @@ Partial Public Class pole
                 graph.Clear(Color.White)
                 pic1.Image = bit
                 b_err = True
-                Exit Sub
+                GoTo 5
             End If
 67:
         Next
@@ -378,7 +380,7 @@ Partial Public Class pole
                     End If
 
                 End If
-                GoTo 6799
+                If (dg2.Item(3, j).Value <> "Вырез в плите") Then GoTo 6799
 5699:
             Next
 
@@ -387,7 +389,7 @@ Partial Public Class pole
                 graph.Clear(Color.White)
                 pic1.Image = bit
                 b_err = True
-                Exit Sub
+                GoTo 5
             End If
 6799:
         Next
@@ -413,7 +415,7 @@ Partial Public Class pole
                 graph.Clear(Color.White)
                 pic1.Image = bit
                 b_err = True
-                Exit Sub
+                GoTo 5
             End If
 67991:
         Next
@@ -600,6 +602,7 @@ Partial Public Class pole
                         ' After the flip, ris_y2 is the upper screen edge, so it is the
                         ' rectangle's top and ris_y1 - ris_y2 is its height.
                         graph.FillRectangle(drawBrush, ris_x1, ris_y2, ris_x2 - ris_x1, ris_y1 - ris_y2)
+                        drawBrush.Dispose()
                     End If
 
                 Next
@@ -755,8 +758,12 @@ Partial Public Class pole
                         v_xjp = Val(dg2.Item(1, j).Value) - (Val(dg2.Item(4, j).Value) / 2)
                         v_xip = Val(dg2.Item(1, j).Value) + (Val(dg2.Item(4, j).Value) / 2)
                         ' Each neighbour starts again from the pixel end points saved in ra_x,
-                        ' ra_y, sss and nspin. v_xi1 and v_xi2 are not reset, so a match narrows
-                        ' them for any neighbours checked after it.
+                        ' ra_y, sss and nspin, from the slab's whole edge range and from the
+                        ' solid pen.
+                        v_xi1 = Val(dg2.Item(1, i).Value) - (Val(dg2.Item(4, i).Value) / 2)
+                        v_xi2 = Val(dg2.Item(1, i).Value) + (Val(dg2.Item(4, i).Value) / 2)
+                        Pen2.Width = 3
+                        Pen2.DashStyle = Drawing2D.DashStyle.Solid
                         ris_x1 = ra_x
                         ris_x2 = ra_y
 
@@ -898,6 +905,10 @@ Partial Public Class pole
                     If Format(v_xj2, "0.0") = Format(v_yi2, "0.0") Then
                         v_xjp = Val(dg2.Item(1, j).Value) - (Val(dg2.Item(4, j).Value) / 2)
                         v_xip = Val(dg2.Item(1, j).Value) + (Val(dg2.Item(4, j).Value) / 2)
+                        v_xi1 = Val(dg2.Item(1, i).Value) - (Val(dg2.Item(4, i).Value) / 2)
+                        v_xi2 = Val(dg2.Item(1, i).Value) + (Val(dg2.Item(4, i).Value) / 2)
+                        Pen2.Width = 3
+                        Pen2.DashStyle = Drawing2D.DashStyle.Solid
                         ris_x1 = ra_x
                         ris_x2 = ra_y
 
@@ -1037,6 +1048,10 @@ Partial Public Class pole
                     If Format(v_yj, "0.0") = Format(v_yi, "0.0") Then
                         v_yjz = Val(dg2.Item(2, j).Value) - (Val(dg2.Item(5, j).Value) / 2)
                         v_yj2z = Val(dg2.Item(2, j).Value) + (Val(dg2.Item(5, j).Value) / 2)
+                        v_yiz = Val(dg2.Item(2, i).Value) - (Val(dg2.Item(5, i).Value) / 2)
+                        v_yi2z = Val(dg2.Item(2, i).Value) + (Val(dg2.Item(5, i).Value) / 2)
+                        Pen2.Width = 3
+                        Pen2.DashStyle = Drawing2D.DashStyle.Solid
                         ris_x1 = ra_x
                         ris_x2 = ra_y
 
@@ -1185,6 +1200,10 @@ Partial Public Class pole
                     If Format(v_yj, "0.0") = Format(v_yi, "0.0") Then
                         v_yjz = Val(dg2.Item(2, j).Value) - (Val(dg2.Item(5, j).Value) / 2)
                         v_yj2z = Val(dg2.Item(2, j).Value) + (Val(dg2.Item(5, j).Value) / 2)
+                        v_yiz = Val(dg2.Item(2, i).Value) - (Val(dg2.Item(5, i).Value) / 2)
+                        v_yi2z = Val(dg2.Item(2, i).Value) + (Val(dg2.Item(5, i).Value) / 2)
+                        Pen2.Width = 3
+                        Pen2.DashStyle = Drawing2D.DashStyle.Solid
                         ris_x1 = ra_x
                         ris_x2 = ra_y
 
@@ -1314,7 +1333,7 @@ Partial Public Class pole
                     graph.Clear(Color.White)
                     pic1.Image = bit
                     b_err = True
-                    Exit Sub
+                    GoTo 5
                 End If
             Next
         End If
@@ -1847,11 +1866,12 @@ Partial Public Class pole
                 If ToolStripButton7.Checked And dg1.Item(0, i).Value <> Nothing Then graph.DrawString("#" & dg1.Item(0, i).Value.ToString, drawFont1, System.Drawing.Brushes.Black, ris_x1, ris_y1 - 15)
                 If ToolStripButton8.Checked And dg1.Item(1, i).Value <> Nothing Then graph.DrawString(dg1.Item(1, i).Value.ToString & "т", drawFont1, System.Drawing.Brushes.Black, ris_x1, ris_y1 - 25)
             End If
+            drawBrush.Dispose()
 
         Next
 
         ' Without a colour field there are no grid cells to outline, so drawing stops here.
-        If i_ris = 0 Then Exit Sub 'Цветная подложка
+        If i_ris = 0 Then GoTo 5 'Цветная подложка
 
         Pen2.Width = 1
         Pen2.Color = Color.Black
@@ -1895,6 +1915,7 @@ Partial Public Class pole
         pic1.Image = bit
 
 5:
+        graph.Dispose()
         On Error GoTo 0
 
     End Sub
