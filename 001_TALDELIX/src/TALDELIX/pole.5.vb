@@ -95,11 +95,11 @@ Partial Public Class pole
         End If
 
         ' From here on the messages are warnings only; the calculation goes on.
-        If Val(Combo22.Text) > 0 And Val(_Text1_2.Text) - Val(Combo22.Text) / 2 < 10 Then
+        If Val(Combo22.Text) > 0 And Val(_Text1_2.Text) - Val(Combo22.Text) / 2 < 20 Then
             MsgBox("Внимание! Верхняя сетка. Нарушено требование СП29.13330.2011 Приложение Ж, пункт Ж.1.4. Толщина защитного слоя бетона в железобетонных подстилающих слоях должна составлять не менее 20мм.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Исходные данные")
         End If
 
-        If Val(Combo33.Text) > 0 And Val(_Text1_3.Text) - Val(Combo33.Text) / 2 < 10 Then
+        If Val(Combo33.Text) > 0 And Val(_Text1_3.Text) - Val(Combo33.Text) / 2 < 20 Then
             MsgBox("Внимание! Нижняя сетка. Нарушено требование СП29.13330.2011 Приложение Ж, пункт Ж.1.4. Толщина защитного слоя бетона в железобетонных подстилающих слоях должна составлять не менее 20мм.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Исходные данные")
         End If
 
@@ -737,7 +737,7 @@ Partial Public Class pole
         Dim k6, k7, k9 As Short
         Dim sx_, sy_ As Single
 
-        b_nmas_not_0 = False
+        b_nmas_not_0 = True
         ' This sums the slab cell area in m2, which is later used to average the load.
         n_podstil_G_srednee = 0
         ' In this second pass, each slab cell collects the effect of every other cell that carries
@@ -1040,8 +1040,8 @@ Partial Public Class pole
                         nmas(k1, k2, 1) = nmas(k1, k2, 1) + Mmax * nmas(k6, k7, 3) * 0.001
                         nmas(k1, k2, 5) = nmas(k1, k2, 5) + Mmax * nmas(k6, k7, 7) * 0.001
 
-                        ' This is set at the first unfilled-area contribution and never cleared,
-                        ' so that cell and every later one take part in the extremes below.
+                        ' This is already set before the pass and never cleared, so every slab
+                        ' cell takes part in the extremes below.
                         b_nmas_not_0 = True
 
                         If ToolStripDropDownButton1.SelectedIndex = 0 Then
@@ -1071,7 +1071,7 @@ Partial Public Class pole
 
                                     sy_ = Math.Abs(s2j - Val(dg2(2, k9).Value)) - Val(dg2(5, k9).Value) / 2 - Mmax / 2
                                     zn = -sy_ / 1000
-                                    zn = ((-zn) < 1.2 * l) = True
+                                    If ((-zn) < 1.2 * l) = True Then zn = 1 Else zn = 0
                                     If MOpr > zn Then MOpr = zn
                                 End If
                             Next
@@ -1162,7 +1162,7 @@ Partial Public Class pole
         l0 = 0
         For k1 = 0 To dg1.RowCount - 2
             ' Val reads only the part of a load text before "|".
-            l0 = l0 + Val(dg1(1, k1).Value)
+            l0 = l0 + Val(Replace(dg1(1, k1).Value, ",", "."))
         Next k1
 
         ' This is the total of load column 1 divided by the slab area, plus 2.4*h with h in
