@@ -364,7 +364,7 @@ err_:
 
         If dg1.Visible = True Then
             ' The last row cannot be deleted, since RowCount - 2 is the highest index allowed.
-            If dg1.CurrentRow.Index = 0 Or dg1.CurrentRow.Index <= dg1.RowCount - 2 Then
+            If (dg1.CurrentRow.Index = 0 Or dg1.CurrentRow.Index <= dg1.RowCount - 2) And Not dg1.CurrentRow.IsNewRow Then
                 otv = MsgBox("Удалить текущую строку ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Таблица")
                 If otv = 7 Then Exit Sub
                 dg1.Rows.Remove(dg1.CurrentRow)
@@ -372,7 +372,7 @@ err_:
         End If
 
         If dg2.Visible = True Then
-            If dg2.CurrentRow.Index = 0 Or dg2.CurrentRow.Index <= dg2.RowCount - 2 Then
+            If (dg2.CurrentRow.Index = 0 Or dg2.CurrentRow.Index <= dg2.RowCount - 2) And Not dg2.CurrentRow.IsNewRow Then
                 otv = MsgBox("Удалить текущую строку ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Таблица")
                 If otv = 7 Then Exit Sub
                 dg2.Rows.Remove(dg2.CurrentRow)
