@@ -446,9 +446,10 @@ L4:
 		Dim s_xx As String
 		
 		' i_bizi blocks re-entry: the assignments to TextBox1.Text further down raise this event
-		' again, and the nested call must return at once. It is reset only at L0.
+		' again, and the nested call must return at once. It is reset on every way out.
 		If (i_bizi = 1) Then Exit Sub
 		i_bizi = 1
+		On Error GoTo L3
 		
 		i_ndm = 1
 
@@ -457,6 +458,7 @@ L4:
 		' A trailing "!" marks text this form wrote itself as a reply, so it is not parsed as
 		' input.
 		If LCase(VB.Right(s_xx, 1)) = "!" Then
+			i_bizi = 0
 			Exit Sub
 		End If
 		
@@ -587,6 +589,9 @@ L1:
 L2:
 		MsgBox("Не могу сохранить файл отчета с расчетом prod_sys$$$.rtf.", MsgBoxStyle.Critical, "Расчет на продавливание")
 		Resume L0
+L3:
+		i_bizi = 0
+		Err.Raise(Err.Number, Err.Source, Err.Description)
 
 	End Sub
 	Private Sub _cmdrasch_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cmdrasch_1.Click
