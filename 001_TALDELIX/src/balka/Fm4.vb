@@ -254,7 +254,11 @@ zad4:
             LG.DrawLine(pen1, Me.P1.ClientRectangle.Width / 2 - mx1 / 2 + ii, Me.P1.ClientRectangle.Height / 2 + my1 / 2, CInt(Me.P1.ClientRectangle.Width / 2 - mx1 / 2 + ii) - 10, CInt(Me.P1.ClientRectangle.Height / 2 + my1 / 2) + 10)
         Next ii
 aos5:
+        LF.Dispose()
+        LG.Dispose()
+        Dim oldImage As System.Drawing.Image = Me.P1.Image
         Me.P1.Image = image1
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Sub Text3_TextChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
