@@ -284,9 +284,12 @@ Partial Class balka
             ' &H302 is WM_PASTE. The rich-text box pastes the clipboard at the caret, with zero
             ' selection length, so nothing is replaced.
             SendMessage(Form3.R1.Handle.ToInt32, &H302, 0, 0)
+            On Error GoTo 3993
             My.Computer.Clipboard.Clear()
+            On Error GoTo 0
         End If
         If _Toolbar4_Button1.Checked = False Then
+            On Error GoTo 3993
             My.Computer.Clipboard.Clear()
             My.Computer.Clipboard.SetImage(Image6.Image)
             k_bufer = 0
@@ -297,6 +300,7 @@ Partial Class balka
                 k_bufer = k_bufer + 1
                 If k_bufer = 3 Then Call bufer()
             End While
+            On Error GoTo 0
             kyi = InStr(1, Form3.R1.Text, "Рисунок. Cечение")
             ' InStr is 1-based, so kyi - 2 is the 0-based index one character before the caption.
             ' The picture goes in ahead of the line break that leads into "Рисунок. Cечение".
@@ -637,9 +641,12 @@ Partial Class balka
             i = InStr(1, Form3.R1.Text, "схема:")
             Form3.R1.SelectionStart = i + 8 : Form3.R1.SelectionLength = 0
             SendMessage(Form3.R1.Handle.ToInt32, &H302, 0, 0)
+            On Error GoTo 3993
             My.Computer.Clipboard.Clear()
+            On Error GoTo 0
         End If
         If _Toolbar4_Button1.Checked = False Then
+            On Error GoTo 3993
             My.Computer.Clipboard.Clear()
             My.Computer.Clipboard.SetImage(Image6.Image)
             k_bufer = 0
@@ -648,6 +655,7 @@ Partial Class balka
                 k_bufer = k_bufer + 1
                 If k_bufer = 3 Then Call bufer()
             End While
+            On Error GoTo 0
             kyi = InStr(1, Form3.R1.Text, "Рисунок. Cечение")
             If kyi <> 0 Then Form3.R1.SelectionStart = kyi - 2 : Form3.R1.SelectionLength = 0
             If kyi <> 0 Then SendMessage(Form3.R1.Handle.ToInt32, &H302, 0, 0)
