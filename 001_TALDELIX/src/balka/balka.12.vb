@@ -243,9 +243,8 @@ Partial Friend Class balka
             'going over the proxy
             Using web__1 As New System.Net.WebClient()
                 If b_proxy = True Then
-                    ' Val returns a Double. A port above 32767 overflows Int16 and raises the
-                    ' error handled above.
-                    Dim portProxy As Int16 = Val(s_proxy_port)
+                    ' Val returns a Double, which is converted here to an Integer port number.
+                    Dim portProxy As Integer = Val(s_proxy_port)
                     Dim proxy As New System.Net.WebProxy(s_proxy_adress, portProxy)
                     proxy.BypassProxyOnLocal = False
                     proxy.UseDefaultCredentials = False
@@ -292,8 +291,8 @@ Partial Friend Class balka
         On Error GoTo 4
         ' Str puts a leading space before positive numbers, which is why the comparisons below
         ' include it.
-        Dim pr_sx As String = Str(Screen.PrimaryScreen.Bounds.Width \ VB6.TwipsPerPixelX)
-        Dim pr_sy As String = Str(Screen.PrimaryScreen.Bounds.Height \ VB6.TwipsPerPixelY)
+        Dim pr_sx As String = Str(Screen.PrimaryScreen.Bounds.Width)
+        Dim pr_sy As String = Str(Screen.PrimaryScreen.Bounds.Height)
         ' Because of And, the size is applied unless the width is " 800" or the height is " 600".
         If pr_sx <> " 800" And pr_sy <> " 600" Then
             Me.Height = 710
