@@ -191,7 +191,7 @@ canotloadkey: : b_admin = True : GoTo endload
         ' before rounding. With width 300, Text1(20) = 3 and 4 bars: 240/3 = 80.
         If Val(s) > 1 Then nfl = ((shp2 - 20 * Val(Text1(20).Text)) / ((Val(s) - 1))) + 0.01 : shp.Text = Format(nfl, "0") + " - Шаг нижней арматуры,мм (0-произвольно)"
         If Val(s) > 1 Then
-            aa = InStr(1, shp.Text, ",", CompareMethod.Text) : If aa > 0 Then shp.Text = Strings.Left(shp.Text, aa - 1) + "." + Strings.Right(shp.Text, Len(shp.Text) - aa)
+            aa = InStr(1, Strings.Left(shp.Text, InStr(1, shp.Text, " ")), ",", CompareMethod.Text) : If aa > 0 Then shp.Text = Strings.Left(shp.Text, aa - 1) + "." + Strings.Right(shp.Text, Len(shp.Text) - aa)
             ' This checks how many bars fit at the rounded step: Fix((30 − 6)/80·10 + 1.01) = 4,
             ' which matches the count. Too few shrinks the step by 1; too many grows it by 1.
             aa = Val(Format(Fix((shp2 / 10 - 2 * Val(Text1(20).Text)) / Val(Format(nfl, "0")) * 10 + 1.01), "0"))
@@ -221,7 +221,7 @@ norasc2:
         If _Toolbar4_Button1.Checked Then shp2 = Val(Text1(1).Text) * 1000 Else dvut() : shp2 = jb_ * 10
         If Val(s) > 1 Then nfl = ((shp2 - 20 * Val(Text1(25).Text)) / ((Val(s) - 1))) + 0.01 : shp1.Text = Format(nfl, "0") + " - Шаг верхней арматуры,мм (0-произвольно)"
         If Val(s) > 1 Then
-            aa = InStr(1, shp1.Text, ",", CompareMethod.Text) : If aa > 0 Then shp1.Text = Strings.Left(shp1.Text, aa - 1) + "." + Strings.Right(shp1.Text, Len(shp1.Text) - aa)
+            aa = InStr(1, Strings.Left(shp1.Text, InStr(1, shp1.Text, " ")), ",", CompareMethod.Text) : If aa > 0 Then shp1.Text = Strings.Left(shp1.Text, aa - 1) + "." + Strings.Right(shp1.Text, Len(shp1.Text) - aa)
             aa = Val(Format(Fix((shp2 / 10 - 2 * Val(Text1(25).Text)) / Val(Format(nfl, "0")) * 10 + 1.01), "0"))
             If aa < Val(s) Then shp1.Text = Format(nfl - 1, "0") + " - Шаг верхней арматуры,мм (0-произвольно)"
             If aa > Val(s) Then shp1.Text = Format(nfl + 1, "0") + " - Шаг верхней арматуры,мм (0-произвольно)"
