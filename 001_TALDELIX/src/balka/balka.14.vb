@@ -48,6 +48,7 @@ Partial Friend Class balka
 		If i > 0 Then
 			knjz = VB.Left(knjz, i - 1) & "." & VB.Right(knjz, Len(knjz) - i)
 		End If
+		If Val(knjz) = 0 Then Exit Sub
 		kur.Text = knjz & " - Коэффициент условий работы (yb)"
 		For j = 1 To 16
 			sys9 = sys8
