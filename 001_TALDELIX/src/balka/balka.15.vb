@@ -50,8 +50,13 @@ Partial Friend Class balka
 		' the next index, so this block always yields 21 lines.
 		On Error GoTo L5
 		Dim j As Short
+		Dim txt As String
 		For j = 0 To 20
-			WriteLine(1, Text1(j).Text)
+			On Error GoTo L5
+			txt = ""
+			txt = Text1(j).Text
+			On Error GoTo L2
+			WriteLine(1, txt)
 		Next j
 
 		On Error GoTo L2
@@ -761,8 +766,7 @@ L3:
 L4:
 258:	MsgBox("Ошибка сохранения файла - нет доступа к носителю.", MsgBoxStyle.Critical, "Сохранение данных")
 		Resume L1
-L5:		WriteLine(1, "")
-		Resume Next
+L5:		Resume Next
 
     End Sub
 
