@@ -228,7 +228,7 @@ Reprivq:
             If aa > 0 Then ss = Strings.Left(ss, aa - 1) & "." & Strings.Right(ss, Len(ss) - aa)
             ' Only a negative start is rejected here. A start equal to or beyond the Text1(2)
             ' value is caught by the checks below.
-            If Val(ss) < 0 And Option7.Item(6).Checked Then
+            If Val(ss) < 0 Then
                 MsgBox("Привязка должна иметь положительное или нулевое значение!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Неверное значение")
             Else
                 If Combo6.SelectedIndex = 0 Then
@@ -255,6 +255,7 @@ Reprivq:
             GoTo Reprivq
 dalseq:
             MS6.Text = ss
+            polz = ss
             MS6.CellBackColor = System.Drawing.Color.White
 Reprivq1:
             MS6.Col = 3
