@@ -217,12 +217,14 @@ m011:
                 ' Unchecking raises CheckedChanged again with Checked False, and the test above
                 ' ignores that call.
                 Option3(Index).Checked = False
+                Exit Sub
 
             End If
             If efrf.Checked And Frame2.Text = "Армирование (поперечка)" Then
                 sys9 = sys8
                 MsgBox("В режиме подбора поперечной арматуры диаметр стержней расчетом выбирает программа ", MsgBoxStyle.Exclamation, "Диаметр арматуры")
                 Option3(Index).Checked = False
+                Exit Sub
 
             End If
             If Frame2.Text = "Армирование (нижняя)" Then kchr = Index
