@@ -465,9 +465,9 @@ Partial Friend Class balka
 		Dim my1 As Short
 		my1 = F4.P1.ClientRectangle.Height
 		' A zero length or grid step draws no grid and also prevents division by zero below.
-		If qlob = 0 Then Exit Sub
+		If qlob = 0 Then g.Dispose() : Exit Sub
 
-		If Val(shf55) = 0 Then Exit Sub
+		If Val(shf55) = 0 Then g.Dispose() : Exit Sub
 		pen1.Width = 1
 		pen1.Color = Color.Black
 		pen1.DashStyle = Drawing2D.DashStyle.Dot
@@ -497,6 +497,7 @@ Partial Friend Class balka
 		
 		' pen1 is shared, so the solid style is restored for later drawing.
 		pen1.DashStyle = Drawing2D.DashStyle.Solid
+		g.Dispose()
 		
 	End Sub
 	
