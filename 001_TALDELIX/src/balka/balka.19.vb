@@ -20,11 +20,11 @@ Partial Friend Class balka
         ' Text2's back colour picks the layer. &HFFC0C0 reads shp1, ksst and KCHS, and &HC0C0FF
         ' reads shp, krst and KCHR. A value of -1 means no diameter is chosen.
         If System.Drawing.ColorTranslator.ToOle(Text2.BackColor) = &HFFC0C0 Then
-            If KCHS = -1 Then MsgBox("Укажите диаметр арматуры и шаг !", MsgBoxStyle.Exclamation, "Расчет эквивалентного армирования") : Exit Sub
+            If KCHS = -1 Or VB.Val(shp1.Text) = 0 Then MsgBox("Укажите диаметр арматуры и шаг !", MsgBoxStyle.Exclamation, "Расчет эквивалентного армирования") : Exit Sub
             f = KCHS : h = VB.Val(shp1.Text) : b = VB.Val(ksst.Text)
         End If
         If System.Drawing.ColorTranslator.ToOle(Text2.BackColor) = &HC0C0FF Then
-            If KCHR = -1 Then MsgBox("Укажите диаметр арматуры и шаг !", MsgBoxStyle.Exclamation, "Расчет эквивалентного армирования") : Exit Sub
+            If KCHR = -1 Or VB.Val(shp.Text) = 0 Then MsgBox("Укажите диаметр арматуры и шаг !", MsgBoxStyle.Exclamation, "Расчет эквивалентного армирования") : Exit Sub
             h = VB.Val(shp.Text) : f = KCHR : b = VB.Val(krst.Text)
         End If
 
