@@ -196,9 +196,9 @@ metka1:
             If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие q <= Rbt*b/6/0.64 = " & Format(qrbt * qb / 6 / 0.64 * 100, "0.0") & "кг/м" & vbCrLf
             If q <= qrbt * qb / 6 / 0.64 Then
                 If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Условие выполняется" & vbCrLf
-                ' And binds tighter than Or, so kfw = 9960 forces C = 2.4*h0 regardless of span
-                ' and Combo1(1). The span in Text1(2) is in metres; *100 gives cm.
-                If Val(Text1(2).Text) * 100 >= 2.4 * qh0 And Combo1(1).Visible = False Or kfw = 9960 Then
+                ' kfw = 9960 or a visible Combo1(1) forces C = 2.4*h0 regardless of span. The span
+                ' in Text1(2) is in metres; *100 gives cm.
+                If Val(Text1(2).Text) * 100 >= 2.4 * qh0 Or Combo1(1).Visible = True Or kfw = 9960 Then
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Принимаем С = 2.4*h0 = " & Format(2.4 * qh0 * 10, "0") & "мм" & vbCrLf
                     c = 2.4 * qh0
                 End If
@@ -259,9 +259,8 @@ metka1:
             If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие q <= Rbt*b/6 = " & Format(qrbt * qb / 6 * 100, "0.0") & "кг/м" & vbCrLf
             If q <= qrbt * qb / 6 Then
                 If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Условие выполняется" & vbCrLf
-                ' And binds tighter than Or, so kfw = 9960 forces C = 3*h0 regardless of span and
-                ' Combo1(1).
-                If Val(Text1(2).Text) * 100 >= 3 * qh0 And Combo1(1).Visible = False Or kfw = 9960 Then
+                ' kfw = 9960 or a visible Combo1(1) forces C = 3*h0 regardless of span.
+                If Val(Text1(2).Text) * 100 >= 3 * qh0 Or Combo1(1).Visible = True Or kfw = 9960 Then
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Принимаем С = 3*h0 = " & Format(3 * qh0 * 10, "0") & "мм" & vbCrLf
                     c = 3 * qh0
                 End If
