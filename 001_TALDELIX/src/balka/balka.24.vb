@@ -260,6 +260,9 @@ fff1:
 
                 If Not Combo1(1).Visible And lrpodsdp = 0 Then Call rasch_prolet_Click(rasch_prolet, New System.EventArgs())
 
+                If lrpodsdp = 1 Then mxras()
+                If lrpodsdp = 2 Then myras()
+
             Else
 
 m1:
