@@ -28,10 +28,20 @@ Partial Class balka
         ' The bitmap takes the box's current size and is only shown once drawing has finished.
         Dim bit2 As New Bitmap(p2.Width, p2.Height)
         myGraphics = Graphics.FromImage(bit2)
-        If ist28 = 1 Then Exit Sub 'ключ для устранения наезда на лоток tb5 при слишком больших размерах нагрузок
+        If ist28 = 1 Then 'ключ для устранения наезда на лоток tb5 при слишком больших размерах нагрузок
+            myGraphics.Dispose()
+            bit2.Dispose()
+            font1.Dispose()
+            Exit Sub
+        End If
         qlobb()
         ' qlob is the divisor of the scale below, so a zero total length has to stop drawing here.
-        If kzagru = 1 Or qlob = 0 Then Exit Sub
+        If kzagru = 1 Or qlob = 0 Then
+            myGraphics.Dispose()
+            bit2.Dispose()
+            font1.Dispose()
+            Exit Sub
+        End If
         ' Any runtime error from here on jumps to Metkaq. The bitmap reaches p2 only after the
         ' last loop, so a failed drawing never shows a half-drawn picture.
         On Error GoTo Metkaq
@@ -512,7 +522,7 @@ i555:
                     pen1.Color = Color.Black
                     pen1.Color = Color.Black
 
-                    If xplr = 30 + jn * qsc Then myGraphics.DrawString("t = " & Format(Val(st13(8, j)), "0.0#"), font1, Brushes.Black, CSng((30 + jn * qsc + (t1 - jn) * qsc - (30 + jn * qsc)) / 3 + 30 + jn * qsc), CSng(xpls - 77))
+                    If xplr = CShort(30 + jn * qsc) Then myGraphics.DrawString("t = " & Format(Val(st13(8, j)), "0.0#"), font1, Brushes.Black, CSng((30 + jn * qsc + (t1 - jn) * qsc - (30 + jn * qsc)) / 3 + 30 + jn * qsc), CSng(xpls - 77))
 
                 Next
             End If
@@ -784,7 +794,7 @@ Metka11:
                 ' midpoint.
                 For xplr = 30 + jn * qscx To 30 + jn * qscx + (t1 - jn) / 2 * qscx Step 8
                     If qrtqsv >= qxk Then
-                        myGraphics.DrawLine(pen1, xplr, xpls - 30, xplr, CInt(xpls - (30 + 20 * syi - (xplr - 30 + jn * qscx) / (t1 - jn) * 2 / qscx * (20 * syi - 20 * qi * syi))))
+                        myGraphics.DrawLine(pen1, xplr, xpls - 30, xplr, CInt(xpls - (30 + 20 * syi - (xplr - 30 - jn * qscx) / (t1 - jn) * 2 / qscx * (20 * syi - 20 * qi * syi))))
                     End If
                     If qrtqsv < qxk Then
                         myGraphics.DrawLine(pen1, xplr, xpls - 30, xplr, CInt(xpls - (30 + 20 * qi * syi + (xplr - 30 - jn * qscx) / (t1 - jn) / qscx * 2 * (20 * syi - 20 * qi * syi))))
@@ -855,7 +865,7 @@ Metka11:
                 If qp_ >= qxk Then
                     myGraphics.DrawLine(pen1, CInt(qxp - (t1 - jn) * qscx / 2), CInt(qyp + 20 * syi * qi - 20 * syi * qi * qp), CInt(qxp - (t1 - jn) * qscx / 2), CInt(qyp + 20 * syi * qi - 20 * syi * qi * qp + 20 * qsc * syi))
                 Else
-                    myGraphics.DrawLine(pen1, qxp, qyp, qxp, CInt(qyp + 20 * syi - 20 * syi * qp + 20 * syi * qp))
+                    myGraphics.DrawLine(pen1, CInt(qxp - (t1 - jn) * qscx / 2), CInt(qyp + 20 * syi - 20 * syi * qp), CInt(qxp - (t1 - jn) * qscx / 2), CInt(qyp + 20 * syi - 20 * syi * qp + 20 * syi * qp))
                 End If
 
                 For xplr = 30 + t1 * qscx To 30 + jn * qscx + (t1 - jn) / 2 * qscx Step -8
@@ -869,10 +879,10 @@ Metka11:
 
                 For xplr = 30 + jn * qscx + (t1 - jn) / 2 * qscx To 30 + jn * qscx Step -8
                     If qp_ >= qxk Then
-                        myGraphics.DrawLine(pen1, xplr, xpls - 30, xplr, CInt(xpls - (30 + 20 * syi * qi - (30 + t1 * qscx / 2 - xplr) / (t1 - jn) / qscx * 2 * (20 * syi * qi - 20 * qi * syi * qp))))
+                        myGraphics.DrawLine(pen1, xplr, xpls - 30, xplr, CInt(xpls - (30 + 20 * syi * qi - (30 + (jn + t1) * qscx / 2 - xplr) / (t1 - jn) / qscx * 2 * (20 * syi * qi - 20 * qi * syi * qp))))
                     End If
                     If qp_ < qxk Then
-                        myGraphics.DrawLine(pen1, xplr, xpls - 30, xplr, CInt(xpls - (30 + 20 * syi - (30 + t1 * qscx / 2 - xplr) / (t1 - jn) / qscx * 2 * (20 * syi - 20 * syi * qp))))
+                        myGraphics.DrawLine(pen1, xplr, xpls - 30, xplr, CInt(xpls - (30 + 20 * syi - (30 + (jn + t1) * qscx / 2 - xplr) / (t1 - jn) / qscx * 2 * (20 * syi - 20 * syi * qp))))
                     End If
                 Next
                 If qxk > 0 Then
@@ -901,10 +911,17 @@ Metka22:
         ' Error trapping ends before the bitmap is handed to p2, so only a complete drawing is
         ' shown.
         On Error GoTo 0
+        myGraphics.Dispose()
+        font1.Dispose()
+        Dim oldImage As Image = p2.Image
         p2.Image = bit2
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         Exit Sub
 Metkaq:
         On Error GoTo 0
+        myGraphics.Dispose()
+        bit2.Dispose()
+        font1.Dispose()
         ' p2.Image is left as it was on failure.
         MsgBox("Ошибка отрисовки схемы, нагрузок.", MsgBoxStyle.Critical, "Сообщение")
     End Sub
