@@ -22,7 +22,7 @@ Partial Class balka
         Dim qxxxx As Double
         Dim qqqxxx, qqqxxx0 As Double
         qlobb()
-        If kzagru = 1 Or qlob = 0 Then Exit Sub
+        If kzagru = 1 Or qlob = 0 Then font1.Dispose() : Exit Sub
         If kmlr = 1 Then GoTo metkam
         qxxxx = qtranst
         ' Single-value mode. The shear at x = qmtrans_tt is written back into qmtrans_tt at the
@@ -147,7 +147,7 @@ RecPro1:
                     MS4.Col = 1
                     qprip = Val(MS4.Text)
                     If isq = 30 And itrpro <> 6 Then qrmaxtt1 = qprip + qrmaxtt1
-                    If isq = 30 And itrpro = 6 And qqrty0 = qpril Then qrmaxtt1 = qprip + qrmaxtt1
+                    If isq = 30 And itrpro = 6 And qqrty0 = 0 Then qrmaxtt1 = qprip + qrmaxtt1
                     If isq = iwidth - 30 And qqrty0 = qpril And itrpro <> 6 Then qrmaxtt2 = qprip + qrmaxtt2
                     If isq = iwidth - 30 And itrpro = 6 Then qrmaxtt2 = qprip + qrmaxtt2
                     qrtx = (isq - 30) * qsc
@@ -191,6 +191,7 @@ RecPro1:
                         Dim myBrush As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0))
                         myBrush.Color = System.Drawing.ColorTranslator.FromOle(&H8000)
                         Graf5.FillEllipse(myBrush, CInt(q - ktid / 2), CInt(t2 / 2 + qrtq * qyymax - ktid / 2), CShort(ktid), CShort(ktid))
+                        myBrush.Dispose()
                         If isq = 30 Then
                             jh = CInt(q) : ja = CInt(t2 / 2 + qrtq * qyymax)
                             Graf5.DrawLine(pen1, CInt(q), CInt(t2 / 2), jh, ja)
@@ -259,7 +260,7 @@ RecPro1:
             If j = 4 Then qqmave = qrtq : isq = isq + 1
             If j = 5 Then isq = isq + 1
             If j = 6 Then isq = isq + 1
-            If j = 6 Then qqmaxe = qrtq : isq = isq + 1
+            If j = 6 Then qqmaxe = qrtq
             If j = 7 Then isq = isq + 1
             If j = 3 Then
                 qtranst1 = qrtq : isq = isq + 1
@@ -403,6 +404,7 @@ m:
             ' sample.
             If (isq + kmas * qxx / Val(Text1(2).Text)) > (iwidth - 30) And (isq <> iwidth - 30) Then isq = iwidth - 30 : kpp = kpp + 1 : GoTo 1
         Next isq
+        MS4.Col = ic1 : MS4.Row = jc1
         ' On the first run qyymax is -1, so this is a sizing pass. The peak |shear| qyy fills the
         ' half height less 25 px. For example, t2 = 400 and qyy = 50 give 3.5 px per unit. With
         ' ipodp = 0 the run repeats from RecDyn to draw.
@@ -440,6 +442,7 @@ m:
         Me.p5.Image = img5
 metkam:
 metkatr:
+        font1.Dispose()
     End Sub
 End Class
 End Namespace
