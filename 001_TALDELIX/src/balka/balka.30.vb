@@ -49,6 +49,8 @@ Partial Friend Class balka
                 End If
 
             Next
+            MS1.Row = kk
+            MS1.Col = ll
 
             ' The message comes before zapoms1 and the Command9 call, and it shows once however
             ' many rows failed.
@@ -112,6 +114,8 @@ Partial Friend Class balka
                 End If
 
             Next
+            MS6.Row = kk
+            MS6.Col = ll
 
             If kmlr = 1 Then
                 MsgBox("Ошибки в привязках участков с распределенной нагрузкой!", MsgBoxStyle.Exclamation, "Нагрузки")
@@ -142,6 +146,8 @@ Partial Friend Class balka
                 End If
 
             Next
+            MS5.Row = kk
+            MS5.Col = ll
 
             If kmlr = 1 Then
                 MsgBox("Ошибки в привязках сосредоточенного изгибающего момент !", MsgBoxStyle.Exclamation, "Нагрузки")
@@ -173,6 +179,8 @@ Partial Friend Class balka
             End If
 
         Next
+        MS4.Row = kk
+        MS4.Col = ll
 
         If kmlr = 1 Then
             MsgBox("Ошибки в привязках сосредоточенного крутящего момента !", MsgBoxStyle.Exclamation, "Нагрузки")
