@@ -1013,7 +1013,7 @@ l4:
                             If Ch3.Checked = True And Ch4.Checked = True Or irisq = 2 Then
                                 qrtq05 = qpril / 2
                                 MS3.Col = 0
-                                MS3.Row = iy
+                                MS3.Row = iy + MS1.Rows - 2 + MS5.Rows - 2
                                 MS3.Text = "P[q]" & Str(iy)
                                 MS3.Col = 1
 
@@ -1424,7 +1424,7 @@ l4:
                             If Ch3.Checked = True And Ch4.Checked = True Or irisq = 2 Then
                                 qrtq05 = 0
                                 MS3.Col = 0
-                                MS3.Row = iy
+                                MS3.Row = iy + MS1.Rows - 2 + MS5.Rows - 2
                                 MS3.Text = "P[q]" & Str(iy)
                                 MS3.Col = 1
 
@@ -1807,6 +1807,7 @@ l4:
                                 Dim solidbrush4 As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0))
                                 solidbrush4.Color = System.Drawing.ColorTranslator.FromOle(&HC00000)
                                 Graf4.FillEllipse(solidbrush4, CInt(p3z - ktid / 2), CInt(p3z1 - ktid / 2), ktid, ktid)
+                                solidbrush4.Dispose()
 
                             End If
 
@@ -2253,10 +2254,11 @@ l4:
                             q1 = (qrmax(itrpro, 1) + q1) / (Math.Abs(qrmax(itrpro, 1)) + Math.Abs(qrmax(itrpro, 2))) * qpril
                             If ((isq + kmas * qrtx5z / Val(Text1(2).Text) - 30) * qsc > q1 And ((isq - 30) * qsc < q1)) _
                                Or (isq = Fix(q1 / qsc + 30)) Then
-                                isq = Fix(q1 / qsc + 30)
-                                If isq > ynr - 30 Or isq < 30 Then
+                                imz = Fix(q1 / qsc + 30)
+                                If imz > ynr - 30 Or imz < 30 Then
                                     GoTo 10
                                 End If
+                                isq = imz
                                 qrtx1 = q1
                                 qzzp = 333
                                 GoTo 4
@@ -2311,7 +2313,7 @@ l4:
                     q1 = (isq + kmas * qrtx5z / Val(Text1(2).Text) - 30) * qsc
                     q11 = qpril - 0.5774 * qpril
                     q2 = (isq - 30) * qsc
-                    q3 = Fix(qpril - 0.5774 * qpril / qsc + 30)
+                    q3 = Fix((qpril - 0.5774 * qpril) / qsc + 30)
                     If (q1 > q11 And q2 < q11) Or isq = q3 Then
                         isq = Fix((qpril - 0.5774 * qpril) / qsc + 30)
                         qrtx1 = qpril - 0.5774 * qpril
@@ -2364,7 +2366,7 @@ l4:
                     q11 = qpril - 0.548 * qpril
                     q2 = (isq - 30) * qsc
 
-                    q3 = Fix(qpril - 0.548 * qpril / qsc + 30)
+                    q3 = Fix((qpril - 0.548 * qpril) / qsc + 30)
                     If (q1 > q11 And q2 < q11) Or isq = q3 Then
                         isq = Fix((qpril - 0.548 * qpril) / qsc + 30)
                         qrtx1 = qpril - 0.548 * qpril
