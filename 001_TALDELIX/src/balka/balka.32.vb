@@ -332,7 +332,7 @@ Partial Class balka
                 a = 0
                 qmaxleftall = qprip * qpril * a / 4 * (1 - 4 / 3 * a ^ 2 / qpril ^ 2) - 5 / 96 * qprip * qpril ^ 2 + qmaxleftall
                 a = qpril
-                qmaxrightall = qprip * qpril * a / 4 * (1 - 4 / 3 * a ^ 2 / qpril ^ 2) - 5 / 96 * qprip * qpril ^ 2 + qmaxrightall
+                qmaxrightall = qprip * qpril * (qpril - a) / 4 * (1 - 4 / 3 * (qpril - a) ^ 2 / qpril ^ 2) - 5 / 96 * qprip * qpril ^ 2 + qmaxrightall
             End If
             If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
@@ -341,7 +341,7 @@ Partial Class balka
                 a = 0
                 qmaxleft = qprip * qpril * a / 4 * (1 - 4 / 3 * a ^ 2 / qpril ^ 2) - 5 / 96 * qprip * qpril ^ 2 + qmaxleft
                 a = qpril
-                qmaxright = qprip * qpril * a / 4 * (1 - 4 / 3 * a ^ 2 / qpril ^ 2) - 5 / 96 * qprip * qpril ^ 2 + qmaxright
+                qmaxright = qprip * qpril * (qpril - a) / 4 * (1 - 4 / 3 * (qpril - a) ^ 2 / qpril ^ 2) - 5 / 96 * qprip * qpril ^ 2 + qmaxright
             End If
 
         End If
