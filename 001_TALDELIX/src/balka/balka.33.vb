@@ -209,6 +209,7 @@ ww:
             Dim bmp5 As Bitmap = New Bitmap(imgWidth, imgHeight)
             Dim gr5 As Graphics = Graphics.FromImage(bmp5)
             gr5.DrawImage(p3.Image, New Rectangle(0, 0, imgWidth, imgHeight), New Rectangle(0, 0, imgWidth, imgHeight), GraphicsUnit.Pixel)
+            gr5.Dispose()
             My.Computer.Clipboard.SetImage(bmp5)
             k_bufer = 0
             Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage = False
@@ -221,6 +222,7 @@ ww:
             Form3.R1.SelectionLength = 0
             hwnd = Form3.R1.Handle
             Call SendMessage(hwnd.ToInt32, WM_PASTE, 0, 0)
+            bmp5.Dispose()
             My.Computer.Clipboard.Clear()
             imgWidth = p4.ClientRectangle.Width
             imgHeight = p4.ClientRectangle.Height
@@ -228,6 +230,7 @@ ww:
             Dim bmp10 As Bitmap = New Bitmap(imgWidth, imgHeight)
             Dim gr10 As Graphics = Graphics.FromImage(bmp10)
             gr10.DrawImage(p4.Image, New Rectangle(0, 0, imgWidth, imgHeight), New Rectangle(0, 0, imgWidth, imgHeight), GraphicsUnit.Pixel)
+            gr10.Dispose()
             My.Computer.Clipboard.SetImage(bmp10)
             k_bufer = 0
             Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage = False
@@ -240,6 +243,7 @@ ww:
             Form3.R1.SelectionLength = 0
             hwnd = Form3.R1.Handle
             Call SendMessage(hwnd.ToInt32, WM_PASTE, 0, 0)
+            bmp10.Dispose()
 
             ' Same test as the torsion caption above, so the search below finds it.
             If Val(Text1(11).Text) <> 0 Or MS4.Rows > 2 Then
@@ -252,6 +256,7 @@ ww:
                 Dim bmp11 As Bitmap = New Bitmap(imgWidth, imgHeight)
                 Dim gr11 As Graphics = Graphics.FromImage(bmp11)
                 gr11.DrawImage(p5.Image, New Rectangle(0, 0, imgWidth, imgHeight), New Rectangle(0, 0, imgWidth, imgHeight), GraphicsUnit.Pixel)
+                gr11.Dispose()
                 My.Computer.Clipboard.SetImage(bmp11)
                 k_bufer = 0
                 Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage = False
@@ -264,6 +269,7 @@ ww:
                 Form3.R1.SelectionLength = 0
                 hwnd = Form3.R1.Handle
                 Call SendMessage(hwnd.ToInt32, WM_PASTE, 0, 0)
+                bmp11.Dispose()
             End If
             ' Ch3 is cleared before p2, p3 and p4 are copied again for the short-term figures; the
             ' all-loads copies above were taken with Ch3 set.
@@ -290,6 +296,7 @@ ww:
                 Dim bmp7 As Bitmap = New Bitmap(imgWidth, imgHeight)
                 Dim gr7 As Graphics = Graphics.FromImage(bmp7)
                 gr7.DrawImage(p3.Image, New Rectangle(0, 0, imgWidth, imgHeight), New Rectangle(0, 0, imgWidth, imgHeight), GraphicsUnit.Pixel)
+                gr7.Dispose()
                 My.Computer.Clipboard.SetImage(bmp7)
                 k_bufer = 0
                 Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage = False
@@ -302,6 +309,7 @@ ww:
                 Form3.R1.SelectionLength = 0
                 hwnd = Form3.R1.Handle
                 Call SendMessage(hwnd.ToInt32, WM_PASTE, 0, 0)
+                bmp7.Dispose()
                 My.Computer.Clipboard.Clear()
                 imgWidth = p4.ClientRectangle.Width
                 imgHeight = p4.ClientRectangle.Height
@@ -309,6 +317,7 @@ ww:
                 Dim bmp8 As Bitmap = New Bitmap(imgWidth, imgHeight)
                 Dim gr8 As Graphics = Graphics.FromImage(bmp8)
                 gr8.DrawImage(p4.Image, New Rectangle(0, 0, imgWidth, imgHeight), New Rectangle(0, 0, imgWidth, imgHeight), GraphicsUnit.Pixel)
+                gr8.Dispose()
                 My.Computer.Clipboard.SetImage(bmp8)
                 k_bufer = 0
                 Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage = False
@@ -321,6 +330,7 @@ ww:
                 Form3.R1.SelectionLength = 0
                 hwnd = Form3.R1.Handle
                 Call SendMessage(hwnd.ToInt32, WM_PASTE, 0, 0)
+                bmp8.Dispose()
             Else
                 ' No short-term pictures, so the three short-term captions are removed. Only the
                 ' caption text goes; the line breaks around it stay.
@@ -611,6 +621,7 @@ ww:
         Dim bmp1 As Bitmap = New Bitmap(imgWidth, imgHeight)
         Dim gr1 As Graphics = Graphics.FromImage(bmp1)
         gr1.DrawImage(p3.Image, New Rectangle(0, 0, imgWidth, imgHeight), New Rectangle(0, 0, imgWidth, imgHeight), GraphicsUnit.Pixel)
+        gr1.Dispose()
         My.Computer.Clipboard.SetImage(bmp1)
         k_bufer = 0
         Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage = False
@@ -623,6 +634,7 @@ ww:
         Form3.R1.SelectionLength = 0
         hwnd = Form3.R1.Handle
         Call SendMessage(hwnd.ToInt32, WM_PASTE, 0, 0)
+        bmp1.Dispose()
         My.Computer.Clipboard.Clear()
         imgWidth = p4.ClientRectangle.Width
         imgHeight = p4.ClientRectangle.Height
@@ -630,6 +642,7 @@ ww:
         Dim bmp2 As Bitmap = New Bitmap(imgWidth, imgHeight)
         Dim gr2 As Graphics = Graphics.FromImage(bmp2)
         gr2.DrawImage(p4.Image, New Rectangle(0, 0, imgWidth, imgHeight), New Rectangle(0, 0, imgWidth, imgHeight), GraphicsUnit.Pixel)
+        gr2.Dispose()
         My.Computer.Clipboard.SetImage(bmp2)
         k_bufer = 0
         Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage = False
@@ -642,6 +655,7 @@ ww:
         Form3.R1.SelectionLength = 0
         hwnd = Form3.R1.Handle
         Call SendMessage(hwnd.ToInt32, WM_PASTE, 0, 0)
+        bmp2.Dispose()
 
         If Val(Text1(11).Text) <> 0 Or MS4.Rows > 2 Then
             My.Computer.Clipboard.Clear()
@@ -651,6 +665,7 @@ ww:
             Dim bmp3 As Bitmap = New Bitmap(imgWidth, imgHeight)
             Dim gr3 As Graphics = Graphics.FromImage(bmp3)
             gr3.DrawImage(p5.Image, New Rectangle(0, 0, imgWidth, imgHeight), New Rectangle(0, 0, imgWidth, imgHeight), GraphicsUnit.Pixel)
+            gr3.Dispose()
             My.Computer.Clipboard.SetImage(bmp3)
             k_bufer = 0
             Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage = False
@@ -663,6 +678,7 @@ ww:
             Form3.R1.SelectionLength = 0
             hwnd = Form3.R1.Handle
             Call SendMessage(hwnd.ToInt32, WM_PASTE, 0, 0)
+            bmp3.Dispose()
         End If
         If qrmmaxcrc3 <> 0 Then
             Ch3.Checked = False
@@ -687,6 +703,7 @@ ww:
             Dim bmp4 As Bitmap = New Bitmap(imgWidth, imgHeight)
             Dim gr4 As Graphics = Graphics.FromImage(bmp4)
             gr4.DrawImage(p3.Image, New Rectangle(0, 0, imgWidth, imgHeight), New Rectangle(0, 0, imgWidth, imgHeight), GraphicsUnit.Pixel)
+            gr4.Dispose()
             My.Computer.Clipboard.SetImage(bmp4)
             k_bufer = 0
             Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage = False
@@ -699,6 +716,7 @@ ww:
             Form3.R1.SelectionLength = 0
             hwnd = Form3.R1.Handle
             Call SendMessage(hwnd.ToInt32, WM_PASTE, 0, 0)
+            bmp4.Dispose()
             My.Computer.Clipboard.Clear()
             imgWidth = p4.ClientRectangle.Width
             imgHeight = p4.ClientRectangle.Height
@@ -706,6 +724,7 @@ ww:
             Dim bmp6 As Bitmap = New Bitmap(imgWidth, imgHeight)
             Dim gr6 As Graphics = Graphics.FromImage(bmp6)
             gr6.DrawImage(p4.Image, New Rectangle(0, 0, imgWidth, imgHeight), New Rectangle(0, 0, imgWidth, imgHeight), GraphicsUnit.Pixel)
+            gr6.Dispose()
             My.Computer.Clipboard.SetImage(bmp6)
             k_bufer = 0
             Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage = False
@@ -718,6 +737,7 @@ ww:
             Form3.R1.SelectionLength = 0
             hwnd = Form3.R1.Handle
             Call SendMessage(hwnd.ToInt32, WM_PASTE, 0, 0)
+            bmp6.Dispose()
         Else
             ipos = InStr(1, Form3.R1.Text, "Рисунок. Схема (кратковременные нагрузки)", vbBinaryCompare)
             If ipos > 0 Then
