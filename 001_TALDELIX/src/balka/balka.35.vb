@@ -86,7 +86,7 @@ Partial Friend Class balka
             redss()
 
 
-            ' This handler is armed only in this branch. A clipboard failure shows a message, and
+            ' This handler is armed in both branches. A clipboard failure shows a message, and
             ' Resume Next then carries on with the line after the one that failed.
             On Error GoTo L1
             If lrpodsdp < 3 Then
@@ -209,6 +209,7 @@ Partial Friend Class balka
             If mn_progib(0).Checked = True Then Form3.R1.Text = Form3.R1.Text & Chr(13) & Chr(10) & sprogib
             redss()
 
+            On Error GoTo L1
             If lrpodsdp < 3 Then
                 My.Computer.Clipboard.Clear()
                 My.Computer.Clipboard.SetImage(Fm4.P1.Image)               ' Занесение в буфер формы с преобразованным рисунком
