@@ -81,11 +81,11 @@ CICL2:
         Next lll
 
         ' kprr is moved to the closing mark inside the loop so the next search starts after it.
-        ' The loop ends once no opening mark remains.
+        ' The loop ends once no opening mark, or no closing mark after it, remains.
         For kprr = 1 To Len(Form3.R1.Text)
             k1 = InStr(kprr, Form3.R1.Text, "[", CompareMethod.Text)
-            k6 = InStr(kprr, Form3.R1.Text, "]", CompareMethod.Text)
-            If k1 = 0 Then
+            k6 = InStr(k1 + 1, Form3.R1.Text, "]", CompareMethod.Text)
+            If k1 = 0 Or k6 = 0 Then
                 Exit For
             End If
             Form3.R1.SelectionStart = k1 - 1
@@ -119,7 +119,7 @@ CICL2:
                 Exit For
             End If
             Form3.R1.SelectionStart = k1 - 1
-            Form3.R1.SelectionLength = k6 - k1 + 3
+            Form3.R1.SelectionLength = k6 - k1 + 2
             ' OLE colours are stored as BGR, so &HC00000 is a dark blue.
             Form3.R1.SelectionColor = System.Drawing.ColorTranslator.FromOle(&HC00000)
             Form3.R1.SelectionFont = VB6.FontChangeBold(Form3.R1.SelectionFont, True)
@@ -317,8 +317,8 @@ CICL2:
         If kcom = 6 Then Form3.R1.SaveFile(stempdir_ & "sysmynpl.rrr")
         Exit Sub
 pppppp:
-        On Error GoTo 0
         MsgBox("Не могу сохранить расчет армирования ! " & Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Расчет армирования " & ssoob)
+        On Error GoTo 0
 
     End Sub
 
@@ -335,8 +335,8 @@ pppppp:
         If kwall = 5 Then Form3.R1.SaveFile(stempdir_ & "sys$$$s5.rrr")
         Exit Sub
 pppppo:
-        On Error GoTo 0
         MsgBox("Не могу сохранить расчет армирования ! " & Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Расчет армирования " & ssoob)
+        On Error GoTo 0
 
     End Sub
 
