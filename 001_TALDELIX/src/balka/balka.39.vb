@@ -174,14 +174,14 @@ Partial Class balka
             If ktra = 0 Then D = Val(Text20.Text) * qb * qh ^ 3 * (0.0125 / fl / (0.3 + glog) + 0.175 * fny * ((qh0 - Val(Text1(25).Text)) / qh) ^ 2)
             If ktra = 1 Then D = Val(Text20.Text) * qb * qh ^ 3 * 0.0125 / fl / (0.3 + glog)
             If ikonvnec = 0 And ktra = 0 Then Form3.R1.Text = Form3.R1.Text & "D = Eb*b*h*h*h*(0.0125/fl/(0.3+бе)+0.175*ma*(h0-a')/h*(h0-a')/h) = " & Format(D, "0") & "кг*см2" & vbCrLf
-            If ikonvnec = 1 And ktra = 0 Then Form3.R1.Text = Form3.R1.Text & "D = Eb*b*h*h*h*0.0125/fl/(0.3+бе) = " & Format(D, "0") & "кг*см2" & vbCrLf
+            If ikonvnec = 0 And ktra = 1 Then Form3.R1.Text = Form3.R1.Text & "D = Eb*b*h*h*h*0.0125/fl/(0.3+бе) = " & Format(D, "0") & "кг*см2" & vbCrLf
             ' The constant is pi squared.
             Ntm = 9.86960439738358 * D / l0 ^ 2
             If ikonvnec = 0 Then Form3.R1.Text = Form3.R1.Text & "Условная критическая сила (формула 8.15):" & vbCrLf
             If ikonvnec = 0 Then Form3.R1.Text = Form3.R1.Text & "Ncr = Pi*Pi*D/L0/L0 = " & Format(Ntm, "0") & "кг" & vbCrLf
             If ikonvnec = 0 Then Text5.Text = Text5.Text & "Ncr = " & Format(Ntm, "0") & "кг" & vbCrLf
-            ' This stop applies only when ikonvnec = 0, and qsvon = N/Ncr.
-            If Ntm < qdsvn And ikonvnec = 0 Then
+            ' This stop applies in every mode when N >= Ncr, and qsvon = N/Ncr.
+            If Ntm <= qdsvn Then
                 If Ntm > 0 Then qsvon = qdsvn / Ntm
                 If ikonvnec = 0 Then Form3.R1.Text = Form3.R1.Text & "N > Ncr - необходимо увеличить размеры сечения !" & vbCrLf
                 If ikonvnec = 0 Then Text5.Text = Text5.Text & "N > Ncr - необходимо увеличить размеры сечения !" & vbCrLf
@@ -191,7 +191,7 @@ Partial Class balka
             ' N/Ncr = 0.2 gives nv = 1.25.
             qsvnvnh = 1 / (1 - qdsvn / Ntm)
             If ikonvnec = 0 Then Form3.R1.Text = Form3.R1.Text & "nv = nh = 1/(1-N/Ncr) = " & Format(qsvnvnh, "0.0####") & vbCrLf
-            If ikonvnec = 0 Then Text5.Text = Text5.Text & "nv = nh = " & Format(qsvnvnh, "0") & vbCrLf
+            If ikonvnec = 0 Then Text5.Text = Text5.Text & "nv = nh = " & Format(qsvnvnh, "0.0####") & vbCrLf
             fm = qm * qsvnvnh
             If ikonvnec = 0 Then Form3.R1.Text = Form3.R1.Text & "Значение расчетного момента с учетом коэффициентов nv и nh:" & vbCrLf
             If ikonvnec = 0 Then Form3.R1.Text = Form3.R1.Text & "Mr = M*nv = " & Format(fm, "0") & "кг*см" & vbCrLf
@@ -296,7 +296,6 @@ m3333:
                 If ikonvnec = 0 And ktra = 0 Then Form3.R1.Text = Form3.R1.Text & "Высота сжатой зоны (формула 8.12):" & vbCrLf
                 If ikonvnec = 0 And ktra = 1 Then Form3.R1.Text = Form3.R1.Text & "Высота сжатой зоны (формула 6.10 СП 295.1325800.2017):" & vbCrLf
                 as_sv = (qdsvn + Val(Combo2.Text) * qlt) / qrb / qb
-                If ikonvnec = 0 Then Form3.R1.Text = Form3.R1.Text & "х = (N+Rs*As)/Rb/b = " & Format(as_sv, "0.0#") & "см" & vbCrLf
                 If ikonvnec = 0 Then Form3.R1.Text = Form3.R1.Text & "х = (N+Rs*As)/Rb/b = " & Format(as_sv, "0.0#") & "см" & vbCrLf
                 If ikonvnec = 0 Then Text5.Text = Text5.Text & "Высота сжатой зоны х = " & Format(as_sv, "0.0#") & "см" & vbCrLf
                 If ikonvnec = 0 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие Er < x/h0 = " & Format(as_sv / qh0, "0.0#") & vbCrLf
