@@ -49,7 +49,7 @@ Partial Friend Class balka
                 For j = 1 To MS1.Rows - 2
                     MS1.Row = j : MS1.Col = 1 : nlin(j) = MS1.Text
                     MS1.Col = 2 : clin(j) = MS1.Text
-                    MS1.Col = 2 : vsh1(j) = MS1.Text
+                    MS1.Col = 3 : vsh1(j) = MS1.Text
                     ' Both parts are zero-padded so that text order follows number order. For
                     ' example, position 2.5 in row 3 gives "00000002.500000 000003". The
                     ' row-number suffix keeps rows with equal positions in their old order.
@@ -61,7 +61,7 @@ Partial Friend Class balka
                     MS1.Row = j + 1
                     MS1.Col = 1 : MS1.Text = nlin(i)
                     MS1.Col = 2 : MS1.Text = clin(i)
-                    MS1.Col = 2 : MS1.Text = vsh1(i)
+                    MS1.Col = 3 : MS1.Text = vsh1(i)
                 Next
                 k = k + 1
             Loop Until k > 12
@@ -90,7 +90,7 @@ Partial Friend Class balka
             ktipr = ktipr1
             If chsta = 0 Then : Ch3.Checked = False : Else : Ch3.Checked = True : End If
             If chstd = 0 Then : Ch4.Checked = False : Else : Ch4.Checked = True : End If
-            If InStr(Text5.Text, "не удалось подобрать") > 1 Then : Text5.BackColor = Drawing.Color.Red : End If
+            If InStr(Text5.Text, "не удалось подобрать") > 0 Then : Text5.BackColor = Drawing.Color.Red : End If
 
         Else ' если все консоли включены
             i = 0
@@ -107,7 +107,7 @@ Partial Friend Class balka
                 For j = 1 To formq.MS1(k).Rows - 2
                     formq.MS1(k).Row = j : formq.MS1(k).Col = 1 : nlin(j) = formq.MS1(k).Text
                     formq.MS1(k).Col = 2 : clin(j) = formq.MS1(k).Text
-                    formq.MS1(k).Col = 2 : vsh1(j) = formq.MS1(k).Text
+                    formq.MS1(k).Col = 3 : vsh1(j) = formq.MS1(k).Text
                     formq.ComboBox1.Items.Add(Format(Val(clin(j)), "00000000.000000") & " " & Format(j, "000000"))
                 Next j
                 For j = 0 To formq.ComboBox1.Items.Count - 1
@@ -115,7 +115,7 @@ Partial Friend Class balka
                     formq.MS1(k).Row = j + 1
                     formq.MS1(k).Col = 1 : formq.MS1(k).Text = nlin(i)
                     formq.MS1(k).Col = 2 : formq.MS1(k).Text = clin(i)
-                    formq.MS1(k).Col = 2 : formq.MS1(k).Text = vsh1(i)
+                    formq.MS1(k).Col = 3 : formq.MS1(k).Text = vsh1(i)
                 Next
                 k = k + 1
             Loop Until k > 12
@@ -177,7 +177,7 @@ Partial Friend Class balka
         Option7(k).Enabled = False Then : GoTo fin
                 End If
 
-                qrmax1 = qrmaxi(k, 1) : qrmax2 = qrmaxi(k, 2) : qrmaxv1 = qrmaxi(k, 5) : qrmaxn1 = qrmaxi(k, 5) : qrmaxv2 = qrmaxi(k, 7) : qrmaxn2 = qrmaxi(k, 8) : qrmaxvh1 = qrmaxi(k, 9) : qrmaxnh1 = qrmaxi(k, 10) : qrmaxvh2 = qrmaxi(k, 11) : qrmaxnh2 = qrmaxi(k, 12) : qrmaxvhh1 = qrmaxi(k, 13) : qrmaxnhh1 = qrmaxi(k, 14) : qrmaxvhh2 = qrmaxi(k, 15) : qrmaxnhh2 = qrmaxi(k, 16) : qrmaxvhhh1 = qrmaxi(k, 17) : qrmaxnhhh1 = qrmaxi(k, 18) : qrmaxvhhh2 = qrmaxi(k, 19) : qrmaxnhhh2 = qrmaxi(k, 20)
+                qrmax1 = qrmaxi(k, 1) : qrmax2 = qrmaxi(k, 2) : qrmaxv1 = qrmaxi(k, 5) : qrmaxn1 = qrmaxi(k, 6) : qrmaxv2 = qrmaxi(k, 7) : qrmaxn2 = qrmaxi(k, 8) : qrmaxvh1 = qrmaxi(k, 9) : qrmaxnh1 = qrmaxi(k, 10) : qrmaxvh2 = qrmaxi(k, 11) : qrmaxnh2 = qrmaxi(k, 12) : qrmaxvhh1 = qrmaxi(k, 13) : qrmaxnhh1 = qrmaxi(k, 14) : qrmaxvhh2 = qrmaxi(k, 15) : qrmaxnhh2 = qrmaxi(k, 16) : qrmaxvhhh1 = qrmaxi(k, 17) : qrmaxnhhh1 = qrmaxi(k, 18) : qrmaxvhhh2 = qrmaxi(k, 19) : qrmaxnhhh2 = qrmaxi(k, 20)
                 qrmmax1 = qrmmaxi(k, 1) : qrmmax2 = qrmmaxi(k, 2) : qrmmax3 = qrmmaxi(k, 3) : qrmmax4 = qrmmaxi(k, 4) : qrmmaxcrc1 = qrmmaxi(k, 5) : qrmmaxcrc2 = qrmmaxi(k, 6) : qrmmaxcrc1_ = qrmmaxi(k, 11) : qrmmaxcrc2_ = qrmmaxi(k, 12)
                 ' The result is the absolute difference. For example, qrmmaxi(k, 5) = 3 and
                 ' qrmmaxi(k, 11) = 5 give 2.
@@ -298,7 +298,7 @@ fin:
 
 
         qrmaxi(itrpro, 5) = qrmaxv1
-        qrmaxi(itrpro, 5) = qrmaxn1
+        qrmaxi(itrpro, 6) = qrmaxn1
         qrmaxi(itrpro, 7) = qrmaxv2
         qrmaxi(itrpro, 8) = qrmaxn2
         qrmaxi(itrpro, 9) = qrmaxvh1
