@@ -187,11 +187,11 @@ Partial Friend Class balka
         End If
         ' Each later check overwrites both Text1(26) and qhh1. This keeps qhh1 paired with the
         ' value shown: qrmaxv1 and qrmaxn1 use Text1(20), while qrmaxv2 and qrmaxn2 use Text1(25).
-        If Math.Abs(qrmaxn1) >= Val(Text1(26).Text) And qrmaxn1 <= 0 Then
+        If Math.Abs(qrmaxn1) * 1000 >= Val(Text1(26).Text) And qrmaxn1 <= 0 Then
             Text1(26).Text = Format(Math.Abs(qrmaxn1) * 1000, "0")
             qhh1 = Val(Text1(0).Text) - Val(Text1(20).Text) / 100
         End If
-        If Math.Abs(qrmaxn2) >= Val(Text1(26).Text) Then
+        If Math.Abs(qrmaxn2) * 1000 >= Val(Text1(26).Text) Then
             Text1(26).Text = Format(Math.Abs(qrmaxn2) * 1000, "0")
             qhh1 = Val(Text1(0).Text) - Val(Text1(25).Text) / 100
         End If
