@@ -415,7 +415,7 @@ Partial Class balka
         If File.Exists(stempdir_ & "astra_bl_end") = True Then
             Timer166.Enabled = False
             Form5.TextBox1.Text = "end"
-
+            Exit Sub
         End If
         Timer166.Enabled = True
     End Sub
