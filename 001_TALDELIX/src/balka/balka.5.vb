@@ -114,6 +114,7 @@ Partial Friend Class balka
         ' Output mode truncates the previous report. The file is opened once, after S1 is
         ' calculated, and all six meshes write through this same handle.
         FileOpen(6, stempdir_ & "1.rmo", OpenMode.Output)
+        On Error GoTo 5
         s_protokol = "Старт записи " & stempdir_ & "1.rmo"
         Call protokol()
         If Val(tk) <> 0 Then
@@ -190,9 +191,10 @@ Partial Friend Class balka
         Text1.Item(27).Text = Format(((Val(sqw) * 100 - Val(k6)) * 3), "0") & "/" & k16
         Input(5, sqw) : Text1.Item(1).Text = sqw 'Расстояние между ростверками
         ssoob = "Сетка S3"
-        ' This field is consumed to keep the following reads aligned. S3 does not apply it to pra,
-        ' so pra keeps the caption from S2.
+        ' This field is the reinforcement percentage for S3 and is applied to pra.
         Input(5, sqw)
+        m_pr63.Checked = False
+        pra.Enabled = True : pra.Text = sqw & " Процент армирования (0-не учитывать)"
         shp.Text = "0 Шаг продольной арматуры,мм (0-произвольно)"
         Input(5, sqw) : shp.Text = sqw & " Шаг продольной арматуры,мм (0-произвольно)"
         If Val(tk) <> 0 Then  'если не заданы тройные квадратные скобочки то макрос не делает их
@@ -331,8 +333,8 @@ Partial Friend Class balka
         Text5.Text = ""
         s_protokol = "Расчет сетки С6 выполнен"
         Call protokol()
-        FileClose(2)
-        FileClose(1)
+        FileClose(6)
+        FileClose(5)
 
         s_protokol = "Завершение записи " & stempdir_ & "1.rmo"
         Call protokol()
@@ -345,7 +347,7 @@ Partial Friend Class balka
 5:
         End
 6:      MsgBox("Не могу удалить предыдущий отчет", MsgBoxStyle.Critical, "Расчет армирования ростверка")
-        ' The message is shown for any error after the report was opened, and execution continues
+        ' The message is shown for an error while the report is being opened, and execution continues
         ' at the statement after the one that failed.
         Resume Next
     End Sub
