@@ -148,7 +148,9 @@ Partial Class balka
 4845:
         ' Output mode truncates any earlier 1.rmo. Each S1 and S2 record is 10 lines ending with
         ' qsvon. S3–S5 records are 9 lines without it, and the reader must expect this.
+        On Error GoTo 6
         FileOpen(6, stempdir_ & "1.rmo", OpenMode.Output)
+        On Error GoTo 0
         If Val(st11) <> 1 Then WriteLine(6, Text3.Text) Else WriteLine(6, "none")
         WriteLine(6, Text4.Text) : WriteLine(6, Text5.Text)
         WriteLine(6, Text8(1).Text) : WriteLine(6, Text8(0).Text)
@@ -448,7 +450,7 @@ Partial Class balka
 6:
         Dim ks1 As Short
         ks1 = MsgBox("Не могу удалить предыдущий отчет", vbCritical, "Расчет армирования ростверка")
-        Resume Next
+        Resume 5
         '-----------------------------------------------------
 
     End Sub
