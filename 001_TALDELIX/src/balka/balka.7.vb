@@ -31,6 +31,8 @@ Partial Class balka
         Timer8.Enabled = False
 
         ' File 5 stays open for the whole routine, and every read takes the next field in order.
+        FileClose(6)
+        FileClose(5)
         FileOpen(5, stempdir_ & "1.rms", OpenMode.Input) 'Файл результатов
         izgib = 0
 
