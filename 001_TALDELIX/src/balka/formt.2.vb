@@ -66,18 +66,20 @@ vhod:
 		
 		bmp = New System.Drawing.Bitmap(P1.Width, P1.Height)
 		graph = System.Drawing.Graphics.FromImage(bmp)
-		If FreeFile = 2 Then Exit Sub
+		If FreeFile = 2 Then graph.Dispose() : bmp.Dispose() : Exit Sub
 		graph.Clear(System.Drawing.Color.White)
 		maxx = Val(Text5.Text)
 		' The transverse bar count in Text5 may be at most twice the bottom count and at most
 		' twice the top count. Example: 3 bottom and 4 top bars allow up to 6.
 		If maxx > Val(Text1.Text) * 2 Or maxx > Val(Text2.Text) * 2 Then
 			MsgBox("Превышено МАХ допустимое количество поперечных стержней при заданном количестве продольных стержней!", MsgBoxStyle.Critical, "Сообщение")
+			graph.Dispose()
+			bmp.Dispose()
 			Exit Sub
 		End If
 		' Each row needs at least two bars, because the bar spacing below divides by the count
 		' minus one.
-		If Val(Text1.Text) <= 1 Or Val(Text2.Text) <= 1 Then Exit Sub
+		If Val(Text1.Text) <= 1 Or Val(Text2.Text) <= 1 Then graph.Dispose() : bmp.Dispose() : Exit Sub
 		' max1 is the largest of the three diameters. Stirrup legs and the outline are offset from
 		' bar centres by half of it.
 		max1 = Val(Combo1.Text)
@@ -171,7 +173,7 @@ vhod:
 					maxx = maxx - 1
 				End If
 			End If
-			xx = xx + (Val(balka.Text1.Item(1).Text) * 1000 - 2 * Val(balka.Text1.Item(25).Text) * 10) / (Val(Text2.Text) - 1) * m3
+			xx = xx + (Val(balka.Text1.Item(1).Text) * 1000 - 2 * Val(balka.Text1.Item(20).Text) * 10) / (Val(Text2.Text) - 1) * m3
 		Next i1
 		yy = ymin1 + (ymax1 - Val(balka.Text1.Item(25).Text) * 10) * m3
 		' Text6 side bars per face are spaced in Text6+1 equal gaps upward from the bottom bar
@@ -195,7 +197,10 @@ vhod:
 		a1 = 2 * (xmax1 - Val(balka.Text1.Item(20).Text) * 10 + max1 / 2) * m3
 		a2 = 2 * (ymax1 - Val(balka.Text1.Item(25).Text) * 10 + max1 / 2) * m3
 		graph.DrawRectangle(pen1, xx, yy, a1, a2)
+		graph.Dispose()
+		Dim oldImage As System.Drawing.Image = P1.Image
 		P1.Image = bmp
+		If oldImage IsNot Nothing Then oldImage.Dispose()
 
 	End Sub
 
@@ -423,7 +428,7 @@ vhod:
 
             If i1 = 0 Then Exit For
             Form3.R1.SelectionStart = i1 - 1
-            Form3.R1.SelectionLength = nn - i1 + 3
+            Form3.R1.SelectionLength = nn - i1 + 2
             Form3.R1.SelectionColor = System.Drawing.ColorTranslator.FromOle(&HC000C0)
             Form3.R1.SelectionFont = VB6.FontChangeBold(Form3.R1.SelectionFont, True)
 
