@@ -21,12 +21,9 @@ Partial Friend Class formt
         redss()
         Dim l As Short
         Dim lb As Integer
+        On Error GoTo err_handler
         If Check6.CheckState = System.Windows.Forms.CheckState.Checked Then
         Else
-            ' The error handler is set only in this branch, so a clipboard failure in the P1 paste
-            ' with Check6 checked is not caught here.
-            On Error GoTo err_handler
-
             ' Clearing first means ContainsImage in the retry loop can only see the image set
             ' here.
             My.Computer.Clipboard.Clear()
