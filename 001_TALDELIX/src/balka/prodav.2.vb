@@ -222,19 +222,19 @@ goo:
 		End If
 		' Corner: a limit is built in the same way from B, h and B1.
 		If Option1.Item(2).Checked And Val(Text1.Item(22).Text) / 2 <= Val(Text1.Item(1).Text) Then
-			If Check3.CheckState = System.Windows.Forms.CheckState.Checked And Val(Text9.Text) > (Val(Text1.Item(24).Text) + Val(Text1.Item(22).Text)) * 1000 / 4 Then
+			If Check3.CheckState = System.Windows.Forms.CheckState.Checked And Val(Text7.Text) > (Val(Text1.Item(24).Text) + Val(Text1.Item(22).Text)) * 1000 / 4 Then
 				ierrp = 1
 				If ipod_p = 1 Then Exit Sub
-				MsgBox("Внимание! Превышен МАХ допустимый шаг (a) арматуры - более (B+h)/4.", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "Исходные данные")
+				MsgBox("Внимание! Превышен МАХ допустимый шаг (b) арматуры - более (B+h)/4.", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "Исходные данные")
 				kerri = 1
 				Exit Sub
 			End If
 		End If
 		If Option1.Item(2).Checked And Val(Text1.Item(22).Text) / 2 > Val(Text1.Item(1).Text) Then
-			If Check3.CheckState = System.Windows.Forms.CheckState.Checked And Val(Text9.Text) > (Val(Text1.Item(24).Text) + Val(Text1.Item(22).Text) / 2 + Val(Text1.Item(1).Text)) * 1000 / 4 Then
+			If Check3.CheckState = System.Windows.Forms.CheckState.Checked And Val(Text7.Text) > (Val(Text1.Item(24).Text) + Val(Text1.Item(22).Text) / 2 + Val(Text1.Item(1).Text)) * 1000 / 4 Then
 				ierrp = 1
 				If ipod_p = 1 Then Exit Sub
-				MsgBox("Внимание! Превышен МАХ допустимый шаг (a) арматуры - более (B+h/2+B1)/4.", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "Исходные данные")
+				MsgBox("Внимание! Превышен МАХ допустимый шаг (b) арматуры - более (B+h/2+B1)/4.", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "Исходные данные")
 				kerri = 1
 				Exit Sub
 			End If
@@ -361,7 +361,7 @@ goo:
 			i3 = InStr(i2 + 1, R1.Text, ">>", CompareMethod.Text)
 			If i2 = 0 Then Exit For
             R1.SelectionStart = i2 - 1
-			R1.SelectionLength = (i3 - i2) + 3
+			R1.SelectionLength = (i3 - i2) + 2
             R1.SelectionColor = System.Drawing.ColorTranslator.FromOle(&HC000C0)
 			R1.SelectionFont = VB6.FontChangeBold(R1.SelectionFont, True)
 			i = i3
