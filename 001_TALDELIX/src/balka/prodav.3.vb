@@ -74,7 +74,7 @@ mashz = 1000
 If Math.Abs(Val(f_otv.Text2.Text)) - Val(f_otv.Text4.Text) / 2 > Val(Text1(24).Text) / 2 * 1000 Then
 GoTo mm777b
 ElseIf Math.Abs(Val(f_otv.Text2.Text)) - Val(f_otv.Text4.Text) / 2 > 0 Then
-xxx1 = P3.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * mashz / 2 + Math.Abs(Val(f_otv.Text1.Text)) / 1000 * qsc
+xxx1 = P3.ClientRectangle.Width / 2 + Val(f_otv.Text3.Text) / 1000 * mashz / 2 + Math.Abs(Val(f_otv.Text1.Text)) / 1000 * mashz
 yyy1 = P3.ClientRectangle.Height / 2 + Val(f_otv.Text4.Text) / 1000 * mashz / 2 - Math.Abs(Val(f_otv.Text2.Text)) / 1000 * mashz
 Graf23.DrawLine(pen1, CSng(P3.ClientRectangle.Width / 2), CSng(P3.ClientRectangle.Height / 2), xxx1, yyy1)
 End If
@@ -203,8 +203,8 @@ Else
 
 If hd < Val(Text1(22).Text) / 2 * 1000 + Val(Text1(24).Text) / 2 * 1000 Then
 sxema = sxema - hd + (Val(Text1(22).Text) / 2 * 1000 + Val(Text1(24).Text) / 2 * 1000)
-If dyyy2 >= 0 Then sxema = sxema + hf0 + (Val(Text1(22).Text) / 2 * 1000 + Val(Text1(23).Text) / 2 * 1000)
-If dyyy2 < 0 Then sxema = sxema - hf0 + (Val(Text1(22).Text) / 2 * 1000 + Val(Text1(23).Text) / 2 * 1000)
+If dyyy1 >= 0 Then sxema = sxema + hf0 + (Val(Text1(22).Text) / 2 * 1000 + Val(Text1(23).Text) / 2 * 1000)
+If dyyy1 < 0 Then sxema = sxema - hf0 + (Val(Text1(22).Text) / 2 * 1000 + Val(Text1(23).Text) / 2 * 1000)
 End If
 If hd >= Val(Text1(22).Text) / 2 * 1000 + Val(Text1(24).Text) / 2 * 1000 Then
 sxema = sxema + Math.Abs(hf0 * Sign(dyyy1) - hf * Sign(dyyy2))
