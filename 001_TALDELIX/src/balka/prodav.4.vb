@@ -133,6 +133,7 @@ pr_1142:
             Text3.BackColor = System.Drawing.ColorTranslator.FromOle(65535)
             If qui < 0.9 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(65280)
             If qui > 1.0! Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            qui = qun / (qurbt * quh0 * qul)
             ' The open contour is still checked after this. Its results overwrite Text3, and Text2
             ' ends up with the larger of the two unreinforced ratios.
             GoTo pr_1121
