@@ -349,9 +349,11 @@ L2:
             Else
                 ' With Check5 checked, the contour is a circle of radius Text1(23)/2 +
                 ' Text1(22)/2. It is compared with the distance from the axis to the nearest
-                ' corner of the opening.
+                ' point of the opening.
                 rx1 = Math.Abs(Val(f_otv.Text1.Text)) - Val(f_otv.Text3.Text) / 2
                 ry1 = Math.Abs(Val(f_otv.Text2.Text)) - Val(f_otv.Text4.Text) / 2
+                If rx1 < 0 Then rx1 = 0
+                If ry1 < 0 Then ry1 = 0
                 If icalu_ = 2 Then
                     If Math.Sqrt(Math.Abs(rx1) ^ 2 + Math.Abs(ry1) ^ 2) < Val(Text1(23).Text) / 2 * 1000 + Val(Text1(22).Text) * 1000 / 2 Then
                         MsgBox("Заданное отверстие совпадает или находится внутри контура продавливания за областью армирования. Проверка на продавливание за контуром армирования не будет произведена.", MsgBoxStyle.Exclamation, "Расчет")
@@ -420,7 +422,7 @@ L2:
         Dim inach As Short
         lal = TextBox1.Text
         ' A string ending in "!" is a written-back result, not a request, so it is not parsed.
-        If LCase(Microsoft.VisualBasic.Right(lal, 1)) = "!" Then Exit Sub
+        If LCase(Microsoft.VisualBasic.Right(lal, 1)) = "!" Then i_bizi = 0 : Exit Sub
         la = ""
         inach = 1
 L9:
