@@ -34,7 +34,7 @@ Partial Friend Class prodav
 		' re-run.
 		R1.Visible = False
 		' The loop stops at RowCount - 2, so the last grid row is never scanned; with no scanned
-		' rows the report shows K = 0 for row 0.
+		' rows the report shows K = 0 and no row is calculated again.
 		For i = 0 To pole.dg1.RowCount - 2
 			Text27.Text = pole.dg1(1, i).Value.ToString
 			If pole.dg1(4, i).Value.ToString = "Прямоугольная" Then
@@ -58,6 +58,11 @@ Partial Friend Class prodav
 				mmax = i
 			End If
 		Next i
+		If pole.dg1.RowCount < 2 Then
+			MsgBox("Максимальный коэффицент использования бетонного сечения при расчете на продавливание К = " & Format(mmin, "0.0##"), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Расчет на продавливание")
+			R1.Visible = True
+			Exit Sub
+		End If
 		MsgBox("Максимальный коэффицент использования бетонного сечения при расчете на продавливание К = " & Format(mmin, "0.0##") & ". Значение получено при расчете на нагрузку номер " & pole.dg1(0, mmax).Value.ToString, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Расчет на продавливание")
 		' The worst case is calculated again so that the form ends up showing its results rather
 		' than those of the last row.
