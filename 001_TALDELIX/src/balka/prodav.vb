@@ -177,6 +177,7 @@ sl2:
 
 		If Check5.CheckState = System.Windows.Forms.CheckState.Unchecked Then
 			Label3(19).Text = "Опора А,м :"
+			If Not Image1.Image Is Nothing Then Image1.Image.Dispose() : Image1.Image = Nothing
 			Image1.Image = System.Drawing.Bitmap.FromFile(sdir_ & "prod1.jpg")
 			Label3(20).Visible = True
 			Text1(24).Visible = True
@@ -184,6 +185,7 @@ sl2:
 			Text1(24).Visible = False
 			Label3(20).Visible = False
 			Label3(19).Text = "Опора D,м :"
+			If Not Image1.Image Is Nothing Then Image1.Image.Dispose() : Image1.Image = Nothing
 			Image1.Image = System.Drawing.Bitmap.FromFile(sdir_ & "prod1_1.jpg")
 		End If
 
