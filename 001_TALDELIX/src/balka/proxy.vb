@@ -50,6 +50,7 @@ L1:     '1
 
 L2:     '2
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Сохранение настроек прокси")
+        FileClose(1)
         b_proxy = False
         GoTo L0
     End Sub
