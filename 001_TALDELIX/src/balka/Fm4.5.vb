@@ -622,7 +622,7 @@ Partial Friend Class Fm4
 					v3 = (qlx / qly - i / 10) / n * ((bk(k + 1)) - (bk(k))) + (bk(k))
 					v4 = (qlx / qly - i / 10) / n * ((bd(k + 1)) - (bd(k))) + (bd(k))
 					ph = qr * qlx * qly
-					Text3(4).Text = VB6.Format(Val(Text3(4).Text) + v1 * (qr) * qlx ^ 2 * 100000, "0")
+					Text3(4).Text = VB6.Format(Val(Text3(4).Text) + v1 * (qr) * qly ^ 2 * 100000, "0")
 					Text3(5).Text = VB6.Format(Val(Text3(5).Text) + v2 * (qr) * qly ^ 2 * 100000, "0")
 					Text3(2).Text = VB6.Format(Val(Text3(2).Text) + v3 * (qr) * qly ^ 2 * 100000, "0")
 					' Text3(2) and Text3(3) both take the bk value v3.
@@ -673,7 +673,7 @@ Partial Friend Class Fm4
 					v3 = (qlx / qly - i / 10) / n * ((bk(k + 1)) - (bk(k))) + (bk(k))
 					v4 = (qlx / qly - i / 10) / n * ((bd(k + 1)) - (bd(k))) + (bd(k))
 					ph = qr * qlx * qly
-					Text3(4).Text = VB6.Format(Val(Text3(4).Text) + v1 * (qr) * qlx ^ 2 * 100000, "0")
+					Text3(4).Text = VB6.Format(Val(Text3(4).Text) + v1 * (qr) * qly ^ 2 * 100000, "0")
 					Text3(5).Text = VB6.Format(Val(Text3(5).Text) + v2 * (qr) * qly ^ 2 * 100000, "0")
 					Text3(2).Text = VB6.Format(Val(Text3(2).Text) + v3 * (qr) * qly ^ 2 * 100000, "0")
 					Text3(3).Text = VB6.Format(Val(Text3(3).Text) + v3 * (qr) * qly ^ 2 * 100000, "0")
