@@ -278,6 +278,7 @@ stop3:		gr.Dispose()
 				If pos > 0 Then
 					ss = VB.Left(ss, pos - 1) & "." & VB.Right(ss, Len(ss) - pos)
 					Text3(Index).Text = ss
+					Text3(Index).SelectionStart = pos
 				End If
 			End If
 			' These caps run whatever box changed, so an edit anywhere pulls an oversized slab
