@@ -287,6 +287,7 @@ aos5:
                 ' comma.
                 ss = Strings.Left(ss, nn - 1) & "." & Strings.Right(ss, Len(ss) - nn)
                 Text3.Item(Index).Text = ss
+                Text3.Item(Index).SelectionStart = nn
             End If
         End If
 
