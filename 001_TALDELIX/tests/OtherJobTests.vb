@@ -26,7 +26,9 @@ Public Class OtherJobTests
     ' Job 17 (menu Плита): a slab hinged on four sides, Lx = 3000, Ly = 2800 mm, q = 1 t/m2. At
     ' Lx/Ly = 1.0714 Ulitsky's table gives 0.03363 (MX) and 0.03904 (MY) of q*Lx*Ly = 8.4 t*m, so
     ' MX = 28248 and MY = 32796 kg*cm per metre; Qmax = q*Lx*Ly/(2*Lx + 2*Ly) = 724 kg. In demo
-    ' the reinforcement is refused; closing the form hands its inputs to balka.Text7.
+    ' the reinforcement is refused; closing the form hands its inputs to balka.Text7. Clamped on
+    ' three sides, one long side free, Ly = 2850: at Ly/Lx = 0.95 the table gives 0.00855 for MY,
+    ' of q*Lx^2 = 9 t*m, so MY = 7695 kg*cm per metre.
     <Fact>
     Public Sub SlabOnFourSidesGivesTheTableMoments()
         Said.Clear()
@@ -35,6 +37,11 @@ Public Class OtherJobTests
         Dim r = Ui(Function()
                        Dim f = My.MyProject.Forms.Fm4
                        f.Ch2.Checked = False
+                       f.Text3(10).Text = "0" : f.Text3(6).Text = "3000" : f.Text3(8).Text = "2850" : f.Text3(9).Text = "1"
+                       f.__Tb1_0_Button2.PerformClick() : f.__Tb1_1_Button3.PerformClick()
+                       f.__Tb1_2_Button2.PerformClick() : f.__Tb1_3_Button2.PerformClick()
+                       Dim my3 = f.Text3(5).Text
+                       f.Text3(8).Text = "2800"
                        f.__Tb1_0_Button1.PerformClick() : f.__Tb1_1_Button1.PerformClick()
                        f.__Tb1_2_Button1.PerformClick() : f.__Tb1_3_Button1.PerformClick()
                        f.Text3(10).Text = "0" : f.Text3(6).Text = "3000" : f.Text3(8).Text = "2800" : f.Text3(9).Text = "1"
@@ -42,9 +49,9 @@ Public Class OtherJobTests
                        f.Command1.PerformClick()
                        Dim up = f.Visible
                        f.Close()
-                       Return m.Concat({CStr(up), b.TextBox38.Text, b.Text7(6).Text, b.Text7(8).Text, CStr(b.Enabled)})
+                       Return m.Concat({CStr(up), b.TextBox38.Text, b.Text7(6).Text, b.Text7(8).Text, CStr(b.Enabled), my3})
                    End Function)
-        Assert.Equal({"28248", "32796", "724", "True", "", "3000", "2800", "True"}, r)
+        Assert.Equal({"28248", "32796", "724", "True", "", "3000", "2800", "True", "7695"}, r)
         Assert.Equal({"Расчет армирования плиты в деморежиме недоступен !"}, Said)
     End Sub
 
