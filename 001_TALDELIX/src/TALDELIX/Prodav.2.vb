@@ -860,11 +860,11 @@ Partial Class prodav
             Text2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF&)
             If ris < 0.9 Then Text2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
             If ris > 1 Then Text2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF&)
-            ris = rabs0
-            Text3.Text = VB6.Format(ris, "0.0##")
+            ris1 = rabs0
+            Text3.Text = VB6.Format(ris1, "0.0##")
             Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF&)
-            If ris < 0.9 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
-            If ris > 1 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF&)
+            If ris1 < 0.9 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
+            If ris1 > 1 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF&)
             GoTo 3033
 3037:
             R1.Text = R1.Text & "Выполняем проверку условия 8.93:" & ak
@@ -917,11 +917,11 @@ Partial Class prodav
                 Text2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF&)
                 If ris < 0.9 Then Text2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
                 If ris > 1 Then Text2.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF&)
-                ris = qun / (qurbt * quh0 * ur + fswult)
-                Text3.Text = VB6.Format(ris, "0.0##")
+                ris1 = qun / (qurbt * quh0 * ur + fswult)
+                Text3.Text = VB6.Format(ris1, "0.0##")
                 Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF&)
-                If ris < 0.9 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
-                If ris > 1 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF&)
+                If ris1 < 0.9 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
+                If ris1 > 1 Then Text3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF&)
             Else
                 If Command() = "" And (dsys44 <> 4 Or dsys77 <> 4 And Math.Abs(Minute(ttime) - Minute(TimeOfDay)) > 5) Then GoTo 30221
                 ' Condition 8.87 covers concrete alone, with ratio N/(Rbt*u*h).
