@@ -372,6 +372,8 @@ L4:
 				' если у опоры имеется выступ, то проверяем с учётом его размеров
 				d_x = Math.Abs(Val(f_otv.Text1.Text)) - (Val(f_otv.Text3.Text) / 2)
 				d_y = Math.Abs(Val(f_otv.Text2.Text)) - (Val(f_otv.Text4.Text) / 2)
+				If d_x < 0 Then d_x = 0
+				If d_y < 0 Then d_y = 0
 				
 				' проверяем попадает ли точка в центре отверстия внутрь контура
 				If icalu_ = 2 Then
