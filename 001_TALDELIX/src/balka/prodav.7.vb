@@ -411,6 +411,7 @@ L2:
         ' return at once.
         If i_bizi = 1 Then Exit Sub
         i_bizi = 1
+        On Error GoTo L3
         i_ndm = 1
         Dim c As Short
         Dim i As Short
@@ -520,6 +521,9 @@ L2:
         MsgBox("Не могу сохранить файл отчета с расчетом prod_sys$$$.rtf.", MsgBoxStyle.Critical, "Расчет на продавливание")
         ' Resuming at L8 clears i_bizi, so a failed save does not block later requests.
         Resume L8
+L3:
+        i_bizi = 0
+        Err.Raise(Err.Number, Err.Source, Err.Description)
     End Sub
 
 
