@@ -159,7 +159,9 @@ goo:
 		iprodt1 = 0
 		icontr = 0
 
-		If Val(Text9.Text) = 0 And Option4.Checked And Check3.CheckState = System.Windows.Forms.CheckState.Checked Then
+		If (Val(Text9.Text) <= 0 Or Val(Text7.Text) <= 0) And Check3.CheckState = System.Windows.Forms.CheckState.Checked Then
+			ierrp = 1
+			If ipod_p = 1 Then Exit Sub
 			MsgBox("Задайте шаг поперечной арматуры.", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "Армирование")
 			kerri = 1
 			Exit Sub
