@@ -90,13 +90,27 @@ Public Class FormJobTests
                    p.Text9.Text = "100"
                End Sub)
             Assert.Equal("Внимание! Превышен МАХ допустимый шаг арматуры - более h/3.", click())
+            ' An empty step (b) is refused too: the bar layout's loops never end on it.
             Ui(Sub()
+                   p.Text9.Text = "50"
+                   p.Text7.Text = ""
+               End Sub)
+            Assert.Equal("Задайте шаг поперечной арматуры.", click())
+            Ui(Sub()
+                   p.Text7.Text = "100"
                    p.Check3.Checked = False
                    f.Check1.Checked = True
                    f.Text1.Text = "200"
                    f.Text2.Text = "0"
                    f.Text3.Text = "100"
                    f.Text4.Text = "100"
+               End Sub)
+            Assert.Equal("Заданное отверстие совпадает или находится внутри контура продавливания.", click())
+            ' A round column (D = 0.25, contour radius 225 mm) and an opening across its axis whose
+            ' near edge lies 220 mm off.
+            Ui(Sub()
+                   p.Check5.Checked = True
+                   f.Text1.Text = "0" : f.Text2.Text = "270" : f.Text3.Text = "200" : f.Text4.Text = "100"
                End Sub)
             Assert.Equal("Заданное отверстие совпадает или находится внутри контура продавливания.", click())
             Ui(Sub() p.Text28.Text = "1")
