@@ -81,6 +81,7 @@ Public Class SchemeReportTests
                    Assert.Matches("Qmax, кг -\s*291[23]", b.Text5.Text)
                    Assert.Equal(k.Text8(10).Text, b.Text8(0).Text)
                End Sub)
+            Assert.DoesNotContain("!!!!!!", Said)
         Finally
             Forces()
         End Try

@@ -266,6 +266,8 @@ Public Class SectionTests
                        Reply("0.9") : f.kur.PerformClick()
                        f.m(17).PerformClick()
                        t = t.Concat({f.Text1(5).ReadOnly.ToString(), f.hthy(0).Enabled.ToString()}).ToArray()
+                       Reply("0.0025") : f.hthy(2).PerformClick()
+                       Dim eb2 = f.hthy(2).Text
                        f.m(7).PerformClick()
                        f.Command8.PerformClick()
                        Press(f.cmdrasch(1))
@@ -273,7 +275,7 @@ Public Class SectionTests
                        f.Command4.PerformClick() : t = t.Concat({f.Command4.Text}).ToArray()
                        f.Command4.PerformClick() : t = t.Concat({f.Command4.Text}).ToArray()
                        f.Command4.PerformClick() : t = t.Concat({f.Command4.Text}).ToArray()
-                       Return t
+                       Return t.Concat({eb2}).ToArray()
                    End Function)
         ' B25: Rb = 14.5 MPa * 0.9 * 10.197 = 133.07, Rbt = 1.05 * 0.9 * 10.197 = 9.64 kg/cm2;
         ' creep фb,cr of B25 at 40-75 % humidity (table 6.12) = 2.5.
@@ -285,6 +287,8 @@ Public Class SectionTests
         ' "Задать": strengths typed by the user, creep etc. editable.
         Assert.Contains("Не забудьте скорректировать коэффициент ползучести бетона (фb,cr) (используется только при расчете по прогибу), значение относительных деформаций сжатого бетона (eb2) и характеристику сжатой зоны бетона (w).", Said)
         Assert.Equal({"False", "True"}, r.Skip(5).Take(2).ToArray())
+        ' A strain eb2 of a few thousandths is kept as typed.
+        Assert.StartsWith("0.0025 - Относительные деформации", r(12))
         ' Seismicity 7: xiR * 0.85 = 0.4458.
         Assert.Equal("7 баллов - сейсмика", r(7))
         Assert.Contains("высота сжатой зоны Еr: 0.4458", r(8))
