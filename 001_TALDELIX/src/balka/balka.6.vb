@@ -281,10 +281,11 @@ Partial Class balka
 
         Text1(1).Text = smax1
         ssoob = "Сетка S3"
-        ' This field is read only to keep the file position; S3 shows no reinforcement percentage.
         Input(5, smax1)
 
-        shp.Text = "0 Шаг продольной арматуры,мм (0-произвольно)"
+        m_pr63.Checked = False
+        pra.Enabled = True
+        pra.Text = smax1 & " Процент армирования (0-не учитывать)"
         Input(5, smax1)
         shp.Text = smax1 & " Шаг продольной арматуры,мм (0-произвольно)"
         Input(5, smax1) : ksvpl_ = Val(smax1)
