@@ -254,7 +254,7 @@ Partial Friend Class balka
             If _Toolbar4_Button1.Checked = True And (CheckBox1.Checked = True) Then
                 q4 = (u1 / Val(q1))
                 shp.Text = (Format(q4, "0") & " - Шаг нижней арматуры,мм (0-произвольно)")
-                d1 = InStr(1, shp.Text, ",", CompareMethod.Text)
+                d1 = InStr(1, VB.Left(shp.Text, InStr(1, shp.Text, " ")), ",", CompareMethod.Text)
                 If d1 > 0 Then shp.Text = VB.Left(shp.Text, d1 - 1) & "." & VB.Right(shp.Text, Len(shp.Text) - d1)
 
             Else
@@ -263,7 +263,7 @@ Partial Friend Class balka
                 ' shown as "80".
                 q4 = (u1 - 20 * Val(Text1.Item(20).Text)) / (Val(q1) - 1) + .01
                 shp.Text = (Format(q4, "0") & " - Шаг нижней арматуры,мм (0-произвольно)")
-                d1 = InStr(1, shp.Text, ",", CompareMethod.Text)
+                d1 = InStr(1, VB.Left(shp.Text, InStr(1, shp.Text, " ")), ",", CompareMethod.Text)
                 If d1 > 0 Then shp.Text = VB.Left(shp.Text, d1 - 1) & "." & VB.Right(shp.Text, Len(shp.Text) - d1)
                 ' Recounts the bars that fit at the rounded step. In the example, Fix(24/80×10 +
                 ' 1.01) = 4 equals n, so the step stays. If the count differs, the step is moved
@@ -309,13 +309,13 @@ Partial Friend Class balka
             If _Toolbar4_Button1.Checked = True And (CheckBox1.Checked = True) Then
                 q4 = (u1 / Val(q1))
                 shp1.Text = (Format(q4, "0") & " - Шаг верхней арматуры,мм (0-произвольно)")
-                d1 = InStr(1, shp1.Text, ",", CompareMethod.Text)
+                d1 = InStr(1, VB.Left(shp1.Text, InStr(1, shp1.Text, " ")), ",", CompareMethod.Text)
                 If d1 > 0 Then shp1.Text = VB.Left(shp1.Text, d1 - 1) & "." & VB.Right(shp1.Text, Len(shp1.Text) - d1)
 
             Else
                 q4 = (u1 - 20 * Val(Text1.Item(27 - 2).Text)) / (Val(q1) - 1) + .01
                 shp1.Text = (Format(q4, "0") & " - Шаг верхней арматуры,мм (0-произвольно)")
-                d1 = InStr(1, shp1.Text, ",", CompareMethod.Text)
+                d1 = InStr(1, VB.Left(shp1.Text, InStr(1, shp1.Text, " ")), ",", CompareMethod.Text)
                 If d1 > 0 Then shp1.Text = VB.Left(shp1.Text, d1 - 1) & "." & VB.Right(shp1.Text, Len(shp1.Text) - d1)
 
                 pds = Val(Format(Fix((u1 / 10 - 2 * Val(Text1.Item(27 - 2).Text)) / Val(Format(q4, "0")) * 10 + 1.01), "0"))
