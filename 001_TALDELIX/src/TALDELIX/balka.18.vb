@@ -59,6 +59,7 @@ Partial Friend Class balka
         If k > 0 Then
             t = VB.Left(t, k - 1) & "." & VB.Right(t, Len(t) - k)
         End If
+        If Val(t) = 0 Then Exit Sub
         kur.Text = t & " - Коэффициент условий работы (yb)"
 
         ' If none of items 1 to 16 is checked, the loop ends with kk = 17, so kbet becomes 17, the
