@@ -20,7 +20,7 @@ Partial Friend Class balka
             Exit Sub
         End If
         If System.Drawing.ColorTranslator.ToOle(Text2.BackColor) = &HFFC0C0 Then
-            If kchs = -1 Then
+            If kchs = -1 Or VB.Val(shp1.Text) = 0 Then
                 MsgBox("Укажите диаметр арматуры и шаг !", MsgBoxStyle.Exclamation, "Расчет эквивалентного армирования")
                 Exit Sub
             End If
@@ -31,7 +31,7 @@ Partial Friend Class balka
             kolst = CShort(VB.Val(ksst.Text))
         End If
         If System.Drawing.ColorTranslator.ToOle(Text2.BackColor) = &HC0C0FF Then
-            If kchr = -1 Then
+            If kchr = -1 Or VB.Val(shp.Text) = 0 Then
                 MsgBox("Укажите диаметр арматуры и шаг !", MsgBoxStyle.Exclamation, "Расчет эквивалентного армирования")
                 Exit Sub
             End If
