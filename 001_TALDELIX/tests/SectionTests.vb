@@ -166,11 +166,14 @@ Public Class SectionTests
                        f.rhyh.PerformClick()
                        f.errtg.PerformClick() : f.hkdj.PerformClick()
                        f.Option3(7).Checked = True
+                       ' No bar count yet, so the step is 0: the intensity would be infinite.
+                       f.rhyh.PerformClick()
                        Reply("3") : f.krst.PerformClick()
                        f.rhyh.PerformClick()
                        Return {f.Text5.Text, Row(f.Text3, 7), Row(f.Text4, 7), Row(f.Text3, 9), Row(f.Text4, 9)}
                    End Function)
         Assert.Contains("Для расчета эквивалентного армирования необходимо выбрать режим проверки продольного армирования, указать диаметр арматуры (верхней или нижней) и задать для нее шаг. В результате расчета для других диаметров арматуры будет подобран требуемый шаг.", Said)
+        Assert.Contains("Укажите диаметр арматуры и шаг !", Said)
         ' 3 bars of 16 mm at 50 mm: 2.01/50 mm = 40.2 cm2/m; 20 mm: round(6.03/3.14 + 0.5) = 2 bars, 100 mm.
         Assert.Contains("Интенсивность армирования, см2/м - 40.2", r(0))
         Assert.Equal({"3", "50", "2", "100"}, r.Skip(1).ToArray())
