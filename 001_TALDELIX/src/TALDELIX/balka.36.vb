@@ -676,7 +676,7 @@ Partial Friend Class balka
                         If (Ch3.Checked = True And Ch4.Checked = True) Or irisq = 2 Then
                             qpa = qpril / 2 'середина балки
                             MS3.Col = 0
-                            MS3.Row = i
+                            MS3.Row = i + MS1.Rows - 2 + MS5.Rows - 2
                             MS3.Text = "P[q]" + Str(i)
                             'поиск максимального момента
                             MS3.Col = 1 'момент в середине от стержней от распределенной
@@ -833,7 +833,7 @@ Partial Friend Class balka
                         If (Ch3.Checked = True And Ch4.Checked = True) Or irisq = 2 Then
                             qpa = 0 'нач. балки
                             MS3.Col = 0
-                            MS3.Row = i
+                            MS3.Row = i + MS1.Rows - 2 + MS5.Rows - 2
                             MS3.Text = "P[q]" + Str(i)
                             'поиск максимального момента
                             MS3.Col = 1 'момент в нач.балки от стержней от силы
@@ -1085,6 +1085,7 @@ Partial Friend Class balka
                             Dim b As New SolidBrush(System.Drawing.Color.FromArgb(255, 0, 0))
                             b.Color = ColorTranslator.FromOle(&HC00000)
                             graf4.FillEllipse(b, CSng(CrX1 - ktid / 2), CSng(CrY1 - ktid / 2), ktid, ktid)
+                            b.Dispose()
                         End If
                         If isq = 30 Then
                             CrX1 = q
@@ -1406,8 +1407,9 @@ Partial Friend Class balka
                     q1 = (qrmax(itrpro, 1) + q1) / (Math.Abs(qrmax(itrpro, 1)) + Math.Abs(qrmax(itrpro, 2))) * qpril
                     If (isq + kmas * qpril1 / Val(Text1(2).Text) - 30) * qsc > q1 And (isq - 30) * qsc < q1 _
                             Or isq = Fix(q1 / qsc + 30) Then
-                        isq = Fix(q1 / qsc + 30)
-                        If isq > image5_dx - 30 Or isq < 30 Then GoTo 3334 'если опорные моменты м.напросвет 
+                        ii111 = Fix(q1 / qsc + 30)
+                        If ii111 > image5_dx - 30 Or ii111 < 30 Then GoTo 3334 'если опорные моменты м.напросвет 
+                        isq = ii111
                         qrtx1 = q1
                         iyes = 333
                         GoTo 383
@@ -1455,7 +1457,7 @@ Partial Friend Class balka
                     Val(Text1(2).Text) - 30) * qsc
                 q11 = qpril - 0.5774 * qpril
                 q2 = (isq - 30) * qsc
-                q3 = Fix(qpril - 0.5774 * qpril / qsc + 30)
+                q3 = Fix((qpril - 0.5774 * qpril) / qsc + 30)
                 If q1 > q11 And q2 < q11 _
                     Or isq = q3 Then
                     isq = Fix((qpril - 0.5774 * qpril) / qsc + 30)
@@ -1503,7 +1505,7 @@ Partial Friend Class balka
                     Val(Text1(2).Text) - 30) * qsc
                 q11 = qpril - 0.548 * qpril
                 q2 = (isq - 30) * qsc
-                q3 = Fix(qpril - 0.548 * qpril / qsc + 30)
+                q3 = Fix((qpril - 0.548 * qpril) / qsc + 30)
                 If q1 > q11 And q2 < q11 _
                     Or isq = q3 Then
                     isq = Fix((qpril - 0.548 * qpril) / qsc + 30)
