@@ -55,6 +55,8 @@ Partial Friend Class balka
 				End If
 			End If
 		Next
+		MS1.Row = k
+		MS1.Col = j
 		' The message and follow-up run once per grid, after every row has been coloured.
 		If kmlr = 1 Then
 			MsgBox("Ошибки в привязках сил !", MsgBoxStyle.Exclamation, "Нагрузки")
@@ -140,6 +142,8 @@ m2:
 				If Val(ss) > 0 Then MS6.Text = ss
 			End If
 		Next
+		MS6.Row = k
+		MS6.Col = j
 		If kmlr = 1 Then
 			MsgBox("Ошибки в привязках участков с распределенной нагрузкой!", MsgBoxStyle.Exclamation, "Нагрузки")
 			zapoms6()
@@ -180,6 +184,8 @@ m77:
 				End If
 			End If
 		Next
+		MS5.Row = k
+		MS5.Col = j
 		If kmlr = 1 Then
 			MsgBox("Ошибки в привязках сосредоточенного изгибающего момент !", MsgBoxStyle.Exclamation, "Нагрузки")
 			zapoms5()
@@ -220,6 +226,8 @@ m3:
 				End If
 			End If
 		Next
+		MS4.Row = k
+		MS4.Col = j
 		If kmlr = 1 Then
 			MsgBox("Ошибки в привязках сосредоточенного крутящего момента !", MsgBoxStyle.Exclamation, "Нагрузки")
 			zapoms4()
