@@ -448,6 +448,7 @@ lin_kl_11:
         If File.Exists(stempdir_ + "astra_bl_end") = True Then
             Timer166.Enabled = False
             Form5.TextBox1.Text = "end"
+            Exit Sub
         End If
         Timer166.Enabled = True
 
