@@ -15,11 +15,11 @@ Namespace TALDELIX
             ' overflow, which lands in the error handler.
             Dim i, j, k, t, ss As Short
             ' When ist28 is 1, nothing is drawn and the picture is left as it is.
-            If ist28 = 1 Then Exit Sub
+            If ist28 = 1 Then gr1.Dispose() : bm.Dispose() : fn1.Dispose() : Exit Sub
             qlobb()
             ' qlob must be nonzero, because the pixel scale divides by it; kzagru = 1 also leaves
             ' without drawing.
-            If kzagru = 1 Or qlob = 0 Then Exit Sub
+            If kzagru = 1 Or qlob = 0 Then gr1.Dispose() : bm.Dispose() : fn1.Dispose() : Exit Sub
             ' From here on, any runtime error jumps to the message box and p2.Image is not
             ' replaced.
             On Error GoTo 456
@@ -551,7 +551,7 @@ Namespace TALDELIX
                     pen1.Color = Color.Black
                     ' The label is placed a third of the way along the segment; for 130 to 430
                     ' that is x = 230.
-                    If t = 30 + sotstl * qsc Then gr1.DrawString("t = " + Format(Val(st13(8, xt)), "0.0#"), fn1, System.Drawing.Brushes.Black, ((30 + sotstl * qsc + (sotpr - sotstl) * qsc - (30 + sotstl * qsc)) / 3) + 30 + sotstl * qsc, hy - 77)
+                    If t = marf1 Then gr1.DrawString("t = " + Format(Val(st13(8, xt)), "0.0#"), fn1, System.Drawing.Brushes.Black, ((30 + sotstl * qsc + (sotpr - sotstl) * qsc - (30 + sotstl * qsc)) / 3) + 30 + sotstl * qsc, hy - 77)
 
                 Next
 
@@ -852,7 +852,7 @@ Namespace TALDELIX
                     ' there to the end.
                     For ss = 30 + sotstl * gmaxn To 30 + sotstl * gmaxn + (sotpr - sotstl) / 2 * gmaxn Step 8
                         If qrtqsv >= q Then
-                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb - (ss - 30 + sotstl * gmaxn) / (sotpr - sotstl) * 2 / gmaxn * (20 * wxb - 20 * a3f * wxb))))
+                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb - (ss - 30 - sotstl * gmaxn) / (sotpr - sotstl) * 2 / gmaxn * (20 * wxb - 20 * a3f * wxb))))
                         End If
                         If qrtqsv < q Then
                             gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * a3f * wxb + (ss - 30 - sotstl * gmaxn) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * a3f * wxb))))
@@ -929,7 +929,7 @@ Namespace TALDELIX
                     If qrA >= q Then
                         gr1.DrawLine(pen1, CSng(bx1 - (sotpr - sotstl) * gmaxn / 2), CSng(by1 + 20 * wxb * a3f - 20 * wxb * a3f * a2f), CSng(bx1 - (sotpr - sotstl) * gmaxn / 2), CSng(by1 + 20 * wxb * a3f - 20 * wxb * a3f * a2f + 20 * qsc * wxb))
                     Else
-                        gr1.DrawLine(pen1, bx1, by1, bx1, CSng(by1 + 20 * wxb - 20 * wxb * a2f + 20 * wxb * a2f))
+                        gr1.DrawLine(pen1, CSng(bx1 - (sotpr - sotstl) * gmaxn / 2), CSng(by1 + 20 * wxb - 20 * wxb * a2f), CSng(bx1 - (sotpr - sotstl) * gmaxn / 2), CSng(by1 + 20 * wxb - 20 * wxb * a2f + 20 * wxb * a2f))
                     End If
                     For ss = 30 + sotpr * gmaxn To 30 + sotstl * gmaxn + (sotpr - sotstl) / 2 * gmaxn Step -8
                         If qrA >= q Then
@@ -944,10 +944,10 @@ Namespace TALDELIX
                     Next ss
                     For ss = 30 + sotstl * gmaxn + (sotpr - sotstl) / 2 * gmaxn To 30 + sotstl * gmaxn Step -8
                         If qrA >= q Then
-                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb * a3f - (30 + sotpr * gmaxn / 2 - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb * a3f - 20 * a3f * a2f * wxb))))
+                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb * a3f - (30 + (sotstl + sotpr) * gmaxn / 2 - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb * a3f - 20 * a3f * a2f * wxb))))
                         End If
                         If qrA < q Then
-                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb - (30 + sotpr * gmaxn / 2 - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * wxb * a2f))))
+                            gr1.DrawLine(pen1, ss, hy - 30, ss, CSng(hy - (30 + 20 * wxb - (30 + (sotstl + sotpr) * gmaxn / 2 - ss) / (sotpr - sotstl) / gmaxn * 2 * (20 * wxb - 20 * wxb * a2f))))
                         End If
                     Next ss
                     If q > 0 Then
@@ -972,11 +972,18 @@ Namespace TALDELIX
             ' The handler is switched off before the image is assigned, so only a fully drawn
             ' bitmap reaches p2.
             On Error GoTo 0
+            gr1.Dispose()
+            fn1.Dispose()
+            Dim oldImage As Image = p2.Image
             p2.Image = bm
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             Exit Sub
 456:
             ' Errors end here with a message; p2.Image keeps whatever it held before.
             On Error GoTo 0
+            gr1.Dispose()
+            bm.Dispose()
+            fn1.Dispose()
             MsgBox("Ошибка отрисовки схемы, нагрузок.", MsgBoxStyle.Critical, "Сообщение")
 
         End Sub
