@@ -1,7 +1,7 @@
 Imports System.Linq
 Imports System.Threading.Tasks
 
-' Jobs 13-16 and 19 of jobs.md: punching (prodav), torsion (formt), inclined sections for moment
+' Punching (prodav), torsion (formt), inclined sections for moment
 ' (formq), NDM (ndm) and anchorage length (bdan), each opened from the main form as a user does,
 ' with the main form's default concrete (Rb, Rbt in balka.Text1(5/6)) and rebar (Combo2/3/4).
 Public Class FormJobTests
@@ -28,7 +28,7 @@ Public Class FormJobTests
         Return p
     End Function
 
-    ' Job 13. N <= Rbt*u*h with u = 2(A + B + 2h) = 1.8 m. An opening 200 x 200 mm whose centre is
+    ' N <= Rbt*u*h with u = 2(A + B + 2h) = 1.8 m. An opening 200 x 200 mm whose centre is
     ' 400 mm off the column axis (f_otv, button Command7) takes from u the part of the contour
     ' side x = (A + h)/2 = 225 mm between the rays to its near corners (300, +-100): 150 mm.
     <Fact>
@@ -201,7 +201,7 @@ Public Class FormJobTests
         Return f
     End Function
 
-    ' Job 15, formulas 8.63/8.64 of СП 63: M = Q(L/3 + C) - qC^2/2 with C = 2h0 against Ms + Msw,
+    ' Formulas 8.63/8.64 of СП 63: M = Q(L/3 + C) - qC^2/2 with C = 2h0 against Ms + Msw,
     ' Ms = 0.9 h0 Rs As Ls/L0,an = 0.9 h0 Rbond Us Ls (Rbond = 2.5 Rbt, Us = 2 pi d), and
     ' Msw = 0.5 qsw C^2 with qsw = Rsw Asw/s.
     <Fact>
@@ -252,7 +252,7 @@ Public Class FormJobTests
         Return f
     End Function
 
-    ' Job 16: 300 x 300 mm, four bars d20 (two vertical rows at X = -+100 mm, 50 mm from the
+    ' 300 x 300 mm, four bars d20 (two vertical rows at X = -+100 mm, 50 mm from the
     ' faces) under N = 100 t alone: Nult = Rb A + Rsc As (K = N/Nult, found by bisection and shown
     ' to 3 places, so within 0.002).
     <Fact>
@@ -308,7 +308,7 @@ Public Class FormJobTests
                   End Function)
     End Function
 
-    ' Job 19: B25 (Rbt 10.7), A-III 3750, d25, N1 = 2.5: 3750 * 2.5 / (4 * 2.5 * 10.7) = 87.6 cm.
+    ' B25 (Rbt 10.7), A-III 3750, d25, N1 = 2.5: 3750 * 2.5 / (4 * 2.5 * 10.7) = 87.6 cm.
     <Fact>
     Public Sub AnchorageLengthMatchesHandCheck()
         Try
@@ -339,7 +339,7 @@ Public Class FormJobTests
         End Try
     End Sub
 
-    ' Job 14: two spans of 4 m (Form5_pr) with q = 1 t/m and a torque t = 1 tm/m on span 1 only. formt
+    ' Two spans of 4 m (Form5_pr) with q = 1 t/m and a torque t = 1 tm/m on span 1 only. formt
     ' opens in place of the main form for span 1 alone, section 0.3 x 0.2 m, 2d16 top and bottom,
     ' stirrups d12 (2 legs) at 50 mm. Hand calculation in t and m: T <= 0.1*Rb*b*b*h; a side face
     ' (b and h swapped, 0.5 <= qsw1*h/Ns1 <= 1.5) governs T0 = 2*0.9*h0*Sqr(Ns1*qsw1*δ*h), δ =

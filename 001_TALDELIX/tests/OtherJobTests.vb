@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Linq
 Imports TALDELIX
 
-' Jobs 17, 18, 20, 23/24, 26, 28, 29, 32 and 35 of analysis/jobs.md, through the main form's menus
+' Jobs of the main form's menus
 ' and the forms they open, in demo mode.
 Public Class OtherJobTests
     Private ReadOnly b As balka
@@ -23,7 +23,7 @@ Public Class OtherJobTests
         b.Text1(17).Text = "300000" : b.Text1(16).Text = "3" : b.Text1(27).Text = "2"
     End Sub
 
-    ' Job 17 (menu Плита): a slab hinged on four sides, Lx = 3000, Ly = 2800 mm, q = 1 t/m2. At
+    ' Menu Плита: a slab hinged on four sides, Lx = 3000, Ly = 2800 mm, q = 1 t/m2. At
     ' Lx/Ly = 1.0714 Ulitsky's table gives 0.03363 (MX) and 0.03904 (MY) of q*Lx*Ly = 8.4 t*m, so
     ' MX = 28248 and MY = 32796 kg*cm per metre; Qmax = q*Lx*Ly/(2*Lx + 2*Ly) = 724 kg. In demo
     ' the reinforcement is refused; closing the form hands its inputs to balka.Text7. Clamped on
@@ -84,7 +84,7 @@ Public Class OtherJobTests
         Assert.Equal({"В демо-режиме размер плиты не более 3000мм."}, Said)
     End Sub
 
-    ' Job 18 ("Подстилающий", "Расчет усилий"): 5 t on 400 x 400 mm in the middle of a 6000 x 6000 mm
+    ' "Подстилающий", "Расчет усилий": 5 t on 400 x 400 mm in the middle of a 6000 x 6000 mm
     ' slab, h = 100 mm, B25 (Eb = 305915 kg/cm2), Ks = 50 MN/m3. By hand, for a Winkler plate with
     ' l = (D/Ks)^(1/4) = 0.4587 m: Mx = (1 + 0.2)/(4*pi) * integral of p*ker(r/l) over the load
     ' = 0.639 t*m/m; the pressure is 5/0.16 = 31.25 t/m2.
@@ -183,7 +183,7 @@ Public Class OtherJobTests
                       "Не заданы плиты.", "Не заданы нагрузки."}, Said)
     End Sub
 
-    ' Job 20 (Расчет -> "Используемый сортамент арматуры по диаметрам"): "ММК" unticks 14, 18 and
+    ' Расчет -> "Используемый сортамент арматуры по диаметрам": "ММК" unticks 14, 18 and
     ' 22 mm, and the selection then gives those diameters "-" where it gave a count before.
     <Fact>
     Public Sub SortamentKeepsUntickedDiametersOutOfTheSelection()
@@ -229,7 +229,7 @@ Public Class OtherJobTests
         Assert.Equal({"Поставьте флажок хотя бы на одном диаметре!"}, Said)
     End Sub
 
-    ' Jobs 23 and 24: "Сохранить файл как" writes the design under the name its dialog gives, and
+    ' "Сохранить файл как" writes the design under the name its dialog gives, and
     ' "Открыть файл" reads it back: the same inputs, the same result, the name in the caption.
     <Fact>
     Public Sub SavedDesignOpensWithTheSameInputsAndResult()
@@ -274,7 +274,7 @@ Public Class OtherJobTests
         Assert.Equal("Ошибка открытия файла", Said.Last())
     End Sub
 
-    ' Job 26 (Помощь -> "О программе"): the version and the working folder.
+    ' Помощь -> "О программе": the version and the working folder.
     <Fact>
     Public Sub AboutShowsVersionAndWorkingFolder()
         Dim r = Ui(Function()
@@ -287,7 +287,7 @@ Public Class OtherJobTests
         Assert.Equal({"BL_4.4.10", r(2), r(2)}, r)
     End Sub
 
-    ' Job 28 (Помощь -> "Настройки прокси-сервера"): ticked, the settings go to
+    ' Помощь -> "Настройки прокси-сервера": ticked, the settings go to
     ' stempdir_common\proxy.prx as keyhttp_Load reads them (Input of four fields, the password
     ' through proxy_out_code); unticked, the file is deleted.
     <Fact>
@@ -317,7 +317,7 @@ Public Class OtherJobTests
         Assert.False(File.Exists(prx))
     End Sub
 
-    ' Job 29 (Ключ -> "Исходящий ключ"): the request a user sends for a key. Off a drive-letter
+    ' Ключ -> "Исходящий ключ": the request a user sends for a key. Off a drive-letter
     ' folder the board, drive serial and drive size fields stay "*". No ends there; Yes saves the
     ' request under the name typed into the dialog (the offered "*_BL_4.4.10" is a filter to it):
     ' the text with its "code:" field (each letter of BL_4.4.10 shifted by its position), the
@@ -358,7 +358,7 @@ Public Class OtherJobTests
         End Try
     End Sub
 
-    ' Job 32 (Помощь): "Информация о лицензии" tells demo mode; accepting "Лицензионное
+    ' Помощь: "Информация о лицензии" tells demo mode; accepting "Лицензионное
     ' соглашение" writes the record Timer33 checks, stempdir_ & <processor id>.txt: the date and
     ' the sum Timer33 forms (per character of the date, Asc of its first character plus one of
     ' id & "BL_4.4.10" & stempdir_).
@@ -381,7 +381,7 @@ Public Class OtherJobTests
                      File.ReadAllLines(r(2)))
     End Sub
 
-    ' Job 35: closing the main window asks "Cохранить данные ?", and Cancel keeps the program up
+    ' Closing the main window asks "Cохранить данные ?", and Cancel keeps the program up
     ' (Yes and No go on to End, which would stop the tests: the host's Cancel is tried first).
     <Fact>
     Public Sub ExitPromptCancelKeepsTheProgramUp()

@@ -4,7 +4,7 @@ Imports System.Linq
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
-' Jobs 3-6 and 22: the multi-span beam by static scheme ("Расчет на усилия", spans, "L", "Расчет",
+' The multi-span beam by static scheme ("Расчет на усилия", spans, "L", "Расчет",
 ' kifa), "Попереч", the calculation with report (Form3) and the report window, the enlarged drawings (F4).
 Public Class SchemeReportTests
     Private ReadOnly b As TALDELIX.balka
@@ -87,7 +87,7 @@ Public Class SchemeReportTests
         End Try
     End Sub
 
-    ' Job 9, deflection: each span's deflection (kifa, Text25) is held to L/200 = 20 mm by default
+    ' Deflection: each span's deflection (kifa, Text25) is held to L/200 = 20 mm by default
     ' (green); L/500 = 8 mm turns it red. It cannot be less than the short-term elastic deflection
     ' of the uncracked beam, q L^4/(185 Eb Ired) = 11.65/1.1 * 400^4/(185 * 244730 * 50703) = 1.18 mm (B15, kg and cm).
     <Fact>

@@ -5,8 +5,8 @@ Imports System.Linq
 Imports System.Threading.Tasks
 Imports TALDELIX
 
-' Job 27 (Помощь -> "Проверить наличие обновлений") against stubs/update-server.py, which serves a
-' folder of this test's and is reached through the program's own proxy window (job 28). The list
+' Помощь -> "Проверить наличие обновлений" against stubs/update-server.py, which serves a
+' folder of this test's and is reached through the program's own proxy window. The list
 ' holds the records keyhttp and m_spravk15_Click read: BL, major, minor, build, length, address,
 ' file name; "end".
 Public Class UpdateTests
