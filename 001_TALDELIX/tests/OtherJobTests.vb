@@ -324,7 +324,7 @@ Public Class OtherJobTests
     ' processor name, and one number per character. The Ключ menu is enabled again.
     <Fact>
     Public Sub KeyRequestShowsTheMachineAndSavesItOnYes()
-        Dim d = Path.Combine(Path.GetTempPath(), "h16key")
+        Dim d = Path.Combine(Path.GetTempPath(), "OtherJobTests_keyrequest")
         If Directory.Exists(d) Then Directory.Delete(d, True)
         Directory.CreateDirectory(d)
         Said.Clear()

@@ -188,7 +188,7 @@ Public Class SchemeReportTests
     ' copy (a.rtf -> axxx.rtf) for the system's viewer (none here).
     <Fact>
     Public Sub ReportWindowSavesTheReportBesideTheDesignAndSetsTheFontSize()
-        Dim d = Path.Combine(Path.GetTempPath(), "h10report")
+        Dim d = Path.Combine(Path.GetTempPath(), "SchemeReportTests_report")
         If Directory.Exists(d) Then Directory.Delete(d, True)
         Directory.CreateDirectory(d)
         Dim caption = Ui(Function() b.Text)
