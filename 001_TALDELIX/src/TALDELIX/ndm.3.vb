@@ -44,9 +44,9 @@ Partial Friend Class ndm
 		Text4.Text = ndm_f(nkfn)
 		t4.Text = ndm_f(nkfm)
 		Text6.Text = ndm_f(k)
-		Text6.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF)
-		If k >= 0 And k < 0.9 Then Text6.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00)
-		If k > 1 Or k = -1 Then Text6.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+		Text6.BackColor = System.Drawing.ColorTranslator.FromOle(vbYellow)
+		If k >= 0 And k < 0.9 Then Text6.BackColor = System.Drawing.ColorTranslator.FromOle(vbGreen)
+		If k > 1 Or k = -1 Then Text6.BackColor = System.Drawing.ColorTranslator.FromOle(vbRed)
 		
 		' Bar stresses (column 4) and the largest strains under the given loads.
 		For i = 1 To MS1.Rows - 2
