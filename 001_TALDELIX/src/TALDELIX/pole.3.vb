@@ -181,11 +181,11 @@ Partial Public Class pole
                 ' dx and dy are half sizes, so the two divisions by 2 give the full width times
                 ' the full height. For example, a load of 10 on 500 x 400 gives 10 / 0.5 / 0.4 =
                 ' 50.
-                r_nag = Val((dg1.Item(1, i).Value.ToString)) / dx / 2 / dy / 2
+                r_nag = Val(Replace(dg1.Item(1, i).Value.ToString, ",", ".")) / dx / 2 / dy / 2
             Else
                 ' A round footprint has area pi d^2 / 4 with d = 2 * dx. For example, a load of 10
                 ' on a diameter of 1000 gives 10 / 0.7854 = about 12.73.
-                r_nag = Val(dg1.Item(1, i).Value.ToString) / (((Math.PI * ((dx * 2) ^ 2)) / 4))
+                r_nag = Val(Replace(dg1.Item(1, i).Value.ToString, ",", ".")) / (((Math.PI * ((dx * 2) ^ 2)) / 4))
             End If
 
             ' Column 7 is both shown to the user and read back with Val to colour the loads, so
