@@ -153,7 +153,8 @@ Public Class OtherJobTests
     End Sub
 
     ' The load table's checks, in the order "Расчет усилий" meets them: demo caps of two load rows
-    ' and 100 mm, a soil picked from the checked list, a construction type, loads and slabs given.
+    ' and 100 mm, a soil picked from the checked list, a construction type, loads and slabs given,
+    ' a load inside a slab (a cutout row listed first counts as none). "Удалить" leaves the entry row.
     <Fact>
     Public Sub SlabOnGradeRefusesDemoSizesAndMissingInput()
         Said.Clear()
@@ -176,11 +177,17 @@ Public Class OtherJobTests
                p.ToolStripButton4.PerformClick()
                p.dg1.Rows.Clear()
                p.ToolStripButton4.PerformClick()
+               p.dg1.Rows.Add("1", "1", "6000", "3000", "Прямоугольная", "200", "200")
+               p.dg2.Rows.Add("2", "3000", "3000", "Вырез в плите", "1000", "1000")
+               p.dg2.Rows.Add("1", "3000", "3000", "Плита", "6000", "6000")
+               p.ToolStripButton4.PerformClick()
+               p.ToolStripButton1.PerformClick() : p.dg1.Rows.Clear() : p.dg1.CurrentCell = p.dg1(0, 0)
+               p.ToolStripButton19.PerformClick()
                p.Close()
            End Sub)
         Assert.Equal({"Количество строк в таблице с нагрузками в деморежиме ограничено - не более двух строк!",
                       "Толщина плиты в деморежиме ограничена - не более 100мм!", "Выберите грунт основания.", "Выберите тип конструкции.",
-                      "Не заданы плиты.", "Не заданы нагрузки."}, Said)
+                      "Не заданы плиты.", "Не заданы нагрузки.", "Нагрузка за пределами всех плит. Номер нагрузки 1"}, Said)
     End Sub
 
     ' Расчет -> "Используемый сортамент арматуры по диаметрам": "ММК" unticks 14, 18 and
