@@ -84,8 +84,8 @@ Partial Friend Class balka
         ' next search start after it.
         For b = 1 To Len(Form3.R1.Text)
             r = InStr(b, Form3.R1.Text, "[", 1)
-            l1 = InStr(b, Form3.R1.Text, "]", 1)
-            If r = 0 Then Exit For
+            l1 = InStr(r + 1, Form3.R1.Text, "]", 1)
+            If r = 0 Or l1 = 0 Then Exit For
             Form3.R1.SelectionStart = r - 1
             Form3.R1.SelectionLength = l1 - r + 1
             Form3.R1.SelectionColor = System.Drawing.Color.Blue

@@ -268,11 +268,11 @@ Partial Friend Class formq
         Next
         For i = 1 To Len(Form3.R1.Text)
             S1 = InStr(i, Form3.R1.Text, "[", CompareMethod.Text)
-            s = InStr(i, Form3.R1.Text, "]", CompareMethod.Text)
-            If S1 = 0 Then Exit For
+            s = InStr(S1 + 1, Form3.R1.Text, "]", CompareMethod.Text)
+            If S1 = 0 Or s = 0 Then Exit For
             Form3.R1.SelectionStart = S1 - 1
             ' The selection covers both brackets. For example, "[" at 5 and "]" at 8 gives a
-            ' length of 4. When no "[" is left, the loop ends.
+            ' length of 4. When no "[", or no "]" after it, is left, the loop ends.
             Form3.R1.SelectionLength = s - S1 + 1
             Form3.R1.SelectionColor = System.Drawing.Color.Blue
             Form3.R1.SelectionFont = Compatibility.VB6.FontChangeBold(If(Form3.R1.SelectionFont, Form3.R1.Font), True)

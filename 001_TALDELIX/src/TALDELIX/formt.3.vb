@@ -332,8 +332,8 @@ Partial Friend Class formt
         max = Len(Form3.R1.Text)
         For k = 1 To max
             i = InStr(k, Form3.R1.Text, "[")
-            j = InStr(k, Form3.R1.Text, "]")
-            If i = 0 Then Exit For
+            j = InStr(i + 1, Form3.R1.Text, "]")
+            If i = 0 Or j = 0 Then Exit For
             Form3.R1.SelectionStart = i - 1
             Form3.R1.SelectionLength = j - i + 1
             Form3.R1.SelectionColor = Color.Blue

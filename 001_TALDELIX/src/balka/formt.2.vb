@@ -396,9 +396,9 @@ vhod:
         ' resume the search just past the closing bracket.
         For i3 = 1 To Len(Form3.R1.Text)
             i1 = InStr(i3, Form3.R1.Text, "[", CompareMethod.Text)
-            nn = InStr(i3, Form3.R1.Text, "]", CompareMethod.Text)
+            nn = InStr(i1 + 1, Form3.R1.Text, "]", CompareMethod.Text)
 
-            If i1 = 0 Then Exit For
+            If i1 = 0 Or nn = 0 Then Exit For
             Form3.R1.SelectionStart = i1 - 1
             Form3.R1.SelectionLength = nn - i1 + 1
             Form3.R1.SelectionColor = System.Drawing.Color.Blue
