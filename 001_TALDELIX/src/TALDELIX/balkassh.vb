@@ -106,9 +106,7 @@ Partial Friend Class balka
             ktipr = ktipr1
             If ktr = 0 Then Ch3.Checked = False Else Ch3.Checked = True
             If ktrop(0) = 0 Then Ch4.Checked = False Else Ch4.Checked = True
-            ' The field turns red only when the phrase appears after the first character of the
-            ' text.
-            If InStr(Text5.Text, "не удалось подобрать") > 1 Then Text5.BackColor = Color.Red
+            If InStr(Text5.Text, "не удалось подобрать") > 0 Then Text5.BackColor = Color.Red
         Else
 
             kol = 0
