@@ -226,7 +226,9 @@ LLL2:
 
         ' The output file is opened only after S1 is calculated. Each set then writes exactly
         ' three lines (result or "none", Text4, Text5), six sets in a row.
+        On Error GoTo ERR_the_ton
         FileOpen(6, stempdir_ & "1.rmo", OpenMode.Output)
+        On Error GoTo 0
         s_protokol = "Старт записи " & stempdir_ & "1.rmo"
         protokol()
 
@@ -567,7 +569,7 @@ LLL52:
 ERR_the_ton:
 
         CodeErr = MsgBox("Не могу удалить предыдущий отчет", vbCritical, "Расчет армирования ростверка")
-        Resume Next
+        End
 
     End Sub
 

@@ -156,7 +156,9 @@ Partial Friend Class balka
 4845:
         ' The output file is opened once, after mesh S1's settings are read. OpenMode.Output
         ' replaces any existing 1.rmo.
+        On Error GoTo 6
         FileOpen(6, stempdir_ & "1.rmo", OpenMode.Output)
+        On Error GoTo 0
 
         ' "none" keeps each mesh record the same length whether or not it was calculated.
         If Val(hs) <> 1 Then
@@ -500,7 +502,7 @@ Partial Friend Class balka
         End
 6:
         k = MsgBox("Не могу удалить предыдущий отчет", MsgBoxStyle.Critical, "Расчет армирования ростверка")
-        Resume Next
+        Resume 5
     End Sub
 
 End Class
