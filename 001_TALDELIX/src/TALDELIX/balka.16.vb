@@ -258,7 +258,7 @@ Partial Friend Class balka
             Using wcajp1 As New WebClient()
                 If b_proxy = True Then
                     'Prepare proxy/port
-                    Dim port1 As Short = Val(s_proxy_port)
+                    Dim port1 As Integer = Val(s_proxy_port)
                     Dim proxy1 = New WebProxy(s_proxy_adress, port1)
                     'Don't bypass for local addresses
                     proxy1.BypassProxyOnLocal = False
