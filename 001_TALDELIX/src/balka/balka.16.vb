@@ -282,6 +282,7 @@ Reprivq1:
                     Exit Do
                 End If
             Loop
+            If Val(ss) <= 0 Then MsgBox("Длина участка должна быть больше нуля.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Неверное значение") : GoTo Reprivq1
             ' A section as long as the whole Text1(2) value is rejected and the length is asked
             ' for again.
             If Val(ss) = Val(Text1(2).Text) Then
