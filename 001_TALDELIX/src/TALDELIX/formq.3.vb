@@ -159,6 +159,7 @@ Partial Friend Class formq
         If j > 0 Then
             ss = Strings.Left(ss, j - 1) & "." & Strings.Right(ss, Len(ss) - j)
             Text11.Text = ss
+            Text11.SelectionStart = j
         End If
     End Sub
 
@@ -169,6 +170,7 @@ Partial Friend Class formq
         If j > 0 Then
             ss = Strings.Left(ss, j - 1) & "." & Strings.Right(ss, Len(ss) - j)
             Text12.Text = ss
+            Text12.SelectionStart = j
         End If
     End Sub
 
@@ -179,6 +181,7 @@ Partial Friend Class formq
         If j > 0 Then
             ss = Strings.Left(ss, j - 1) & "." & Strings.Right(ss, Len(ss) - j)
             Text10.Text = ss
+            Text10.SelectionStart = j
         End If
     End Sub
 
@@ -189,6 +192,7 @@ Partial Friend Class formq
         If j > 0 Then
             ss = Strings.Left(ss, j - 1) & "." & Strings.Right(ss, Len(ss) - j)
             Text13.Text = ss
+            Text13.SelectionStart = j
         End If
     End Sub
 
@@ -199,6 +203,7 @@ Partial Friend Class formq
         If j > 0 Then
             ss = Strings.Left(ss, j - 1) & "." & Strings.Right(ss, Len(ss) - j)
             Text2.Text = ss
+            Text2.SelectionStart = j
         End If
     End Sub
     Private Sub redss()

@@ -211,6 +211,7 @@ Partial Friend Class formt
         If i > 0 Then
             ss = Strings.Left(ss, i - 1) & "." & Strings.Right(ss, Len(ss) - i)
             Text10.Text = ss
+            Text10.SelectionStart = i
         End If
     End Sub
 
@@ -221,6 +222,7 @@ Partial Friend Class formt
         If i > 0 Then
             ss = Strings.Left(ss, i - 1) & "." & Strings.Right(ss, Len(ss) - i)
             Text11.Text = ss
+            Text11.SelectionStart = i
         End If
     End Sub
 
@@ -231,6 +233,7 @@ Partial Friend Class formt
         If i > 0 Then
             ss = Strings.Left(ss, i - 1) & "." & Strings.Right(ss, Len(ss) - i)
             Text12.Text = ss
+            Text12.SelectionStart = i
         End If
     End Sub
 
@@ -241,6 +244,7 @@ Partial Friend Class formt
         If i > 0 Then
             ss = Strings.Left(ss, i - 1) & "." & Strings.Right(ss, Len(ss) - i)
             Text13.Text = ss
+            Text13.SelectionStart = i
         End If
     End Sub
 
