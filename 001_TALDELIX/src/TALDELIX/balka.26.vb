@@ -13,21 +13,21 @@ Partial Friend Class balka
         ' twips high.
         If Button.Owner.Items.IndexOf(Button) = 1 Then
             If VB6.PixelsToTwipsY(Frame11.Height) < 1000 Then Exit Sub
-            Frame11.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame11.Height) - 100)
-            p3.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p3.Height) - 100)
-            Frame12.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame12.Top) - 100)
-            Frame12.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame12.Height) + 100)
-            p4.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p4.Height) + 100)
-            p5.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p5.Height) + 100)
+            Frame11.Height = Frame11.Height - VB6.TwipsToPixelsY(100)
+            p3.Height = p3.Height - VB6.TwipsToPixelsY(100)
+            Frame12.Top = Frame12.Top - VB6.TwipsToPixelsY(100)
+            Frame12.Height = Frame12.Height + VB6.TwipsToPixelsY(100)
+            p4.Height = p4.Height + VB6.TwipsToPixelsY(100)
+            p5.Height = p5.Height + VB6.TwipsToPixelsY(100)
         Else
             If Button.Owner.Items.IndexOf(Button) = 2 Then
                 If VB6.PixelsToTwipsY(Frame12.Height) < 1000 Then Exit Sub
-                Frame11.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame11.Height) + 100)
-                p3.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p3.Height) + 100)
-                Frame12.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame12.Top) + 100)
-                Frame12.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Frame12.Height) - 100)
-                p4.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p4.Height) - 100)
-                p5.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(p5.Height) - 100)
+                Frame11.Height = Frame11.Height + VB6.TwipsToPixelsY(100)
+                p3.Height = p3.Height + VB6.TwipsToPixelsY(100)
+                Frame12.Top = Frame12.Top + VB6.TwipsToPixelsY(100)
+                Frame12.Height = Frame12.Height - VB6.TwipsToPixelsY(100)
+                p4.Height = p4.Height - VB6.TwipsToPixelsY(100)
+                p5.Height = p5.Height - VB6.TwipsToPixelsY(100)
             End If
         End If
 
