@@ -254,7 +254,8 @@ Public Class FormJobTests
 
     ' 300 x 300 mm, four bars d20 (two vertical rows at X = -+100 mm, 50 mm from the
     ' faces) under N = 100 t alone: Nult = Rb A + Rsc As (K = N/Nult, found by bisection and shown
-    ' to 3 places, so within 0.002).
+    ' to 3 places, so within 0.002). An empty answer to the d, Rs, Rsc and Es,ult column labels
+    ' keeps the columns.
     <Fact>
     Public Sub NdmAxialCompressionMatchesRbARscAs()
         Dim rb = Ui(Function() Val(b.Text1(5).Text))
@@ -267,9 +268,26 @@ Public Class FormJobTests
                 Next
                 Ui(Sub() f.Command2.PerformClick())
             Next
+            Dim cells = Function() Ui(Function()
+                                          Dim t As New List(Of String)
+                                          For r = 1 To 4
+                                              For Each c In {3, 5, 6, 7}
+                                                  f.MS1.Row = r : f.MS1.Col = c : t.Add(f.MS1.Text)
+                                              Next
+                                          Next
+                                          Return String.Join(";", t)
+                                      End Function)
+            Dim before = cells()
+            Dim onClick = GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            For Each l In {f.Label25, f.Label23, f.Label22, f.Label24}
+                Reply("")
+                Ui(Sub() onClick.Invoke(l, {EventArgs.Empty}))
+            Next
+            Assert.Equal(before, cells())
             Ui(Sub() f.Command1.PerformClick())
             Dim k = 100000 / (rb * 900 + rsc * 4 * Math.PI)
             Assert.InRange(Val(Ui(Function() f.Text6.Text)), k - 0.002, k + 0.002)
+
         Finally
             Ui(Sub() f.Close())
         End Try

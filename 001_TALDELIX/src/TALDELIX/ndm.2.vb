@@ -495,8 +495,9 @@ zzz:
     Private Sub Label25_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label25.Click 'меняем d
         Dim i As Short
 
-        ' A cancelled or empty entry gives Val("") = 0, so every d becomes "0".
+        ' A cancelled or empty entry keeps every d.
         ss = InputBox("Задайте новое значение d, мм", "d")
+        If ss = "" Then Exit Sub
 
         MS1.Col = 3
         ' Only data rows 1 to Rows - 2 are set; the spare last row is skipped. "0" rounds, e.g.

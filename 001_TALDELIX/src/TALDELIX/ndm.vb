@@ -372,6 +372,7 @@ Partial Friend Class ndm
 	Private Sub Label22_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label22.Click
 		Dim i As Short
 		ss = InputBox("Задайте новое значение Rsc, кг/см2", "Rsc",  , -1, -1)
+		If ss = "" Then Exit Sub
 		MS1.Col = 6
 		For i = 1 To MS1.Rows - 2
 			MS1.Row = i
@@ -382,6 +383,7 @@ Partial Friend Class ndm
 	Private Sub Label23_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label23.Click
 		Dim i As Short
 		ss = InputBox("Задайте новое значение Rs, кг/см2", "Rs",  , -1, -1)
+		If ss = "" Then Exit Sub
 		MS1.Col = 5
 		For i = 1 To MS1.Rows - 2
 			MS1.Row = i
@@ -394,6 +396,7 @@ Partial Friend Class ndm
 		Dim s As String
 		Dim i1 As Short
 		s = InputBox("Задайте новое значение Es,ult:", "Es,ult",  , -1, -1)
+		If s = "" Then Exit Sub
 		' Val reads only a dot, so a comma is swapped before parsing, and the sign is dropped.
 		' Format may give back a comma, hence the second swap. Example: "-0,03" becomes "0.03".
 		i1 = InStr(1, s, ",", CompareMethod.Text) : If i1 > 0 Then s = Microsoft.VisualBasic.Left(s, i1 - 1) & "." & Microsoft.VisualBasic.Right(s, Len(s) - i1)
