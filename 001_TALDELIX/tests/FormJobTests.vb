@@ -255,12 +255,15 @@ Public Class FormJobTests
     ' 300 x 300 mm, four bars d20 (two vertical rows at X = -+100 mm, 50 mm from the
     ' faces) under N = 100 t alone: Nult = Rb A + Rsc As (K = N/Nult, found by bisection and shown
     ' to 3 places, so within 0.002). An empty answer to the d, Rs, Rsc and Es,ult column labels
-    ' keeps the columns.
+    ' keeps the columns. The same section handed in Text9 as Form5 does (flags, load-set count,
+    ' h, b, N, Mx, My, Rb, Rbt, class, bar count, X Y d Rs Rsc a bar), with a count
+    ' of 0, gives back "K|Km|!".
     <Fact>
     Public Sub NdmAxialCompressionMatchesRbARscAs()
         Dim rb = Ui(Function() Val(b.Text1(5).Text))
         Dim rsc = Ui(Function() Val(b.Combo3.Text))
         Dim f = Ndm("300", "100")
+        Dim ndm0 = TALDELIX.Module1.i_ndm
         Try
             For Each x In {"-100", "100"}
                 For Each a In {x, "2", "20", "50"}
@@ -288,7 +291,18 @@ Public Class FormJobTests
             Dim k = 100000 / (rb * 900 + rsc * 4 * Math.PI)
             Assert.InRange(Val(Ui(Function() f.Text6.Text)), k - 0.002, k + 0.002)
 
+            Dim rs = Ui(Function() Val(b.Combo2.Text))
+            Dim cls = Ui(Function() Enumerable.Range(1, 16).FirstOrDefault(Function(n) b.m(CShort(n)).Checked))
+            Dim sec = Ui(Function() "-1|0|0|0|0|300|300|100|0|0|" & b.Text1(5).Text & "|" & b.Text1(6).Text & "|" & cls & "|4|")
+            For Each xy In {"-100|-100", "-100|100", "100|-100", "100|100"}
+                sec &= xy & "|20|" & rs & "|" & rsc & "|"
+            Next
+            Ui(Sub() f.Text9.Text = sec)
+            Dim got = Ui(Function() f.Text9.Text)
+            Assert.EndsWith("|!", got)
+            Assert.InRange(Val(got), k - 0.002, k + 0.002)
         Finally
+            TALDELIX.Module1.i_ndm = ndm0
             Ui(Sub() f.Close())
         End Try
     End Sub

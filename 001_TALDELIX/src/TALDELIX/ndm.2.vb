@@ -260,8 +260,8 @@ nd:
 
 
         ' "0.0##" gives 1 to 3 decimals, e.g. 0.8567 becomes "0.857" and -1 becomes "-1.0". Only
-        ' the single-set path writes the temp file and Form5.
-        If kol1 = 1 Then Text9.Text = Format(nkfn, "0.0##") & "|" & Format(nkfm, "0.0##") & "|!" : GoTo zzz
+        ' the single-set path writes the temp file and Form5; a count of 0 or less is one set.
+        If kol1 <= 1 Then Text9.Text = Format(nkfn, "0.0##") & "|" & Format(nkfm, "0.0##") & "|!" : GoTo zzz
 
         If kol1 = kol Then Text9.Text = Format(nfn1, "0.0##") & "|" & Format(nfm1, "0.0##") & "|!" : GoTo 10
 
