@@ -256,8 +256,8 @@ Public Class FormJobTests
     ' faces) under N = 100 t alone: Nult = Rb A + Rsc As (K = N/Nult, found by bisection and shown
     ' to 3 places, so within 0.002). An empty answer to the d, Rs, Rsc and Es,ult column labels
     ' keeps the columns. The same section handed in Text9 as Form5 does (flags, load-set count,
-    ' h, b, N, Mx, My, Rb, Rbt, class, bar count, X Y d Rs Rsc a bar), with a count
-    ' of 0, gives back "K|Km|!".
+    ' h, b, N, Mx, My, Rb, Rbt, class, bar count, X Y d Rs Rsc a bar) after a "|!" string, with
+    ' a count of 0, gives back "K|Km|!".
     <Fact>
     Public Sub NdmAxialCompressionMatchesRbARscAs()
         Dim rb = Ui(Function() Val(b.Text1(5).Text))
@@ -297,6 +297,7 @@ Public Class FormJobTests
             For Each xy In {"-100|-100", "-100|100", "100|-100", "100|100"}
                 sec &= xy & "|20|" & rs & "|" & rsc & "|"
             Next
+            Ui(Sub() f.Text9.Text = "0.5|0.5|!")
             Ui(Sub() f.Text9.Text = sec)
             Dim got = Ui(Function() f.Text9.Text)
             Assert.EndsWith("|!", got)

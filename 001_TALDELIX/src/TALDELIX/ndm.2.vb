@@ -64,8 +64,8 @@ Partial Friend Class ndm
             End
         End If
         ' A trailing "!" marks a result string written by this handler, so it is not parsed as
-        ' input.
-        If VB.LCase(VB.Right(mds, 1)) = "!" Then Exit Sub
+        ' input; the guard is cleared so that later input is still read.
+        If VB.LCase(VB.Right(mds, 1)) = "!" Then i_bizi = 0 : Exit Sub
         ss = ""
 
         nach = 1
