@@ -82,7 +82,38 @@ Public Class SchemeReportTests
                    Assert.Equal(k.Text8(10).Text, b.Text8(0).Text)
                End Sub)
             Assert.DoesNotContain("!!!!!!", Said)
+            ' A left cantilever of 6 m, fixed at its right end, under a triangle of 10 t/m: its
+            ' table row "q (распред.)" holds the fixed-end moment -qL²/3 (peak at the free end) or
+            ' -qL²/6 (peak at the support), with the own weight's -0.165 * 6²/2 = -2.97 tm.
+            Ui(Sub()
+                   My.MyProject.Forms.kifa.Close()
+                   b.Command9(13).PerformClick()
+                   My.MyProject.Forms.Form5_pr.Text1(6).Text = "6"
+                   My.MyProject.Forms.Form5_pr.Command1.PerformClick()
+               End Sub)
+            WaitFor(Function() b.Enabled AndAlso Not b.Timer12(2).Enabled, 10)
+            Ui(Sub()
+                   Dim t = My.MyProject.Forms.formq.MS3(6)
+                   Dim q = Function()
+                               t.Row = t.Rows - 1
+                               t.Col = 1
+                               Return Val(t.Text)
+                           End Function
+                   b.Option7(6).Checked = True
+                   b._Tb4_Button3_ButtonMenu1.PerformClick()
+                   b.Text16.Text = "10"
+                   Assert.InRange(q(), -122.98, -122.96)
+                   b._Tb4_Button4_ButtonMenu1.PerformClick()
+                   Assert.InRange(q(), -62.98, -62.96)
+                   b.Text14.Text = ""
+               End Sub)
         Finally
+            Ui(Sub()
+                   b.Command9(13).PerformClick()
+                   My.MyProject.Forms.Form5_pr.Text1(6).Text = ""
+                   My.MyProject.Forms.Form5_pr.Command1.PerformClick()
+               End Sub)
+            WaitFor(Function() b.Enabled AndAlso Not b.Timer12(2).Enabled, 10)
             Forces()
         End Try
     End Sub

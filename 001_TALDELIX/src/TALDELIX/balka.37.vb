@@ -391,8 +391,8 @@ Partial Friend Class balka
                         qrtqf = -qprip * (qpril - x) ^ 3 / qpril / 6 + qrtqf
                     End If
                     If itrpro = 6 Then
-                        ' With itrpro = 6, x = 0 is the free end, so this adds 0.
-                        qrtqf = -qprip * x ^ 2 / 2 * (1 - x / 3 / qpril) + qrtqf
+                        ' With itrpro = 6 the support is at x = L: −qL²/3, −120 for q = 10, L = 6.
+                        qrtqf = -qprip * qpril ^ 2 / 2 * (1 - qpril / 3 / qpril) + qrtqf
                     End If
                     qmaxleft = 0
                     qmaxright = 0
@@ -406,7 +406,7 @@ Partial Friend Class balka
                         qrtqf = -qprip * (qpril - x) ^ 3 / qpril / 6 + qrtqf
                     End If
                     If itrpro = 6 Then
-                        qrtqf = -qprip * x ^ 2 / 2 * (1 - x / 3 / qpril) + qrtqf
+                        qrtqf = -qprip * qpril ^ 2 / 2 * (1 - qpril / 3 / qpril) + qrtqf
                     End If
                     qmaxleft = 0
                     qmaxright = 0
@@ -446,8 +446,8 @@ Partial Friend Class balka
                         qrtqf = -qprip * (qpril - x) ^ 2 / 2 * (1 - (qpril - x) / 3 / qpril) + qrtqf
                     End If
                     If itrpro = 6 Then
-                        ' With itrpro = 6, x = 0 is the free end, so this adds 0.
-                        qrtqf = -qprip * x ^ 3 / qpril / 6 + qrtqf
+                        ' With itrpro = 6 the support is at x = L: −qL²/6, −60 for q = 10, L = 6.
+                        qrtqf = -qprip * qpril ^ 3 / qpril / 6 + qrtqf
                     End If
                     qmaxleft = 0
                     qmaxright = 0
@@ -462,7 +462,7 @@ Partial Friend Class balka
                         qrtqf = -qprip * (qpril - x) ^ 2 / 2 * (1 - (qpril - x) / 3 / qpril) + qrtqf
                     End If
                     If itrpro = 6 Then
-                        qrtqf = -qprip * x ^ 3 / qpril / 6 + qrtqf
+                        qrtqf = -qprip * qpril ^ 3 / qpril / 6 + qrtqf
                     End If
                     qmaxleft = 0
                     qmaxright = 0

@@ -492,7 +492,7 @@ Partial Class balka
                 a = 0
                 sqrtqf = "1/4"
                 If itrpro <> 6 Then qrtqf = -qprip * ((qpril - a) ^ 3) / qpril / 6 + qrtqf
-                If itrpro = 6 Then qrtqf = -qprip * a ^ 2 / 2 * (1 - a / 3 / qpril) + qrtqf
+                If itrpro = 6 Then qrtqf = -qprip * qpril ^ 2 / 2 * (1 - qpril / 3 / qpril) + qrtqf
 
                 qmaxleft = 0
                 qmaxright = 0
@@ -501,7 +501,7 @@ Partial Class balka
                 a = 0
                 sqrtqf = "1/4"
                 If itrpro <> 6 Then qrtqf = -qprip * ((qpril - a) ^ 3) / qpril / 6 + qrtqf
-                If itrpro = 6 Then qrtqf = -qprip * a ^ 2 / 2 * (1 - a / 3 / qpril) + qrtqf
+                If itrpro = 6 Then qrtqf = -qprip * qpril ^ 2 / 2 * (1 - qpril / 3 / qpril) + qrtqf
                 qmaxleft = 0
                 qmaxright = 0
             End If
@@ -527,7 +527,7 @@ Partial Class balka
                 a = 0
                 sqrtqf = "1/4"
                 If itrpro <> 6 Then qrtqf = -qprip * (qpril - a) ^ 2 / 2 * (1 - (qpril - a) / 3 / qpril) + qrtqf
-                If itrpro = 6 Then qrtqf = -qprip * (a ^ 3) / qpril / 6 + qrtqf
+                If itrpro = 6 Then qrtqf = -qprip * (qpril ^ 3) / qpril / 6 + qrtqf
                 qmaxleft = 0
                 qmaxright = 0
             End If
@@ -536,7 +536,7 @@ Partial Class balka
                 a = 0
                 sqrtqf = "1/4"
                 If itrpro <> 6 Then qrtqf = -qprip * (qpril - a) ^ 2 / 2 * (1 - (qpril - a) / 3 / qpril) + qrtqf
-                If itrpro = 6 Then qrtqf = -qprip * (a ^ 3) / qpril / 6 + qrtqf
+                If itrpro = 6 Then qrtqf = -qprip * (qpril ^ 3) / qpril / 6 + qrtqf
                 qmaxleft = 0
                 qmaxright = 0
             End If
