@@ -49,7 +49,7 @@ Partial Friend Class balka
                     qmaxright = 0
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     x = qpril / 2
                     sqrtqf = "5/48"
@@ -86,7 +86,7 @@ Partial Friend Class balka
                     qmaxright = 0
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     x = qpril / 2
                     sqrtqf = "5/48"
@@ -125,7 +125,7 @@ Partial Friend Class balka
                     qmaxleftall = -qprip * (qpril ^ 2) / 8 * (1 - (5 * x / qpril) + 4 * (x ^ 2) / (qpril ^ 2)) + qmaxleftall
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     x = qpril / 2
                     sqrtqf = "5/48"
@@ -168,7 +168,7 @@ Partial Friend Class balka
                 End If
             End If
 
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     x = qpril / 2
                     sqrtqf = "5/48"
@@ -204,7 +204,7 @@ Partial Friend Class balka
                     qmaxrightall = -qprip * (qpril ^ 2) / 12 * (1 - (6 * x / qpril) + 6 * (x ^ 2) / (qpril ^ 2)) + qmaxrightall
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     x = qpril / 2
                     sqrtqf = "5/48"
@@ -250,7 +250,7 @@ Partial Friend Class balka
 
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     x = qpril / 2
                     sqrtqf = "5/48"
@@ -293,7 +293,7 @@ Partial Friend Class balka
                     qmaxright = 0
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     sqrtqf = "1/4"
                     x = 0
@@ -348,7 +348,7 @@ Partial Friend Class balka
                     qmaxright = 0
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     sqrtqf = "1/4"
                     x = 0
@@ -398,7 +398,7 @@ Partial Friend Class balka
                     qmaxright = 0
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     sqrtqf = "1/4"
                     x = 0
@@ -453,7 +453,7 @@ Partial Friend Class balka
                     qmaxright = 0
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     sqrtqf = "1/4"
 
@@ -492,7 +492,7 @@ Partial Friend Class balka
                     qmaxright = 0
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     sqrtqf = "5/48"
                     x = qpril / 2
@@ -524,7 +524,7 @@ Partial Friend Class balka
                     qmaxright = 0
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     sqrtqf = "5/48"
                     x = qpril / 2
@@ -562,7 +562,7 @@ Partial Friend Class balka
                     qmaxrightall = qprip * (qpril ^ 2) / 60 * (9 * x / qpril - 10 * (x ^ 3) / (qpril ^ 3) - 2) + qmaxrightall
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     sqrtqf = "5/48"
                     x = qpril / 2
@@ -599,7 +599,7 @@ Partial Friend Class balka
                     qmaxrightall = qprip * (qpril ^ 2) / 60 * (9 * (qpril - x) / qpril - 10 * (qpril - x) ^ 3 / qpril ^ 3 - 2) + qmaxrightall
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     sqrtqf = "5/48"
                     x = qpril / 2
@@ -636,7 +636,7 @@ Partial Friend Class balka
                     qmaxleftall = -qprip * (qpril ^ 2) / 120 * (7 - 27 * x / qpril + 20 * (x ^ 3) / (qpril ^ 3)) + qmaxleftall
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
 
                     sqrtqf = "5/48"
@@ -672,7 +672,7 @@ Partial Friend Class balka
                     qmaxleftall = -qprip * (qpril ^ 2) / 30 * (2 - 12 * x / qpril + 15 * (x ^ 2) / (qpril ^ 2) - 5 * (x ^ 3) / (qpril ^ 3)) + qmaxleftall
                 End If
             End If
-            If kflag = 0 And qmtrans_tm = 0 Then
+            If kraspr1 = 0 And qmtrans_tm = 0 Then
                 If Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                     sqrtqf = "5/48"
                     x = qpril / 2

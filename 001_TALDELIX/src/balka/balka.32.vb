@@ -65,7 +65,7 @@ Partial Class balka
 
             ' With only Ch3 checked and irisq not 2, this path runs instead of the one above. It
             ' writes the end values to qmaxleft/qmaxright, never to the *all totals.
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
                 qrtqf = qprip * a / 2 * (qpril - a) + qrtqf
@@ -113,7 +113,7 @@ Partial Class balka
 
             End If
 
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
                 qrtqf = qprip * qpril * a / 4 * (1 - 4 / 3 * a ^ 2 / qpril ^ 2) + qrtqf
@@ -171,7 +171,7 @@ Partial Class balka
                 qmaxleftall = -qprip * qpril ^ 2 / 8 * (1 - 5 * a / qpril + 4 * a ^ 2 / qpril ^ 2) + qmaxleftall
 
             End If
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
                 qrtqf = -qprip * qpril ^ 2 / 8 * (1 - 5 * a / qpril + 4 * a ^ 2 / qpril ^ 2) + qrtqf
@@ -226,7 +226,7 @@ Partial Class balka
                 qmaxleftall = qprip * qpril ^ 2 * (11 / 64 * (qpril - a) / qpril - 1 / 4 * ((qpril - a) / qpril - 1 / 3) - 1 / 2 * ((qpril - a) / qpril - 1 / 2) ^ 2 + 1 / 3 * ((qpril - a) / qpril - 1 / 2) ^ 3) + qmaxleftall
 
             End If
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
                 qrtqf = qprip * qpril ^ 2 * (11 / 64 * (qpril - a) / qpril - 1 / 4 * ((qpril - a) / qpril - 1 / 3) - 1 / 2 * ((qpril - a) / qpril - 1 / 2) ^ 2 + 1 / 3 * ((qpril - a) / qpril - 1 / 2) ^ 3) + qrtqf
@@ -281,7 +281,7 @@ Partial Class balka
                 qmaxrightall = -qprip * qpril ^ 2 / 12 * (1 - 6 * a / qpril + 6 * a ^ 2 / qpril ^ 2) + qmaxrightall
 
             End If
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
                 qrtqf = -qprip * qpril ^ 2 / 12 * (1 - 6 * a / qpril + 6 * a ^ 2 / qpril ^ 2) + qrtqf
@@ -334,7 +334,7 @@ Partial Class balka
                 a = qpril
                 qmaxrightall = qprip * qpril * (qpril - a) / 4 * (1 - 4 / 3 * (qpril - a) ^ 2 / qpril ^ 2) - 5 / 96 * qprip * qpril ^ 2 + qmaxrightall
             End If
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
                 qrtqf = qprip * qpril * a / 4 * (1 - 4 / 3 * a ^ 2 / qpril ^ 2) - 5 / 96 * qprip * qpril ^ 2 + qrtqf
@@ -382,7 +382,7 @@ Partial Class balka
                 qmaxleft = 0
                 qmaxright = 0
             End If
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = 0
                 sqrtqf = "1/4"
                 qrtqf = -qprip * (qpril - a) ^ 2 / 2 + qrtqf
@@ -448,7 +448,7 @@ Partial Class balka
                 qmaxright = 0
             End If
 
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = 0
                 sqrtqf = "1/4"
 
@@ -497,7 +497,7 @@ Partial Class balka
                 qmaxleft = 0
                 qmaxright = 0
             End If
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = 0
                 sqrtqf = "1/4"
                 If itrpro <> 6 Then qrtqf = -qprip * ((qpril - a) ^ 3) / qpril / 6 + qrtqf
@@ -532,7 +532,7 @@ Partial Class balka
                 qmaxright = 0
             End If
 
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = 0
                 sqrtqf = "1/4"
                 If itrpro <> 6 Then qrtqf = -qprip * (qpril - a) ^ 2 / 2 * (1 - (qpril - a) / 3 / qpril) + qrtqf
@@ -579,7 +579,7 @@ Partial Class balka
 
             End If
 
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
                 qrtqf = qprip * a / 6 / qpril * (qpril ^ 2 - a ^ 2) + qrtqf
@@ -623,7 +623,7 @@ Partial Class balka
 
             End If
 
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
 
@@ -675,7 +675,7 @@ Partial Class balka
 
                 qmaxrightall = qprip * qpril ^ 2 / 60 * (9 * a / qpril - 10 * a ^ 3 / qpril ^ 3 - 2) + qmaxrightall
             End If
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
 
@@ -727,7 +727,7 @@ Partial Class balka
                 a = qpril
                 qmaxrightall = qprip * qpril ^ 2 / 60 * (9 * (qpril - a) / qpril - 10 * (qpril - a) ^ 3 / qpril ^ 3 - 2) + qmaxrightall
             End If
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
                 qrtqf = qprip * qpril ^ 2 / 60 * (9 * (qpril - a) / qpril - 10 * (qpril - a) ^ 3 / qpril ^ 3 - 2) + qrtqf
@@ -781,7 +781,7 @@ Partial Class balka
                 qmaxleftall = -qprip * qpril ^ 2 / 120 * (7 - 27 * a / qpril + 20 * a ^ 3 / qpril ^ 3) + qmaxleftall
 
             End If
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
                 qrtqf = -qprip * qpril ^ 2 / 120 * (7 - 27 * a / qpril + 20 * a ^ 3 / qpril ^ 3) + qrtqf
@@ -833,7 +833,7 @@ Partial Class balka
                 qmaxleftall = -qprip * qpril ^ 2 / 30 * (2 - 12 * a / qpril + 15 * a ^ 2 / qpril ^ 2 - 5 * a ^ 3 / qpril ^ 3) + qmaxleftall
 
             End If
-            If (s = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
+            If (kraspr1 = 0 And qmtrans_tm = 0) And Ch3.Checked = True And Ch4.Checked = False And irisq <> 2 Then
                 a = qpril / 2
                 sqrtqf = "5/48"
                 qrtqf = -qprip * qpril ^ 2 / 30 * (2 - 12 * a / qpril + 15 * a ^ 2 / qpril ^ 2 - 5 * a ^ 3 / qpril ^ 3) + qrtqf
