@@ -69,7 +69,13 @@ Public Class SectionTests
                        Dim t = {f.Text5.Text, f.Text8(0).Text, Row(f.Text3, 7), Row(f.Text4, 7), f.Text8(3).Text}
                        f.Text1(16).Text = "10000"
                        Press(f.cmdrasch(1))
-                       Return t.Concat({f.Text5.Text, f.Text8(3).Text, f.Text8(3).BackColor.ToArgb().ToString()}).ToArray()
+                       t = t.Concat({f.Text5.Text, f.Text8(3).Text, f.Text8(3).BackColor.ToArgb().ToString()}).ToArray()
+                       f.Text1(8).Text = "21" : f.Text1(17).Text = "100000" : f.Text1(16).Text = "3000" : f.Text1(27).Text = "3000"
+                       Press(f.cmdrasch(1))
+                       t = t.Concat({f.Text5.Text, f.Text8(3).Text}).ToArray()
+                       f.Text1(27).Text = "2500"
+                       Press(f.cmdrasch(1))
+                       Return t.Concat({f.Text5.Text}).ToArray()
                    End Function)
         ' am = M/(Rb b h0^2) = 0.30765, As = Rb b h0 (1 - sqrt(1 - 2 am))/Rs = 3.9500, rounded up.
         Assert.Contains("Требуемая площадь (растянутая), cм2: 3.951", r(0))
@@ -89,6 +95,13 @@ Public Class SectionTests
         Assert.Contains("Qmax >= 2.5*Rbt*b*h0=8600.0кг", r(5))
         Assert.Equal("Qb:1.16", r(6))
         Assert.Equal(Color.Red.ToArgb().ToString(), r(7))
+        ' N = 21 t: Gср = N/(b h - As + As Es/Eb/Vb) = 29.33 kg/cm2 lies between 0.25 Rb and 0.5 Rb, so
+        ' фn = 1.25. q = 30 kg/cm > Rbt b фn/6 = 28.67: the least of 1.5 Rbt b h0^2 фn/C + C q over C is
+        ' sqrt(6 Rbt b h0^2 q фn) = sqrt(6 * 6.88 * 20 * 625 * 30 * 1.25) = 4398.9 kg, 3000/4398.9 = 0.68.
+        Assert.Contains("Qmax <= корень(6*Rbt*b*h0*h0*q*фn) = 4398.9кг", r(8))
+        Assert.Equal("Qb:0.68", r(9))
+        ' q = 25 kg/cm <= Rbt b фn/6: that least C is beyond 3 h0 = 75 cm, so C = 75: 2150 + 1875 = 4025 kg.
+        Assert.Contains("Qmax <= 1.5*Rbt*b*h0*h0*фn/C+C*q+Pc = 4025.0кг", r(10))
     End Sub
 
     <Fact>

@@ -184,14 +184,14 @@ Partial Class balka
         Else
 
             ' Here no C was given, so the code chooses it. If q is at or below the threshold, the
-            ' C that minimises 1.5*Rbt*b*h0²/C + C*q is beyond the cap, so the capped C is used.
-            ' Otherwise the minimum of that sum, 2*sqrt(1.5*Rbt*b*h0²*q) = sqrt(6*Rbt*b*h0²*q), is
-            ' checked.
+            ' C that minimises 1.5*Rbt*b*h0²*фn/C + C*q (фn = qfn22*qfn2) is beyond the cap, so
+            ' the capped C is used. Otherwise the minimum of that sum, 2*sqrt(1.5*Rbt*b*h0²*фn*q)
+            ' = sqrt(6*Rbt*b*h0²*q*фn), is checked.
             If Command4.Text = "Плита" Then
-                If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверяем условие q <= Rbt*b/6/0.64 = " + Format(qrbt * qb / 6 / 0.64 * 100, "0.0") + "кг/м" + vbNewLine
-                ' The slab threshold comes from C = 2.4*h0: 1.5*Rbt*b/q >= 5.76 gives q <=
-                ' Rbt*b/3.84, and 6*0.64 = 3.84.
-                If q <= qrbt * qb / 6 / 0.64 Then
+                If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверяем условие q <= Rbt*b" + sfn1 + sfn2 + "/6/0.64 = " + Format(qrbt * qb * qfn22 * qfn2 / 6 / 0.64 * 100, "0.0") + "кг/м" + vbNewLine
+                ' The slab threshold comes from C = 2.4*h0: 1.5*Rbt*b*фn/q >= 5.76 gives q <=
+                ' Rbt*b*фn/3.84, and 6*0.64 = 3.84.
+                If q <= qrbt * qb * qfn22 * qfn2 / 6 / 0.64 Then
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text + ("Условие выполняется") + vbNewLine
                     ' This reads as L >= 2.4*h0 Or Combo1(1) shown Or kfw = 9960. Text1(2) is
                     ' the span in m, so *100 gives cm. If the next condition also holds, it runs
@@ -235,14 +235,14 @@ Partial Class balka
                     End If
                 Else
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Условие не выполняется" + vbNewLine
-                    If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверяем условие Qmax <= корень(6*Rbt*b*h0*h0*q)" + sfn1 + sfn2 + " = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") + "кг" + vbNewLine
+                    If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверяем условие Qmax <= корень(6*Rbt*b*h0*h0*q" + sfn1 + sfn2 + ") = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") + "кг" + vbNewLine
                     ' This is the minimum over C, and Pc does not enter it.
-                    If qmax <= Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2 Then
+                    If qmax <= Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2) Then
                         If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверка выполняется - поперечное армирование по расчету не требуется" + vbNewLine
-                        If b_otchet = True Then Text5.Text = Text5.Text + "Qmax <= корень(6*Rbt*b*h0*h0*q)" + sfn1 + sfn2 + " = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") + "кг" + vbNewLine
+                        If b_otchet = True Then Text5.Text = Text5.Text + "Qmax <= корень(6*Rbt*b*h0*h0*q" + sfn1 + sfn2 + ") = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") + "кг" + vbNewLine
                         If b_otchet = True Then Text5.Text = Text5.Text + "Поперечное армирование по расчету не требуется" + vbNewLine
                         Dim vvp As Double
-                        vvp = qmax / Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) / qfn22 / qfn2
+                        vvp = qmax / Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2)
                         If vvp > qxop1 Then qxop1 = vvp
                         If qxop1 <= 0.9 Then Text8.Item(3).BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00)
                         If qxop1 > 0.9 Then Text8.Item(3).BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF)
@@ -254,10 +254,10 @@ Partial Class balka
                             qfn22_Not0_4 = 0.0000001
                         End If
 
-                        qxop1 = qmax / Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) / qfn22_Not0_4
+                        qxop1 = qmax / Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22_Not0_4)
                         Text8.Item(3).BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
                         Text8.Item(3).Text = "Qb:" + Format(qxop1, "0.00")
-                        If b_otchet = True Then Text5.Text = Text5.Text + "Qmax > корень(6*Rbt*b*h0*h0*q)" + sfn2 + " = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") + "кг" + vbNewLine
+                        If b_otchet = True Then Text5.Text = Text5.Text + "Qmax > корень(6*Rbt*b*h0*h0*q" + sfn2 + ") = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") + "кг" + vbNewLine
                         Text5.Text = Text5.Text + "Поперечное армирование по расчету!" + vbNewLine
                         If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверка не выполняется - поперечное армирование по расчету!" + vbNewLine
                     End If
@@ -266,10 +266,10 @@ Partial Class balka
                 ' When Command4 shows neither text and ivn is not 1, no check runs and Text8(3) is
                 ' not updated here.
                 If Command4.Text = "Балка" Or ivn = 1 Then
-                    ' The beam threshold comes from C = 3*h0: 1.5*Rbt*b/q >= 9 gives q <= Rbt*b/6.
-                    ' The log multiplies by 100 to print kg/m.
-                    If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверяем условие q <= Rbt*b/6 = " + Format(qrbt * qb / 6 * 100, "0.0") + "кг/м" + vbNewLine
-                    If q <= qrbt * qb / 6 Then
+                    ' The beam threshold comes from C = 3*h0: 1.5*Rbt*b*фn/q >= 9 gives q <=
+                    ' Rbt*b*фn/6. The log multiplies by 100 to print kg/m.
+                    If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверяем условие q <= Rbt*b" + sfn1 + sfn2 + "/6 = " + Format(qrbt * qb * qfn22 * qfn2 / 6 * 100, "0.0") + "кг/м" + vbNewLine
+                    If q <= qrbt * qb * qfn22 * qfn2 / 6 Then
                         If kot = 1 Then Form3.R1.Text = Form3.R1.Text + ("Условие выполняется") + vbNewLine
                         If (Val(Text1.Item(2).Text) * 100 >= 3 * qh0 Or Combo1.Item(1).Visible = True Or kfw = 9960) Then
                             If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Принимаем С = 3*h0 = " + Format(3 * qh0 * 10, "0") + "мм" + vbNewLine
@@ -307,12 +307,12 @@ Partial Class balka
                         End If
                     Else
                         If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Условие не выполняется" + vbNewLine
-                        If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверяем условие Qmax <= корень(6*Rbt*b*h0*h0*q)" + sfn1 + sfn2 + " = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") + "кг" + vbNewLine
-                        If qmax <= Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2 Then
+                        If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверяем условие Qmax <= корень(6*Rbt*b*h0*h0*q" + sfn1 + sfn2 + ") = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") + "кг" + vbNewLine
+                        If qmax <= Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2) Then
                             If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверка выполняется - поперечное армирование по расчету не требуется" + vbNewLine
-                            If b_otchet = True Then Text5.Text = Text5.Text + "Qmax <= корень(6*Rbt*b*h0*h0*q)" + sfn1 + sfn2 + " = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") + "кг" + vbNewLine
+                            If b_otchet = True Then Text5.Text = Text5.Text + "Qmax <= корень(6*Rbt*b*h0*h0*q" + sfn1 + sfn2 + ") = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") + "кг" + vbNewLine
                             If b_otchet = True Then Text5.Text = Text5.Text + "Поперечное армирование по расчету не требуется" + vbNewLine
-                            Dim vvp As Double = qmax / Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) / qfn22 / qfn2
+                            Dim vvp As Double = qmax / Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2)
                             If vvp > qxop1 Then qxop1 = vvp
                             If qxop1 <= 0.9 Then Text8.Item(3).BackColor = System.Drawing.ColorTranslator.FromOle(&HFF00)
                             If qxop1 > 0.9 Then Text8.Item(3).BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF)
@@ -323,10 +323,10 @@ Partial Class balka
                             If (qfn22_Not0_6 = 0) Then
                                 qfn22_Not0_6 = 0.0000001
                             End If
-                            qxop1 = qmax / Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) / qfn22_Not0_6
+                            qxop1 = qmax / Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22_Not0_6)
                             Text8.Item(3).BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
                             Text8.Item(3).Text = "Qb:" + Format(qxop1, "0.00")
-                            If b_otchet = True Then Text5.Text = Text5.Text + "Qmax > корень(6*Rbt*b*h0*h0*q)" + sfn1 + sfn2 + " = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") + "кг" + vbNewLine
+                            If b_otchet = True Then Text5.Text = Text5.Text + "Qmax > корень(6*Rbt*b*h0*h0*q" + sfn1 + sfn2 + ") = " + Format(Math.Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") + "кг" + vbNewLine
                             Text5.Text = Text5.Text + "Поперечное армирование по расчету!" + vbNewLine
                             If kot = 1 Then Form3.R1.Text = Form3.R1.Text + "Проверка не выполняется - поперечное армирование по расчету!" + vbNewLine
                         End If

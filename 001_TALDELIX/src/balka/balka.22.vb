@@ -189,12 +189,12 @@ metka1:
                 If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверка не выполняется - поперечное армирование по расчету!" & vbCrLf
             End If
         ElseIf Command4.Text = "Плита" Then
-            ' The 0.64 is (2.4/3)^2. Minimising 1.5*Rbt*b*h0^2/C + q*C gives C =
-            ' sqrt(1.5*Rbt*b*h0^2/q). This C reaches 2.4*h0 when q = 1.5*Rbt*b/5.76 = Rbt*b/3.84.
-            ' At or below that load C is capped; above it the minimum sqrt(6*Rbt*b*h0^2*q) is
-            ' used. Multiplying by 100 prints the kg/cm limit in kg/m.
-            If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие q <= Rbt*b/6/0.64 = " & Format(qrbt * qb / 6 / 0.64 * 100, "0.0") & "кг/м" & vbCrLf
-            If q <= qrbt * qb / 6 / 0.64 Then
+            ' The 0.64 is (2.4/3)^2. Minimising 1.5*Rbt*b*h0^2*фn/C + q*C (фn = qfn22*qfn2) gives
+            ' C = sqrt(1.5*Rbt*b*h0^2*фn/q). This C reaches 2.4*h0 when q = 1.5*Rbt*b*фn/5.76 =
+            ' Rbt*b*фn/3.84. At or below that load C is capped; above it the minimum
+            ' sqrt(6*Rbt*b*h0^2*q*фn) is used. Multiplying by 100 prints the kg/cm limit in kg/m.
+            If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие q <= Rbt*b" & sfn1 & sfn2 & "/6/0.64 = " & Format(qrbt * qb * qfn22 * qfn2 / 6 / 0.64 * 100, "0.0") & "кг/м" & vbCrLf
+            If q <= qrbt * qb * qfn22 * qfn2 / 6 / 0.64 Then
                 If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Условие выполняется" & vbCrLf
                 ' kfw = 9960 or a visible Combo1(1) forces C = 2.4*h0 regardless of span. The span
                 ' in Text1(2) is in metres; *100 gives cm.
@@ -231,14 +231,14 @@ metka1:
                 If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверка не выполняется - поперечное армирование по расчету!" & vbCrLf
             Else
                 If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Условие не выполняется" & vbCrLf
-                ' The minimum over C of 1.5*Rbt*b*h0^2/C + q*C is 2*sqrt(1.5*Rbt*b*h0^2*q), which
-                ' equals sqrt(6*Rbt*b*h0^2*q).
-                If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие Qmax " & "<= корень(6*" & "Rbt*b*h0*h0*q)" & sfn1 & sfn2 & " = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") & "кг" & vbCrLf
-                If qmax <= Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2 Then
+                ' The minimum over C of 1.5*Rbt*b*h0^2*фn/C + q*C is 2*sqrt(1.5*Rbt*b*h0^2*фn*q),
+                ' which equals sqrt(6*Rbt*b*h0^2*q*фn).
+                If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие Qmax " & "<= корень(6*" & "Rbt*b*h0*h0*q" & sfn1 & sfn2 & ") = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") & "кг" & vbCrLf
+                If qmax <= Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2) Then
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверка выполняется - поперечное армирование по расчету не требуется" & vbCrLf
-                    Text5.Text = Text5.Text & "Qmax " & "<= корень(6*" & "Rbt*b*h0*h0*q)" & sfn1 & sfn2 & " = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") & "кг" & vbCrLf
+                    Text5.Text = Text5.Text & "Qmax " & "<= корень(6*" & "Rbt*b*h0*h0*q" & sfn1 & sfn2 & ") = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") & "кг" & vbCrLf
                     Text5.Text = Text5.Text & "Поперечное армирование по расчету не требуется" & vbCrLf
-                    qbu1 = qmax / Sqrt(6 * qrbt * qb * qh0 * qh0 * q) / qfn22 / qfn2
+                    qbu1 = qmax / Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2)
                     If qbu1 > qbu Then qbu = qbu1
                     If qbu <= 0.9 Then Text8(3).BackColor = ColorTranslator.FromOle(&HFF00)
                     If qbu > 0.9 Then Text8(3).BackColor = ColorTranslator.FromOle(&HFFFF)
@@ -247,17 +247,17 @@ metka1:
                 End If
                 safw = qfn22 * qfn2
                 If safw = 0 Then safw = 0.0000001
-                qbu = qmax / Sqrt(6 * qrbt * qb * qh0 * qh0 * q) / safw
+                qbu = qmax / Sqrt(6 * qrbt * qb * qh0 * qh0 * q * safw)
                 Text8(3).BackColor = ColorTranslator.FromOle(&HFF)
                 Text8(3).Text = "Qb:" & Format(qbu, "0.00")
-                Text5.Text = Text5.Text & "Qmax > корень(6*" & "Rbt*b*h0*h0*q)" & sfn2 & " = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") & "кг" & vbCrLf
+                Text5.Text = Text5.Text & "Qmax > корень(6*" & "Rbt*b*h0*h0*q" & sfn2 & ") = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") & "кг" & vbCrLf
                 Text5.Text = Text5.Text & "Поперечное армирование по расчету!" & vbCrLf
                 If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверка не выполняется - поперечное армирование по расчету!" & vbCrLf
             End If
         ElseIf Command4.Text = "Балка" Or ivn = 1 Then
             ' This is the slab test with the cap 3*h0 instead of 2.4*h0, since 1.5/9 = 1/6.
-            If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие q <= Rbt*b/6 = " & Format(qrbt * qb / 6 * 100, "0.0") & "кг/м" & vbCrLf
-            If q <= qrbt * qb / 6 Then
+            If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие q <= Rbt*b" & sfn1 & sfn2 & "/6 = " & Format(qrbt * qb * qfn22 * qfn2 / 6 * 100, "0.0") & "кг/м" & vbCrLf
+            If q <= qrbt * qb * qfn22 * qfn2 / 6 Then
                 If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Условие выполняется" & vbCrLf
                 ' kfw = 9960 or a visible Combo1(1) forces C = 3*h0 regardless of span.
                 If Val(Text1(2).Text) * 100 >= 3 * qh0 Or Combo1(1).Visible = True Or kfw = 9960 Then
@@ -291,12 +291,12 @@ metka1:
                 If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверка не выполняется - поперечное армирование по расчету!" & vbCrLf
             Else
                 If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Условие не выполняется" & vbCrLf
-                If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие Qmax " & "<= корень(6*" & "Rbt*b*h0*h0*q)" & sfn1 & sfn2 & " = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") & "кг" & vbCrLf
-                If qmax <= Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2 Then
+                If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверяем условие Qmax " & "<= корень(6*" & "Rbt*b*h0*h0*q" & sfn1 & sfn2 & ") = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") & "кг" & vbCrLf
+                If qmax <= Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2) Then
                     If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверка выполняется - поперечное армирование по расчету не требуется" & vbCrLf
-                    Text5.Text = Text5.Text & "Qmax " & "<= корень(6*" & "Rbt*b*h0*h0*q)" & sfn1 & sfn2 & " = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") & "кг" & vbCrLf
+                    Text5.Text = Text5.Text & "Qmax " & "<= корень(6*" & "Rbt*b*h0*h0*q" & sfn1 & sfn2 & ") = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") & "кг" & vbCrLf
                     Text5.Text = Text5.Text & "Поперечное армирование по расчету не требуется" & vbCrLf
-                    qbu1 = qmax / Sqrt(6 * qrbt * qb * qh0 * qh0 * q) / qfn22 / qfn2
+                    qbu1 = qmax / Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2)
                     If qbu1 > qbu Then qbu = qbu1
                     If qbu <= 0.9 Then Text8(3).BackColor = ColorTranslator.FromOle(&HFF00)
                     If qbu > 0.9 Then Text8(3).BackColor = ColorTranslator.FromOle(&HFFFF)
@@ -305,10 +305,10 @@ metka1:
                 End If
                 safw = qfn22 * qfn2
                 If safw = 0 Then safw = 0.0000001
-                qbu = qmax / Sqrt(6 * qrbt * qb * qh0 * qh0 * q) / safw
+                qbu = qmax / Sqrt(6 * qrbt * qb * qh0 * qh0 * q * safw)
                 Text8(3).BackColor = ColorTranslator.FromOle(&HFF)
                 Text8(3).Text = "Qb:" & Format(qbu, "0.00")
-                Text5.Text = Text5.Text & "Qmax > корень(6*" & "Rbt*b*h0*h0*q)" & sfn1 & sfn2 & " = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q) * qfn22 * qfn2, "0.0") & "кг" & vbCrLf
+                Text5.Text = Text5.Text & "Qmax > корень(6*" & "Rbt*b*h0*h0*q" & sfn1 & sfn2 & ") = " & Format(Sqrt(6 * qrbt * qb * qh0 * qh0 * q * qfn22 * qfn2), "0.0") & "кг" & vbCrLf
                 Text5.Text = Text5.Text & "Поперечное армирование по расчету!" & vbCrLf
                 If kot = 1 Then Form3.R1.Text = Form3.R1.Text & "Проверка не выполняется - поперечное армирование по расчету!" & vbCrLf
             End If
