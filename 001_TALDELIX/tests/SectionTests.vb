@@ -271,6 +271,11 @@ Public Class SectionTests
                        t = t.Concat({f.Text1(5).ReadOnly.ToString(), f.hthy(0).Enabled.ToString()}).ToArray()
                        Reply("0.0025") : f.hthy(2).PerformClick()
                        Dim eb2 = f.hthy(2).Text
+                       ' B7.5 (m(4), hidden, as a saved design or ndm reaches it) takes the creep of B10.
+                       f.m(5).PerformClick()
+                       Dim cr = {f.hthy(0).Text}
+                       f.m_Click(f.m(4), EventArgs.Empty)
+                       cr = cr.Concat({f.hthy(0).Text}).ToArray()
                        f.m(7).PerformClick()
                        f.Command8.PerformClick()
                        Press(f.cmdrasch(1))
@@ -278,7 +283,7 @@ Public Class SectionTests
                        f.Command4.PerformClick() : t = t.Concat({f.Command4.Text}).ToArray()
                        f.Command4.PerformClick() : t = t.Concat({f.Command4.Text}).ToArray()
                        f.Command4.PerformClick() : t = t.Concat({f.Command4.Text}).ToArray()
-                       Return t.Concat({eb2}).ToArray()
+                       Return t.Concat({eb2}).Concat(cr).ToArray()
                    End Function)
         ' B25: Rb = 14.5 MPa * 0.9 * 10.197 = 133.07, Rbt = 1.05 * 0.9 * 10.197 = 9.64 kg/cm2;
         ' creep фb,cr of B25 at 40-75 % humidity (table 6.12) = 2.5.
@@ -292,6 +297,8 @@ Public Class SectionTests
         Assert.Equal({"False", "True"}, r.Skip(5).Take(2).ToArray())
         ' A strain eb2 of a few thousandths is kept as typed.
         Assert.StartsWith("0.0025 - Относительные деформации", r(12))
+        Assert.StartsWith("3.9 - Коэффициент ползучести", r(13))
+        Assert.Equal(r(13), r(14))
         ' Seismicity 7: xiR * 0.85 = 0.4458.
         Assert.Equal("7 баллов - сейсмика", r(7))
         Assert.Contains("высота сжатой зоны Еr: 0.4458", r(8))

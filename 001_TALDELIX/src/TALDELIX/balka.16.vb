@@ -444,9 +444,10 @@ Partial Friend Class balka
                     Text21.Text = "2.75"
                     Text20.Text = "39.5"
             End Select
-            ' Classes 6 to 16 map to qkpb columns 1 to 11. Class 5 shares column 1 with class 6.
+            ' Classes 6 to 16 map to qkpb columns 1 to 11. Classes 1 to 5 (B2.5 to B10; the table
+            ' starts at B10) share column 1 with class 6.
             i7 = kbet - 5
-            If kbet = 5 Then i7 = 1
+            If kbet <= 5 Then i7 = 1
 
             ' The qkpb row follows the checked fot item: fot75 uses row 1, fot50 row 2, fot40 row
             ' 3.
