@@ -115,10 +115,20 @@ Public Class FormJobTests
             Assert.Equal("Заданное отверстие совпадает или находится внутри контура продавливания.", click())
             Ui(Sub() p.Text28.Text = "1")
             Assert.Equal("Учет отверстия в плите при наличии моментов в программе не реализован.", click())
+            ' Cross reinforcement is refused with a moment along B (Text29) alone.
+            Ui(Sub()
+                   p.Text28.Text = "0" : p.Text29.Text = "1"
+               End Sub)
+            Dim n6 = Said.Count
+            Ui(Sub() p.Check6.CheckState = CheckState.Checked)
+            Assert.Contains("Расчет при крестообразном армировании при наличии моментов не реализован.", Said.Skip(n6))
+            Assert.Equal(CheckState.Unchecked, Ui(Function() p.Check6.CheckState))
         Finally
             Ui(Sub()
                    f.Check1.Checked = False
+                   p.Check6.CheckState = CheckState.Unchecked
                    p.Text28.Text = "0"
+                   p.Text29.Text = "0"
                    p.Close()
                End Sub)
         End Try

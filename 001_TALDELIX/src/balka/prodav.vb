@@ -193,7 +193,7 @@ sl2:
 
 	Private Sub Check6_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check6.CheckStateChanged
 		If Check6.CheckState = System.Windows.Forms.CheckState.Checked Then
-			If Val(Text28.Text) > 0 Or Val(Text28.Text) > 0 Then
+			If Val(Text28.Text) > 0 Or Val(Text29.Text) > 0 Then
 				MsgBox("Расчет при крестообразном армировании при наличии моментов не реализован.", vbExclamation Or vbOKOnly, "Расчет")
 				' Unchecking re-raises this handler, whose Else branch hides Text11 and Label3(9).
 				Check6.CheckState = System.Windows.Forms.CheckState.Unchecked
