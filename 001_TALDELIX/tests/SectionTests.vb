@@ -69,7 +69,13 @@ Public Class SectionTests
                        Dim t = {f.Text5.Text, f.Text8(0).Text, Row(f.Text3, 7), Row(f.Text4, 7), f.Text8(3).Text}
                        f.Text1(16).Text = "10000"
                        Press(f.cmdrasch(1))
-                       Return t.Concat({f.Text5.Text, f.Text8(3).Text, f.Text8(3).BackColor.ToArgb().ToString()}).ToArray()
+                       t = t.Concat({f.Text5.Text, f.Text8(3).Text, f.Text8(3).BackColor.ToArgb().ToString()}).ToArray()
+                       f.Text1(8).Text = "21" : f.Text1(17).Text = "100000" : f.Text1(16).Text = "3000" : f.Text1(27).Text = "3000"
+                       Press(f.cmdrasch(1))
+                       t = t.Concat({f.Text5.Text, f.Text8(3).Text}).ToArray()
+                       f.Text1(27).Text = "2500"
+                       Press(f.cmdrasch(1))
+                       Return t.Concat({f.Text5.Text}).ToArray()
                    End Function)
         ' am = M/(Rb b h0^2) = 0.30765, As = Rb b h0 (1 - sqrt(1 - 2 am))/Rs = 3.9500, rounded up.
         Assert.Contains("Требуемая площадь (растянутая), cм2: 3.951", r(0))
@@ -89,6 +95,13 @@ Public Class SectionTests
         Assert.Contains("Qmax >= 2.5*Rbt*b*h0=8600.0кг", r(5))
         Assert.Equal("Qb:1.16", r(6))
         Assert.Equal(Color.Red.ToArgb().ToString(), r(7))
+        ' N = 21 t: Gср = N/(b h - As + As Es/Eb/Vb) = 29.33 kg/cm2 lies between 0.25 Rb and 0.5 Rb, so
+        ' фn = 1.25. q = 30 kg/cm > Rbt b фn/6 = 28.67: the least of 1.5 Rbt b h0^2 фn/C + C q over C is
+        ' sqrt(6 Rbt b h0^2 q фn) = sqrt(6 * 6.88 * 20 * 625 * 30 * 1.25) = 4398.9 kg, 3000/4398.9 = 0.68.
+        Assert.Contains("Qmax <= корень(6*Rbt*b*h0*h0*q*фn) = 4398.9кг", r(8))
+        Assert.Equal("Qb:0.68", r(9))
+        ' q = 25 kg/cm <= Rbt b фn/6: that least C is beyond 3 h0 = 75 cm, so C = 75: 2150 + 1875 = 4025 kg.
+        Assert.Contains("Qmax <= 1.5*Rbt*b*h0*h0*фn/C+C*q+Pc = 4025.0кг", r(10))
     End Sub
 
     <Fact>
@@ -271,6 +284,11 @@ Public Class SectionTests
                        t = t.Concat({f.Text1(5).ReadOnly.ToString(), f.hthy(0).Enabled.ToString()}).ToArray()
                        Reply("0.0025") : f.hthy(2).PerformClick()
                        Dim eb2 = f.hthy(2).Text
+                       ' B7.5 (m(4), hidden, as a saved design or ndm reaches it) takes the creep of B10.
+                       f.m(5).PerformClick()
+                       Dim cr = {f.hthy(0).Text}
+                       f.m_Click(f.m(4), EventArgs.Empty)
+                       cr = cr.Concat({f.hthy(0).Text}).ToArray()
                        f.m(7).PerformClick()
                        f.Command8.PerformClick()
                        Press(f.cmdrasch(1))
@@ -278,7 +296,7 @@ Public Class SectionTests
                        f.Command4.PerformClick() : t = t.Concat({f.Command4.Text}).ToArray()
                        f.Command4.PerformClick() : t = t.Concat({f.Command4.Text}).ToArray()
                        f.Command4.PerformClick() : t = t.Concat({f.Command4.Text}).ToArray()
-                       Return t.Concat({eb2}).ToArray()
+                       Return t.Concat({eb2}).Concat(cr).ToArray()
                    End Function)
         ' B25: Rb = 14.5 MPa * 0.9 * 10.197 = 133.07, Rbt = 1.05 * 0.9 * 10.197 = 9.64 kg/cm2;
         ' creep фb,cr of B25 at 40-75 % humidity (table 6.12) = 2.5.
@@ -292,6 +310,8 @@ Public Class SectionTests
         Assert.Equal({"False", "True"}, r.Skip(5).Take(2).ToArray())
         ' A strain eb2 of a few thousandths is kept as typed.
         Assert.StartsWith("0.0025 - Относительные деформации", r(12))
+        Assert.StartsWith("3.9 - Коэффициент ползучести", r(13))
+        Assert.Equal(r(13), r(14))
         ' Seismicity 7: xiR * 0.85 = 0.4458.
         Assert.Equal("7 баллов - сейсмика", r(7))
         Assert.Contains("высота сжатой зоны Еr: 0.4458", r(8))
